@@ -1,0 +1,53 @@
+Partial Friend Class frmOperator
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents tmrPxAlign As System.Windows.Forms.Timer
+    Public WithEvents tmrFlash As System.Windows.Forms.Timer
+    Public WithEvents tmrUpdateForm As System.Windows.Forms.Timer
+    Public WithEvents _tbPushPin_Button1 As System.Windows.Forms.CheckBox
+    Public WithEvents _sbOperator_Panel1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents sbTray As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents _sbOperator_Panel3 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents sbBar As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents sbOperator As System.Windows.Forms.StatusStrip
+    Public WithEvents btnBias As System.Windows.Forms.CheckBox
+    Public WithEvents chkPxAlign As System.Windows.Forms.CheckBox
+    Public WithEvents cmdSavePxAlignTarget As System.Windows.Forms.Button
+    Public WithEvents btnLenseUp As System.Windows.Forms.Button
+    Public WithEvents btnLenseDown As System.Windows.Forms.Button
+    Public WithEvents _lblCapPxAlignResult_2 As System.Windows.Forms.Label
+    Public WithEvents lblPxAlignResult As System.Windows.Forms.Label
+    Public WithEvents fmePxAlign As System.Windows.Forms.GroupBox
+    Public WithEvents cmdGroundingClean As System.Windows.Forms.Button
+    Public WithEvents tmrForceInit As System.Windows.Forms.Timer
+    Public WithEvents cmbStartType As System.Windows.Forms.ComboBox
+    Public WithEvents cmbTestOutcome As System.Windows.Forms.ComboBox
+    Public WithEvents _cmbTrayNum_2 As System.Windows.Forms.ComboBox
+    Public WithEvents chkAlignProbeCard As System.Windows.Forms.CheckBox
+    Public WithEvents cmdProbeMoveOut0 As System.Windows.Forms.Button
+    Public WithEvents cmdProbeMoveIn0 As System.Windows.Forms.Button
+    Public WithEvents cmdPadSeek As System.Windows.Forms.Button
+    Public WithEvents cmdRestart As System.Windows.Forms.Button
+    Public WithEvents cmdDetectProbes As System.Windows.Forms.Button
+    Public WithEvents cmdAcceptProbeAlign As System.Windows.Forms.Button
+    Public WithEvents cmdSelectSliderPair As System.Windows.Forms.Button
+    Public WithEvents _lblYStepSize_0 As System.Windows.Forms.Label
+    Public WithEvents _lblMoveStart_0 As System.Windows.Forms.Label
+    Public WithEvents _lblCHRes_1 As System.Windows.Forms.Label
+    Public WithEvents _lblCHRes_0 As System.Windows.Forms.Label
+    Public WithEvents _lblCHSlider_0 As System.Windows.Forms.Label
+    Public WithEvents _lblCHSlider_1 As System.Windows.Forms.Label
+    Public WithEvents shpProbeAlignCH0 As LEDIndicator
+    Public WithEvents shpProbeAlignCH1 As LEDIndicator
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents lbldZ As System.Windows.Forms.Label
+    Public WithEvents fmeProbeAlign As System.Windows.Forms.GroupBox
+    Public WithEvents _cmbBarNum_0 As System.Windows.Forms.ComboBox
+    Public WithEvents _cmbTrayNum_0 As System.Windows.Forms.ComboBox
+    Public WithEvents chkBrokenBar As System.Windows.Forms.CheckBox
+    Public WithEvents cmdProbeMoveOut1 As System.Windows.Forms.Button
+    Public WithEvents cmdProbeMoveIn1 As System.Windows.Forms.Button
+    Public WithEvents txtEnd As System.Windows.Forms.TextBox
+    Public WithEvents txtSliderNumber As System.Windows.Forms.TextBox
+    Public WithEvents _cmbTrayNum_1 As System.Windows.Forms.ComboBox
+End Class

@@ -1,0 +1,56 @@
+Partial Friend Class frmOperator
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _cmbBarNum_1 As System.Windows.Forms.ComboBox
+    Public WithEvents sldBBStep As System.Windows.Forms.TrackBar
+    Public WithEvents cmdManualUnload As System.Windows.Forms.Button
+    Public WithEvents cmdManualLoad As System.Windows.Forms.Button
+    Public WithEvents cmdLIFTEROUT As System.Windows.Forms.Button
+    Public WithEvents cmdManualStart As System.Windows.Forms.Button
+    Public WithEvents _lblYStepSize_1 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents _Label6_0 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents _lblMoveStart_1 As System.Windows.Forms.Label
+    Public WithEvents fmeBrokenBar As System.Windows.Forms.GroupBox
+    Public WithEvents cmdAbortReplacement As System.Windows.Forms.Button
+    Public WithEvents CMDResort As System.Windows.Forms.Button
+    Public WithEvents cmdMap As System.Windows.Forms.Button
+    Public WithEvents _Label6_2 As System.Windows.Forms.Label
+    Public WithEvents lblSlidersSort As System.Windows.Forms.Label
+    Public WithEvents fmeSource As System.Windows.Forms.GroupBox
+    Public WithEvents txtTotalBArs As System.Windows.Forms.TextBox
+    Public WithEvents lstStatus As System.Windows.Forms.ListBox
+    Public WithEvents cmdSetTotalBars As System.Windows.Forms.Button
+    Public WithEvents cmdCalibration As System.Windows.Forms.Button
+    Public WithEvents cmdQuasi97Tech As System.Windows.Forms.Button
+    Public WithEvents cmdViewSliderMap As System.Windows.Forms.Button
+    Public WithEvents btnOpenSetup As System.Windows.Forms.Button
+    Public WithEvents cmdLogFile As System.Windows.Forms.Button
+    Public WithEvents cmdViewTrayMap As System.Windows.Forms.Button
+    Public WithEvents cmdMainMenu As System.Windows.Forms.Button
+    Public WithEvents cmdAbort As System.Windows.Forms.Button
+    Public WithEvents cmdStart As System.Windows.Forms.Button
+    Public WithEvents cmdMoveToBAr As System.Windows.Forms.Button
+    Public WithEvents btnClose As System.Windows.Forms.Button
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents shpBarOnHolder As BarContLib.LEDIndicator
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents lblSerialNumber As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents lblTotalNumberOfBars As System.Windows.Forms.Label
+    Public WithEvents lblTotalBars As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents lblTotalSliders As System.Windows.Forms.Label
+    Public WithEvents lblTimeLeftS As System.Windows.Forms.Label
+    Public WithEvents cmbBarLengthType As System.Windows.Forms.ComboBox
+    Public WithEvents cmbBarType As System.Windows.Forms.ComboBox
+    Public WithEvents cmdLoadTrays As System.Windows.Forms.Button
+    Public WithEvents shpAlignModeCancel As BarContLib.LEDIndicator
+    Public WithEvents lblBarLength As System.Windows.Forms.Label
+    Public WithEvents lblBarType As System.Windows.Forms.Label
+    Public WithEvents shpHardwarePresent As BarContLib.LEDIndicator
+End Class

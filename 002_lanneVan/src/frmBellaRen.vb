@@ -1,0 +1,6 @@
+''' <summary>
+''' Designer file holds all layout; usrCtrl is the stage panel.
+''' </summary>
+Friend Class frmBellaRen
+
+End Class

@@ -1,0 +1,66 @@
+Partial Friend Class frmDiagnostic
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents cmdApplyTemp As System.Windows.Forms.Button
+	Public WithEvents txtLogTemperature As System.Windows.Forms.TextBox
+	Public WithEvents txtTempReadout As System.Windows.Forms.TextBox
+	Public WithEvents cmdTempSensorRead As System.Windows.Forms.Button
+	Public WithEvents txtMeasureEnc As System.Windows.Forms.TextBox
+	Public WithEvents chkMoveToYPrecise As System.Windows.Forms.CheckBox
+	Public WithEvents chkLogForDiag As System.Windows.Forms.CheckBox
+	Public WithEvents chkExternalFeedback As System.Windows.Forms.CheckBox
+	Public WithEvents txtPositioningSteps As System.Windows.Forms.TextBox
+	Public WithEvents chkRandomPosition As System.Windows.Forms.CheckBox
+	Public WithEvents chkResetIO As System.Windows.Forms.CheckBox
+	Public WithEvents chkReadFromFile As System.Windows.Forms.CheckBox
+	Public WithEvents cmdBrdInit As System.Windows.Forms.Button
+	Public WithEvents cmdDetect As System.Windows.Forms.Button
+	Public WithEvents cmbBoardID As System.Windows.Forms.ComboBox
+	Public WithEvents txtStepSize As System.Windows.Forms.TextBox
+	Public WithEvents txtSerialWrite As System.Windows.Forms.TextBox
+	Public WithEvents cmdSerialWrite As System.Windows.Forms.Button
+	Public WithEvents cmdCloseLoopbackTest As System.Windows.Forms.Button
+	Public WithEvents cmdAltOnesZerosTest As System.Windows.Forms.Button
+	Public WithEvents cmdWalkingZerosTest As System.Windows.Forms.Button
+	Public WithEvents cmdConfigureLoopTest As System.Windows.Forms.Button
+	Public WithEvents cmdStartMotionDistTestPCBA As System.Windows.Forms.Button
+	Public WithEvents cmdWalkingOnesTest As System.Windows.Forms.Button
+	Public WithEvents txtBoxConfigureLoopTest As System.Windows.Forms.TextBox
+	Public WithEvents picTestMotionDistPCBA As System.Windows.Forms.ListBox
+	Public WithEvents _Shape16_15 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_11 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_4 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_0 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_14 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_13 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_12 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_10 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_9 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_8 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_7 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_6 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_5 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_3 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_2 As CalveLor.LEDIndicator
+	Public WithEvents _Shape16_1 As CalveLor.LEDIndicator
+	Public WithEvents _Label23_15 As System.Windows.Forms.Label
+	Public WithEvents _Label23_14 As System.Windows.Forms.Label
+	Public WithEvents _Label23_13 As System.Windows.Forms.Label
+	Public WithEvents _Label23_12 As System.Windows.Forms.Label
+	Public WithEvents _Label23_0 As System.Windows.Forms.Label
+	Public WithEvents _Label23_1 As System.Windows.Forms.Label
+	Public WithEvents _Label23_2 As System.Windows.Forms.Label
+	Public WithEvents _Label23_3 As System.Windows.Forms.Label
+	Public WithEvents _Label23_4 As System.Windows.Forms.Label
+	Public WithEvents _Label23_5 As System.Windows.Forms.Label
+	Public WithEvents _Label23_6 As System.Windows.Forms.Label
+	Public WithEvents _Label23_7 As System.Windows.Forms.Label
+	Public WithEvents _Label23_8 As System.Windows.Forms.Label
+	Public WithEvents _Label23_9 As System.Windows.Forms.Label
+	Public WithEvents _Label23_10 As System.Windows.Forms.Label
+	Public WithEvents _Label23_11 As System.Windows.Forms.Label
+	Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+	Public WithEvents Reset_Renamed As System.Windows.Forms.Button
+	Public WithEvents cmdReadSliderCLADC As System.Windows.Forms.Button
+#End Region 
+End Class
