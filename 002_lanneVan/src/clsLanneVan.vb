@@ -531,7 +531,7 @@ Public Class clsLanneVan
             .StopBits = StopBits.One
             .DtrEnable = True   'the stage requires data terminal ready
             .Handshake = Handshake.None
-            .DiscardNull = False
+            ' DiscardNull stays at its default, False: Mono's SerialPort throws on any set of it.
         End With
 
         'Set the created port as the IO port.
