@@ -1,5 +1,5 @@
 ' Stand-in for the Quasi97 host program's Application object: the members its plug-ins call.
-Public Class Application
+Partial Public Class Application
     Public ReadOnly HOptionManager As New HOptionManager(Me)
 End Class
 
