@@ -47,6 +47,15 @@ Public Class HOptionManager
         Return GetPointerByNameNET(Functions(FunctionName)(0), Functions(FunctionName)(1))
     End Function
 
+    ''' <summary>The created options that implement an iHOption: the handlers the host sends its production events.</summary>
+    Friend Function Handlers() As List(Of Object)
+        Dim l As New List(Of Object)
+        For Each o As clsHardwareOption In Options.Values
+            If o.GetHandle().GetType().GetInterface("iHOption") IsNot Nothing Then l.Add(o.GetHandle())
+        Next
+        Return l
+    End Function
+
     Private Shared Function FindClass(ByVal ProgID As String) As Type
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         For Each dll As String In IO.Directory.GetFiles(dir, "*.dll")
