@@ -101,7 +101,8 @@ Public Class Driver
     End Sub
     Sub Initialize3(ByVal Inst As String, ByRef q As Object) Implements iDriver.Initialize3
         Try
-            Dim version As String = GetAppDataPath()
+            GetAppDataPath()
+            QST = q
             ProjectStatAppIdentifier = "CALVELOR-" + Inst
             Motion = New clsController
             Me.DigIO = New clsDigIO
@@ -152,7 +153,7 @@ Public Class Driver
                 gFrmWait.Close()
             End If
             ' Lets pending window messages run before the stages are shut down.
-            Application.DoEvents()
+            System.Windows.Forms.Application.DoEvents()
             ' Hardware shutdown and reset happen only after every window is closed.
             If Me.Motion Is Nothing = False Then
                 Motion.ShutDownStages(True)

@@ -395,7 +395,7 @@ Imports Quasi97
                 ' Lets the UI stay responsive during the field-by-field read when the caller asks
                 ' for it.
                 If DigIO.KeepUserBusyFlag Then
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                 End If
                 '   Read one field at a time
                 DigIO.UsbIO.SerialReadBuffer(BitBuf)

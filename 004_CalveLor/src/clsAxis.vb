@@ -810,7 +810,7 @@ Imports Quasi97
     Friend AxisFields As New List(Of String)
 
 
-    Dim newSetupBCTFile As String = "\Setup.xBCT"
+    Dim newSetupBCTFile As String = "\Setup.xbct"
     Public Sub SoftToEEProm()
         Dim sVal As String
         Dim SetupDS As DataSet = New DataSet
@@ -1040,7 +1040,7 @@ Imports Quasi97
                 GTimer.WaitDoEvents(500)
                 ' Keeps the UI responsive while waiting, so other handlers can run during the
                 ' wait.
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 status = flex_read_axis_status_rtn(BoardID, ID, Homestat)
                 secsdiff = DateDiff(DateInterval.Second, oldtime, Now)
             Loop While (secsdiff <= 60 And (Homestat And &H8402) <> &H8402 And status = 0)
@@ -1048,7 +1048,7 @@ Imports Quasi97
             ' Wait for homing to occur
             Do
                 GTimer.WaitDoEvents(500)
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 status = flex_read_axis_status_rtn(BoardID, ID, Homestat)
                 secsdiff = DateDiff(DateInterval.Second, oldtime, Now)
             Loop While (secsdiff <= 60 And (Homestat And &H8402) <> &H8402 And status = 0)

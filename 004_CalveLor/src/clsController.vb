@@ -1625,7 +1625,7 @@ Public Class clsController
             ' The operator is asked only in alignment mode without IgnoreAlignmentMode. DoEvents
             ' first lets pending UI messages run.
             If AlignmentMode And Not IgnoreAlignmentMode Then
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 Dim axisText, unitText As String
                 Dim positionsText As String = vbCrLf & Motion(axis.X).UserName() & ": " & CurrentPos(axis.X) & vbCrLf & Motion(axis.Y).UserName() & ": " & CurrentPos(axis.Y) & vbCrLf & Motion(axis.Z).UserName() & ": " & CurrentPos(axis.Z) & vbCrLf & Motion(axis.w).UserName() & ": " & CurrentPos(axis.w)
                 Dim distanceText As String
@@ -2082,7 +2082,7 @@ Public Class clsController
                     End If
                 Next
 
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 If n Then Exit For
 
             Next

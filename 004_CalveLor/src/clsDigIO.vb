@@ -24,6 +24,10 @@ Public Class clsDigIO
 
     Public NIMotionVersion As Integer '  1 = Original or Recycled 2 = expanded  3 = Error  This var is set in clsHardware (Global time stamp in V.2.3.2)
     Public BoardInterfaceType As Short '0 = PP, 1 = SD_Card
+    Public Enum InterfaceBoardtype As Short
+        PP = 0
+        USBIO = 1
+    End Enum
 
 
     'Serial Bus Id's

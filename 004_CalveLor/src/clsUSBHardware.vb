@@ -366,7 +366,7 @@ Public Class clsUSBHardware
             gFrmWait.TopMost = True
             gFrmWait.Show()
             While (Response <> MsgBoxResult.Ok And Response <> MsgBoxResult.Cancel)
-                Response = gFrmWait.UserResponse()
+                Response = gFrmWait.UserResponse
                 Application.DoEvents()
                 ' OK stays disabled until SoftRes reads clear; reset is held low on every pass.
                 gFrmWait.cmdOK.Enabled = GetRegBits(WR4.Addr, RD4.SoftRes) = 0
@@ -395,7 +395,7 @@ Public Class clsUSBHardware
                 gFrmWait.TopMost = True
                 gFrmWait.Show()
                 Do While (Response <> MsgBoxResult.Cancel) And BitHigh(SafetyCheck, 2 ^ 3) And BitHigh(SafetyCheck, 2 ^ 4)
-                    Response = gFrmWait.UserResponse()
+                    Response = gFrmWait.UserResponse
                     Application.DoEvents()
                     SafetyCheck = GetRegBits(Rd0.Addr, Rd0.SFStat)
                 Loop
@@ -406,7 +406,7 @@ Public Class clsUSBHardware
                 gFrmWait.cmdOK.Focus()
                 ItemNotUpFlag = False
                 Do While (Response <> MsgBoxResult.Ok And Response <> MsgBoxResult.Cancel)
-                    Response = gFrmWait.UserResponse()
+                    Response = gFrmWait.UserResponse
                     Application.DoEvents()
 
                     SafetyCheck = GetRegBits(Rd0.Addr, Rd0.SFStat)
@@ -448,7 +448,7 @@ Public Class clsUSBHardware
                 gFrmWait.TopMost = True
                 gFrmWait.Show()
                 Do While (Response <> MsgBoxResult.Cancel) And BitHigh(SafetyCheck, 2 ^ 5)
-                    Response = gFrmWait.UserResponse()
+                    Response = gFrmWait.UserResponse
                     Application.DoEvents()
                     SafetyCheck = GetRegBits(Rd0.Addr, Rd0.SFStat)
                 Loop
@@ -460,7 +460,7 @@ Public Class clsUSBHardware
                 gFrmWait.UserMessage("4xDriver power input was disconnected or dipped below the allowed threshold." & vbNewLine & " Click OK to restart 4xDriver.", CurrentUser)
                 ItemNotUpFlag = False
                 Do While (Response <> MsgBoxResult.Ok And Response <> MsgBoxResult.Cancel)
-                    Response = gFrmWait.UserResponse()
+                    Response = gFrmWait.UserResponse
                     Application.DoEvents()
                     SafetyCheck = GetRegBits(Rd0.Addr, Rd0.SFStat)
                     If BitHigh(SafetyCheck, 2 ^ 3) = False Then

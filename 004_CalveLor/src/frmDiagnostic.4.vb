@@ -375,7 +375,7 @@ Partial Friend Class frmDiagnostic
         Try
             cmdOneRevTest.Enabled = False
             sBar_Panel1.Text = "Running One Revolution Test"
-            inTest = True
+            TestInProgress = True
             Motion.DigIO.SuspendAll = False
             ' Seeded outside the expected error range so the first sample replaces both.
             Pk = -10000
@@ -389,7 +389,7 @@ Partial Friend Class frmDiagnostic
                     moveproc = AddressOf Motion.MoveToY
                 Case clsController.axis.Z
                     moveproc = AddressOf Motion.MoveToZ
-                Case clsController.axis.A
+                Case clsController.axis.w
                     moveproc = AddressOf Motion.MoveToW
                 Case Else
                     MsgBox("Could not find axis")
@@ -403,7 +403,7 @@ Partial Friend Class frmDiagnostic
                 startPos = Motion.CurrentPos(selectedAxis)
 
                 For I As Double = 0 To revsInMM Step stepSize
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     ' Invoke runs the move on the UI thread and returns only after it completes.
                     Invoke(moveproc, CSng(startPos + I))
                     extEncPosMM = Motion.EncoderDistance(selectedAxis)

@@ -432,7 +432,7 @@ Partial Friend Class frmDiagnostic
                     sBar_PanelProgress.Text = CStr(Value)
                     ' Sleep blocks the window. DoEvents lets a stop click set AbortTest before the
                     ' check below.
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     ' Leaving here, or through the missing-axis exit above, skips the duration
                     ' display. The Finally still clears TestInProgress.
                     If AbortTest Then Exit Sub
@@ -626,7 +626,7 @@ Partial Friend Class frmDiagnostic
         picTestMotionDistPCBA.Items.Add("Please wait.")
         ' The list is repainted once here because the loop below never yields, so only the final
         ' result appears afterwards.
-        Application.DoEvents()
+        System.Windows.Forms.Application.DoEvents()
         For LoopCnt = 1 To Loops
             Call Motion.DigIO.UsbIO.SetRegBits(0, Mask1, sValue1)
             tmpRead1 = Motion.DigIO.UsbIO.GetRegister(1) And Mask1
