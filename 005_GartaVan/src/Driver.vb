@@ -561,7 +561,7 @@ Public Class Driver
 
         If Not objCont Is Nothing Then
             For i = 2 To 11
-                objCont.SetLEDIntensity(CType(CByte(i), CalveLor.clsInterconnect.LEDEnum))
+                objCont.SetLEDIntensity(CType(CByte(i), CalveLor.clsInterconnect.LEDEnum), 0)
             Next i
         End If
 
@@ -577,7 +577,7 @@ Public Class Driver
 
         If Not objCont Is Nothing Then
             For i = 2 To 7
-                objCont.SetLEDIntensity(CType(CByte(i), CalveLor.clsInterconnect.LEDEnum))
+                objCont.SetLEDIntensity(CType(CByte(i), CalveLor.clsInterconnect.LEDEnum), 0)
             Next i
         End If
 

@@ -470,7 +470,7 @@ Public Class clsMotion
                             ' The C++ code does the PARTS passing logic
                             Dim result As BarSN.clsBarSN.SNResult = objSliderType.ValidHead(sn)
                             Select Case result
-                                Case BarSN.clsBarSN.SNResult.FAILPART
+                                Case BarSN.clsBarSN.SNResult.PART_FAILED
                                     Me.CurrentSlider.TestOutCome = "Skipped - Part Failed"
                                     Me.CurrentSlider.TestOutComeNumeric = 3
                                     Trays(Me.SliderOfPocket(channel).Tray).SetSliderNewPosition(3, Me.CurrentSlider)
@@ -1345,7 +1345,7 @@ Public Class clsMotion
                                         Me.SliderOfPocket(prevChannel) = RequestProductionSlider()
                                         sliderloaded = StartMotion(prevChannel)
                                         logstr = logstr & " , Slider2Loaded = " & sliderloaded
-                                        Application.DoEvents()
+                                        System.Windows.Forms.Application.DoEvents()
                                     Loop
                                 End If
                                 If Not sliderloaded Then
@@ -1473,7 +1473,7 @@ Public Class clsMotion
                             ' timeout counts as confirmation.
                             While gfOperator.Visible And ((objTester.OperatorWindowTimeOut < 0) Or ((objTester.OperatorWindowTimeOut > 0) And (clk.ElapsedTime < 1000 * objTester.OperatorWindowTimeOut)))
                                 gfOperator.ShowTimeLeft_MS(CInt(1000 * objTester.OperatorWindowTimeOut - clk.ElapsedTime))
-                                Application.DoEvents()
+                                System.Windows.Forms.Application.DoEvents()
                             End While
                             If (objTester.OperatorWindowTimeOut >= 0) And (clk.ElapsedTime >= 1000 * objTester.OperatorWindowTimeOut) Then
                                 gfOperator.StartConfirm = True
@@ -1806,7 +1806,7 @@ Public Class clsMotion
                             ' Blocks, while still pumping UI messages, until frmInputSN sets
                             ' UserSNReady. An empty entry counts as OCR STOP.
                             While Not (UserSNReady)
-                                Application.DoEvents()
+                                System.Windows.Forms.Application.DoEvents()
                             End While
                         Else
                             CurSN = ""
@@ -2540,7 +2540,7 @@ Public Class clsMotion
                 sense = objCont.NozzleSense(True, NozzleSenseAvg)
                 touched = Math.Abs(sense - lastSense) * 1000 > objTester.CapSenseRepeatability
                 StatStr.Items.Insert(0, "Current Position: " & startZ + travel & " | Sensor Output " & Math.Round(sense, 3))
-                Application.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 lastSense = sense
             End While
             If touched Then
@@ -2559,7 +2559,7 @@ Public Class clsMotion
                     travel = travel + objTester.CapSenseFineStep
                     sense = objCont.NozzleSense(True, NozzleSenseAvg)
                     StatStr.Items.Insert(0, "Current Position: " & objCont.CurrentPos(3) & " | Sensor Output " & Math.Round(sense, 3))
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                     touched = Math.Abs(sense - lastSense) * 1000 > objTester.CapSenseRepeatability
                 End While
                 FindNozzleFirstContact = touched
@@ -2961,7 +2961,7 @@ Public Class clsMotion
                     GShowForm(Of frmInputSN)(gfInputSN)
                     gfInputSN.Activate()
                     While Not (UserSNReady)
-                        Application.DoEvents()
+                        System.Windows.Forms.Application.DoEvents()
                     End While
                     If CurSN <> "" Then
                         readOk = True
@@ -3160,6 +3160,7 @@ Public Class clsMotion
     ''' literal masks 1, 2, 4, 8, 3 and 5 used throughout the class are these bits.
     ''' </summary>
     Public Enum MOTIONSTATE As Short
+        idle = 0
         LOADED = 1
         ch0loaded = 2
         ch1loaded = 4

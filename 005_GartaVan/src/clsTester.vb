@@ -412,7 +412,7 @@ Public Class clsTester
 
             ' When reading is skipped, the instance keeps the defaults set above. The lamps are
             ' still refreshed.
-            If SkipReadingFromISITester Then
+            If SkipReadingFromSelraNo Then
             Else
                 Call ReadFromSetupFile()
             End If
@@ -833,16 +833,16 @@ Public Class clsTester
     ''' </summary>
     Public Sub RefreshLEDIntensity()
         If objCont IsNot Nothing Then
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_1, LEDarray(2).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_2, LEDarray(3).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_3, LEDarray(4).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_4, LEDarray(5).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_5, LEDarray(6).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_6, LEDarray(7).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_7, LEDarray(8).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_8, LEDarray(9).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_9, LEDarray(10).Intensity)
-            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED_10, LEDarray(11).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1, LEDarray(2).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED2, LEDarray(3).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED3, LEDarray(4).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED4, LEDarray(5).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED5, LEDarray(6).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED6, LEDarray(7).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED7, LEDarray(8).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED8, LEDarray(9).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED9, LEDarray(10).Intensity)
+            objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED10, LEDarray(11).Intensity)
 
             If LED1 >= 2 Then
                 LED1Intensity = LEDarray(LED1).Intensity

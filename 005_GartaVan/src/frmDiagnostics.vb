@@ -450,7 +450,7 @@ CleanUpOCR:
 					While objMotion.SlidersLeftTotest > 0 And UserAbortTest = False And AbortTest = False And GSuspendAll = False
 
 
-						objMotion.CurrentSlider(j Mod 2) = objMotion.RequestProductionSlider(False)
+						objMotion.SliderOfPocket(j Mod 2) = objMotion.RequestProductionSlider(False)
 						objMotion.StartMotion(j Mod 2)
 						j = j + 1 'delivery
 
@@ -495,14 +495,14 @@ CleanUpOCR:
 						End If
 
 						'save tray and slider position
-						If objMotion.CurrentSlider(j Mod 2) Is Nothing = False Then
-							LocalLastSlider.Tray = objMotion.CurrentSlider(j Mod 2).Tray
-							LocalLastSlider.RC.X = objMotion.CurrentSlider(j Mod 2).RC.X
-							LocalLastSlider.RC.Y = objMotion.CurrentSlider(j Mod 2).RC.Y
+						If objMotion.SliderOfPocket(j Mod 2) Is Nothing = False Then
+							LocalLastSlider.Tray = objMotion.SliderOfPocket(j Mod 2).Tray
+							LocalLastSlider.RC.X = objMotion.SliderOfPocket(j Mod 2).RC.X
+							LocalLastSlider.RC.Y = objMotion.SliderOfPocket(j Mod 2).RC.Y
 						Else
 							LocalLastSlider.Tray = -1
 						End If
-						objTray.SetSliderNewPosition(4, objMotion.CurrentSlider(j Mod 2))
+						objTray.SetSliderNewPosition(4, objMotion.SliderOfPocket(j Mod 2))
 						objMotion.StopMotion(j Mod 2)
 
 						If chkDumpScreenshots.Checked And LocalLastSlider.Tray > -1 Then
@@ -520,10 +520,10 @@ CleanUpOCR:
 
 					' CShort(j - 1) Mod 2 is the slot last passed to StartMotion, the one still
 					' open when the inner loop ends.
-					If objMotion.CurrentSlider(CShort(j - 1) Mod 2) Is Nothing = False Then
-						LocalLastSlider.Tray = objMotion.CurrentSlider(CShort(j - 1) Mod 2).Tray
-						LocalLastSlider.RC.X = objMotion.CurrentSlider(CShort(j - 1) Mod 2).RC.X
-						LocalLastSlider.RC.Y = objMotion.CurrentSlider(CShort(j - 1) Mod 2).RC.Y
+					If objMotion.SliderOfPocket(CShort(j - 1) Mod 2) Is Nothing = False Then
+						LocalLastSlider.Tray = objMotion.SliderOfPocket(CShort(j - 1) Mod 2).Tray
+						LocalLastSlider.RC.X = objMotion.SliderOfPocket(CShort(j - 1) Mod 2).RC.X
+						LocalLastSlider.RC.Y = objMotion.SliderOfPocket(CShort(j - 1) Mod 2).RC.Y
 					Else
 						LocalLastSlider.Tray = -1 'unknown pickup
 

@@ -159,14 +159,14 @@ Friend Class frmMain
         ' The same button loads or unloads, chosen by the ispresent bit, matching the caption set
         ' in RefreshCurrentState.
         If Index = 0 Then
-            If objMotion.CurrentState And modMot.MOS.ispresent Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.LOADED Then
                 objMotion.LoadSlider(0)
             Else
                 objMotion.UnloadSlider(0, False)
             End If
 
         Else
-            If objMotion.CurrentState And modMot.MOS.ispresent Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.LOADED Then
                 objMotion.LoadSlider(1)
             Else
                 objMotion.UnloadSlider(1, False)
@@ -344,7 +344,7 @@ Friend Class frmMain
         ResetgfMainFinished()
 
         ' Sets the probe bit in CurrentState before UnProbe, whatever state was recorded.
-        objMotion.CurrentState = (objMotion.CurrentState Or modMot.MOS.probe)
+        objMotion.CurrentState = (objMotion.CurrentState Or clsMotion.MOTIONSTATE.probing)
         objMotion.UnProbe(True)
         cmdPos_Click()
 
@@ -538,18 +538,18 @@ Friend Class frmMain
         ' While a slider is held, the channel buttons load and are enabled only for an empty
         ' channel. Otherwise they unload and are enabled only for a loaded channel. Pick-up and
         ' put-down are enabled so that exactly one of them is available at a time.
-        If st And modMot.MOS.ispresent Then
+        If st And clsMotion.MOTIONSTATE.LOADED Then
             btnStart(0).Text = "Load Ch0"
             btnStart(1).Text = "Load Ch1"
-            btnStart(0).Enabled = ((st And modMot.MOS.ch0ena) = 0)
-            btnStart(1).Enabled = ((st And modMot.MOS.ch1ena) = 0)
+            btnStart(0).Enabled = ((st And clsMotion.MOTIONSTATE.ch0loaded) = 0)
+            btnStart(1).Enabled = ((st And clsMotion.MOTIONSTATE.ch1loaded) = 0)
             cmdPickup.Enabled = False
             cmdPutDown.Enabled = True
         Else
             btnStart(0).Text = "Unload Ch0"
             btnStart(1).Text = "Unload Ch1"
-            btnStart(0).Enabled = CBool(st And modMot.MOS.ch0ena)
-            btnStart(1).Enabled = CBool(st And modMot.MOS.ch1ena)
+            btnStart(0).Enabled = CBool(st And clsMotion.MOTIONSTATE.ch0loaded)
+            btnStart(1).Enabled = CBool(st And clsMotion.MOTIONSTATE.ch1loaded)
             cmdPickup.Enabled = True
             cmdPutDown.Enabled = False
         End If

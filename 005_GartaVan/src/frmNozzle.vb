@@ -20,11 +20,11 @@ Friend Class frmNozzle
         ' Indexes follow the combo item order OFF, Neutral, High.
         Select Case cmbVoiceCoil.SelectedIndex
             Case 0
-                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.vOFF
+                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.VCOff
             Case 1
-                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.vNeutral
+                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.VCNeuteral
             Case 2
-                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.vHigh
+                objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.vchigh
         End Select
     End Sub
 
@@ -57,7 +57,7 @@ Friend Class frmNozzle
 
         ' The voice coil is switched off for the search and its prior state restored afterwards.
         PrevIntr = objCont.IntrConnect.VoiceCoil 'Save Intercon state
-        objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.vOFF 'Turn off Interconnect
+        objCont.IntrConnect.VoiceCoil = clsInterconnect.VCOnEnum.VCOff 'Turn off Interconnect
         ' Short.Parse throws if the delay box does not hold a whole number.
         GTimer.Wait(Short.Parse(txtDelay.Text))
         NumOfSamples = Short.Parse(txtSamples.Text)
@@ -311,7 +311,7 @@ Friend Class frmNozzle
     Private Sub txtVoiceCoilCurrent_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtVoiceCoilCurrent.Leave
         objTester.VoiceCoilPullPercent = Single.Parse(txtVoiceCoilCurrent.Text)
         ' The new neutral current is applied to the hardware at once, not only stored.
-        objCont.SetVoiceCoilCurrent(clsInterconnect.VCOnEnum.vNeutral, Single.Parse(txtVoiceCoilCurrent.Text))
+        objCont.SetVoiceCoilCurrent(clsInterconnect.VCOnEnum.VCNeuteral, Single.Parse(txtVoiceCoilCurrent.Text))
         objMotion.CheckCapSense(0, 0)
     End Sub
 

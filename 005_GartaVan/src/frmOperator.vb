@@ -304,21 +304,21 @@ Friend Class frmOperator
             ' With no description yet, a new one is made whose destination equals its source. An
             ' existing description only gets its source tray and RC replaced and keeps its
             ' destination.
-            If objMotion.Item(Index) Is Nothing = True Then
+            If objMotion.SliderOfPocket(Index) Is Nothing = True Then
                 Slider.Tray = temp
                 Slider.DestTray = Slider.Tray
                 Slider.RC = RC
                 Slider.DestRC = Slider.RC
-                objMotion.Item(Index) = Slider
+                objMotion.SliderOfPocket(Index) = Slider
             Else
-                objMotion.Item(Index).Tray = temp
-                objMotion.Item(Index).RC = RC
+                objMotion.SliderOfPocket(Index).Tray = temp
+                objMotion.SliderOfPocket(Index).RC = RC
             End If
             ' A failed load clears the channel's item, so the next unload finds Nothing and builds
             ' a fresh description.
             If objMotion.StartMotion(Index) = False Then
                 gUserMSGBox("Failed to Load the slider.", MsgBoxStyle.SystemModal, "AlveTec")
-                objMotion.Item(Index) = Nothing
+                objMotion.SliderOfPocket(Index) = Nothing
             End If
             If Not QST Is Nothing Then
                 QST.Barx2G3Parameters.ReadBias(2) = reread
@@ -539,23 +539,23 @@ Friend Class frmOperator
                 Dim strSliderLoaded As String
                 strSliderLoaded = "Channel " & CStr(Index) & " does not have a slider. Proceed Anyway?"
                 If gUserMSGBox(strSliderLoaded, MsgBoxStyle.YesNo, "AlveTec") = MsgBoxResult.No Then
-                    objMotion.Item(Index) = Nothing
+                    objMotion.SliderOfPocket(Index) = Nothing
                     Exit Sub
                 Else
-                    objMotion.Item(Index) = SliderUnload
+                    objMotion.SliderOfPocket(Index) = SliderUnload
                     If Index = 0 Then
                         objMotion.CurrentState = objMotion.CurrentState Or 2
                     Else
                         objMotion.CurrentState = objMotion.CurrentState Or 4
                     End If
                 End If
-            ElseIf objMotion.Item(Index) Is Nothing = True Then
-                objMotion.Item(Index) = SliderUnload
+            ElseIf objMotion.SliderOfPocket(Index) Is Nothing = True Then
+                objMotion.SliderOfPocket(Index) = SliderUnload
             Else
                 ' Only the destination is replaced; the source recorded at load time is kept.
-                objMotion.Item(Index).DestTray = SliderUnload.DestTray
-                objMotion.Item(Index).DestRC.X = SliderUnload.DestRC.X
-                objMotion.Item(Index).DestRC.Y = SliderUnload.DestRC.Y
+                objMotion.SliderOfPocket(Index).DestTray = SliderUnload.DestTray
+                objMotion.SliderOfPocket(Index).DestRC.X = SliderUnload.DestRC.X
+                objMotion.SliderOfPocket(Index).DestRC.Y = SliderUnload.DestRC.Y
             End If
 
 

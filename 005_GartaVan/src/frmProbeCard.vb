@@ -66,7 +66,7 @@ Friend Class frmProbeCard
             'contact detected
             gUserMSGBox("Contact Detected", MsgBoxStyle.Information + MsgBoxStyle.SystemModal, "AlveTec")
             ' OR adds the NewBar flag and keeps the other state bits.
-            objMotion.CurrentState = objMotion.CurrentState Or MotStates.NewBar 'insure that this is done every time a bar is changed.
+            objMotion.CurrentState = objMotion.CurrentState Or clsMotion.MOTIONSTATE.probing 'insure that this is done every time a bar is changed.
         End If
         cmdFindFirstContact.Enabled = True
         Me.Activate()

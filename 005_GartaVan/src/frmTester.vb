@@ -239,10 +239,10 @@ Partial Friend Class frmTester
             ' The Leave handler matches the array index against VacDelayEnum values. Each box's
             ' position must therefore equal the value of the enum member loaded into it.
             txtVacDelay = New System.Windows.Forms.TextBox() {_txtVacDelay_0, _txtVacDelay_1, _txtVacDelay_2, _txtVacDelay_3}
-            txtVacDelay(0).Text = objTester.VacDelay(clsTester.VacDelayEnum.OnPickUp)
-            txtVacDelay(1).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffPocket)
-            txtVacDelay(2).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffTrayFinal)
-            txtVacDelay(3).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffTrayStarting)
+            txtVacDelay(0).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OnPickUp)
+            txtVacDelay(1).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffPocket)
+            txtVacDelay(2).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayFinal)
+            txtVacDelay(3).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayStarting)
             cmbOCRLED.SelectedIndex = objTester.OCRLED
             cmbOCRChannel.Enabled = objTester.OCREnable
             txtOCRDelay.Enabled = objTester.OCREnable
@@ -352,18 +352,18 @@ Partial Friend Class frmTester
             If IsNumeric(txtVacDelay(index).Text) Then
                 Select Case index
                     Case clsTester.VacDelayEnum.OffPocket
-                        objTester.VacDelay(clsTester.VacDelayEnum.OffPocket) = txtVacDelay(index).Text
+                        objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffPocket) = txtVacDelay(index).Text
                         ' Reading the value back shows the box what objTester actually holds.
-                        txtVacDelay(index).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffPocket)
+                        txtVacDelay(index).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffPocket)
                     Case clsTester.VacDelayEnum.OnPickUp
-                        objTester.VacDelay(clsTester.VacDelayEnum.OnPickUp) = txtVacDelay(index).Text
-                        txtVacDelay(index).Text = objTester.VacDelay(clsTester.VacDelayEnum.OnPickUp)
+                        objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OnPickUp) = txtVacDelay(index).Text
+                        txtVacDelay(index).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OnPickUp)
                     Case clsTester.VacDelayEnum.OffTrayFinal
-                        objTester.VacDelay(clsTester.VacDelayEnum.OffTrayFinal) = txtVacDelay(index).Text
-                        txtVacDelay(index).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffTrayFinal)
+                        objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayFinal) = txtVacDelay(index).Text
+                        txtVacDelay(index).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayFinal)
                     Case clsTester.VacDelayEnum.OffTrayStarting
-                        objTester.VacDelay(clsTester.VacDelayEnum.OffTrayStarting) = txtVacDelay(index).Text
-                        txtVacDelay(index).Text = objTester.VacDelay(clsTester.VacDelayEnum.OffTrayStarting)
+                        objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayStarting) = txtVacDelay(index).Text
+                        txtVacDelay(index).Text = objTester.VacuumDelaysMS(clsTester.VacDelayEnum.OffTrayStarting)
                 End Select
             Else
                 If txtVacDelay(index).Text <> "" Then

@@ -115,7 +115,7 @@ Partial Friend Class frmTrayAlignment
 			' ct always equals TrIndex, so this stores the selected tray; with no selection (-1),
 			' nothing is stored.
 			If ct = cmbTrayNum.SelectedIndex Then
-				GetOneTray(ct).SetTrayCorner(ct, cmbTrayCorner.SelectedIndex, XY)
+				Trays(ct).SetTrayCorner(ct, cmbTrayCorner.SelectedIndex, XY)
 				
 				If LogTrayAllignResults = True Then LogAllignResultsForDebug(VB.TimeOfDay.ToString & "--Updated Corner -- Tray" & ct & "--Corner" & cmbTrayCorner.SelectedIndex & "--XY=" & XY.X & "," & XY.Y & vbCrLf)
 				

@@ -425,7 +425,7 @@ Friend Class frmTrayMap
                     If ShowForSort Then
                         ptr.Marked = False
                     Else
-                        ptr.TestOutComeNumeric = PurposeCateg.NoSlider ' = "No Sldr"
+                        ptr.TestOutComeNumeric = clsTray.PurposeEnum.disabled ' = "No Sldr"
                         TrayPTR.UpdateTrayMapFiles(ptr, True, True, bwForChangedRecord)
                     End If
 
@@ -529,7 +529,7 @@ Friend Class frmTrayMap
                             If Me.ArrayMarked(cellID.X, cellID.Y >> 1) Then
                                 ptr.TestOutComeNumeric = varCMBSliderOutcome(cmbTestOutcome.SelectedIndex)
                             ElseIf ptr.TestOutComeNumeric = varCMBSliderOutcome(cmbTestOutcome.SelectedIndex) Then
-                                ptr.TestOutComeNumeric = PurposeCateg.NoSlider
+                                ptr.TestOutComeNumeric = clsTray.PurposeEnum.disabled
                             End If
                         Else
                             If ArrayMarked(cellID.X, cellID.Y >> 1) Then
@@ -774,7 +774,7 @@ Friend Class frmTrayMap
             varCMBSliderOutcome = New List(Of Short)
             For i As Short = 0 To SortPurposeCol.Count - 1
                 If TrayPTR.TrayPurpose(TrayNumber, SortPurposeCol(i).Key) Then
-                    If SortPurposeCol(i).Key <> PurposeCateg.NoSlider Then
+                    If SortPurposeCol(i).Key <> clsTray.PurposeEnum.disabled Then
                         cmbTestOutcome.Items.Add(SortPurposeCol(i).Value)
                         varCMBSliderOutcome.Add(SortPurposeCol(i).Key)
                     End If

@@ -125,8 +125,8 @@ Friend Class frmVision
         Dim Index, Tempindex As Short
 
         With objMotion
-            CamX = .CurrentPosition(eAxis.X) + objTester.NozzleCameraOffsetX
-            CamY = .CurrentPosition(eAxis.Y) + objTester.NozzleCameraOffsetY
+            CamX = .CurrentPosition(axis.X) + objTester.NozzleCameraOffsetX
+            CamY = .CurrentPosition(axis.Y) + objTester.NozzleCameraOffsetY
         End With
         For Tempindex = 0 To (Trays.Count - 1)
             SelectedTray = Trays(Tempindex)
@@ -240,8 +240,8 @@ Friend Class frmVision
         Dim Tempindex As Short
 
         With objMotion
-            CamX = .CurrentPosition(eAxis.X) + objTester.NozzleCameraOffsetX
-            CamY = .CurrentPosition(eAxis.Y) + objTester.NozzleCameraOffsetY
+            CamX = .CurrentPosition(axis.X) + objTester.NozzleCameraOffsetX
+            CamY = .CurrentPosition(axis.Y) + objTester.NozzleCameraOffsetY
         End With
         For Tempindex = 0 To (Trays.Count - 1)
             SelectedTray = Trays(Tempindex)
@@ -257,7 +257,7 @@ Friend Class frmVision
         End If
         ' Working distance is the gap from the slider top down to the current Z. For example,
         ' table 10000, tray 3000, slider 300 and Z 5700 give 1000.
-        objTester.WorkingDistance = objMotion.TrayTableZPosition - objTray.ZtrayHeight - objSliderType.SliderSizeZ - objMotion.CurrentPosition(eAxis.Z)
+        objTester.WorkingDistance = objMotion.TrayTableZPosition - objTray.ZtrayHeight - objSliderType.SliderSizeZ - objMotion.CurrentPosition(axis.Z)
         txtWorkingDistance.Text = objTester.WorkingDistance
     End Sub
 

@@ -257,23 +257,23 @@ Module modMain
         'get list of purposes
         PurposeListCol = New List(Of KeyValuePair(Of clsTray.PurposeEnum, String))
 
-        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.SKIPPED, "SKIPPED"))
-        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.untested, "UNTESTED"))
+        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.disabled, "SKIPPED"))
+        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.Inputonly, "UNTESTED"))
         PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.ocrreject, "OCR REJECT"))
-        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.BadSlider, "FAIL"))
+        PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.FailHead, "FAIL"))
         GetGradeList()
         If GradeList Is Nothing Then
             ' Grade entries follow the four fixed purposes and are labelled from [1]. Slots up to
             ' [10] that have no grade name show N/A.
             For ii As Short = 0 To 9  'default values for grades
-                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.BadSlider + 1 + ii, "[" & (ii + 1).ToString & "] N/A"))
+                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.FailHead + 1 + ii, "[" & (ii + 1).ToString & "] N/A"))
             Next
         Else
             For ii As Short = 0 To GradeList.Upperbound(1)
-                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.BadSlider + 1 + ii, "[" & (ii + 1).ToString & "] " & GradeList.Value(ii, 0).ToString))
+                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.FailHead + 1 + ii, "[" & (ii + 1).ToString & "] " & GradeList.Value(ii, 0).ToString))
             Next
             For ii As Short = GradeList.Upperbound(1) + 1 To 9
-                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.BadSlider + 1 + ii, "[" & (ii + 1).ToString & "] N/A"))
+                PurposeListCol.Add(New KeyValuePair(Of clsTray.PurposeEnum, String)(clsTray.PurposeEnum.FailHead + 1 + ii, "[" & (ii + 1).ToString & "] N/A"))
             Next
         End If
 
@@ -316,10 +316,10 @@ Module modMain
             Next
             StateText = " Full. "
             Select Case Purpose
-                Case clsTray.PurposeEnum.untested
+                Case clsTray.PurposeEnum.Inputonly
                     PurposeName = "Input "
                     StateText = " Empty. "
-                Case clsTray.PurposeEnum.BadSlider
+                Case clsTray.PurposeEnum.FailHead
                     PurposeName = "Failed "
                 Case clsTray.PurposeEnum.ocrreject
                     PurposeName = "OCR Failed "
@@ -513,14 +513,14 @@ Module modMain
         ' Holds 256 cover detect samples, indices 0 to 255.
         ReDim CoverDetectHistory(255)
         PurposeDefinition.Clear()
-        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Disabled", Color.FromArgb(192, 192, 192), clsTray.PurposeEnum.SKIPPED))
-        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Input", Color.FromArgb(167, 77, 54), clsTray.PurposeEnum.untested))
+        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Disabled", Color.FromArgb(192, 192, 192), clsTray.PurposeEnum.disabled))
+        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Input", Color.FromArgb(167, 77, 54), clsTray.PurposeEnum.Inputonly))
         PurposeDefinition.Add(New clsTray.UserTrayPurpose("OCR Reject", Color.FromArgb(58, 58, 58), clsTray.PurposeEnum.ocrreject))
-        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Failed", Color.FromArgb(47, 45, 138), clsTray.PurposeEnum.BadSlider))
+        PurposeDefinition.Add(New clsTray.UserTrayPurpose("Failed", Color.FromArgb(47, 45, 138), clsTray.PurposeEnum.FailHead))
         For ii As Short = 1 To 10
             ' Passed 1 to 10 use BadSlider + 1 to 10, the same purpose values as the grade entries
             ' in GetSliderPurposeList.
-            PurposeDefinition.Add(New clsTray.UserTrayPurpose("Passed " & ii.ToString, Color.Green, clsTray.PurposeEnum.BadSlider + ii))
+            PurposeDefinition.Add(New clsTray.UserTrayPurpose("Passed " & ii.ToString, Color.Green, clsTray.PurposeEnum.FailHead + ii))
         Next
 
     End Sub
@@ -592,7 +592,7 @@ Module modMain
                 ' Only when idle are both main pressure valves switched off.
                 objMotion.StoreDefaults()
                 If Not objTester Is Nothing Then
-                    If objMotion.CurrentState <> clsMotion.InstrState.idle Then
+                    If objMotion.CurrentState <> clsMotion.MOTIONSTATE.idle Then
                         objTester.WriteLastRunStatus(True)
                     Else
                         objTester.WriteLastRunStatus(False)
@@ -803,12 +803,12 @@ Module modMain
 
         If objCont.Present Then
             curArm = -1
-            If objMotion.CurrentState And clsMotion.InstrState.Ch0LoadING Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.ch0loaded Then
                 curArm = 0
                 If objMotion(0) Is Nothing Then Exit Sub
             End If
             ' When both states are set, arm 1 is the one counted.
-            If objMotion.CurrentState And clsMotion.InstrState.ch1Marking Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.ch1loaded Then
                 curArm = 1
                 If objMotion(1) Is Nothing Then Exit Sub
             End If

@@ -14,6 +14,8 @@ Module Program
             Console.Error.WriteLine("no class " & args(0))
             Environment.Exit(1)
         End If
+        ' A handler (an option with the host's iHOption) opens its setup once the options are loaded, as the host does.
+        If opt.GetHandle().GetType().GetInterface("iHOption") IsNot Nothing Then opt.GetHandle().OpenSetupFileTerminate("", Nothing)
         Dim frm As New Form With {.Text = "Host: " & args(0), .Width = 260, .Height = 90}
         Dim bar As New FlowLayoutPanel With {.Dock = DockStyle.Fill}
         Dim userMenu As New Button With {.Text = "User Menu", .AutoSize = True}

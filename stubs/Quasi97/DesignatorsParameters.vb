@@ -10,7 +10,6 @@ Public Class clsDesignatorsParameters
 
     Friend Sub New(ByVal app As Application)
         Host = app
-        RedimDesignators()
     End Sub
 
     ''' <summary>Clears the table and sizes it to the host's heads.</summary>
@@ -20,9 +19,11 @@ Public Class clsDesignatorsParameters
 
     Public Property HdSerNumber(ByVal dev As Integer, ByVal column As Integer) As String
         Get
+            If Designators Is Nothing Then RedimDesignators()
             Return Designators(dev, column)
         End Get
         Set(ByVal value As String)
+            If Designators Is Nothing Then RedimDesignators()
             Designators(dev, column) = value
         End Set
     End Property
