@@ -636,6 +636,7 @@ Public Class clsMotion
             Me.ProductionTestStarted = False
             ReDim SliderTestOrder(16000)
             Call Me.RestoreDefaults()
+            If QST IsNot Nothing Then StatObj = QST.QstStatus
             SortSourceTray = 1
             SortDestTray = 1
             'ernable_main_pressure_to_make_sure_that_vacuum_has_clean air
@@ -1512,7 +1513,9 @@ Public Class clsMotion
                         End If
                         SliderType = SliderType
                         If (SlidersLeftTotest() <= 0) Then
+                            If gfProductionTestComplete Is Nothing OrElse gfProductionTestComplete.IsDisposed Then gfProductionTestComplete = New frmProductionComplete
                             gfProductionTestComplete.MainMessage.Text = "All the sliders are already tested."
+                            GShowForm(Of frmProductionComplete)(gfProductionTestComplete)
                             state = False
                             Exit Sub
                         End If
@@ -2087,7 +2090,9 @@ Public Class clsMotion
         End Try
     End Sub
 
-    Private Sub StatObj_StatusChanged(ByVal StatName As String, ByVal StatValue As String)
+    Private WithEvents StatObj As Quasi97.clsQstStatus
+
+    Private Sub StatObj_StatusChanged(ByVal StatName As String, ByVal StatValue As String) Handles StatObj.StatusChanged
 
         Select Case StatName
             Case "QUASI97.SECURITYLEVEL"

@@ -241,7 +241,7 @@ Friend Class frmOperator
     Private Sub cmdConfirmAlignment_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdConfirmAlignment.Click
         Try
             ' A disposed form cannot be shown again, so a new instance replaces it.
-            If gfTrayAlignment.IsDisposed Then gfTrayAlignment = New frmTrayAlignment
+            If gfTrayAlignment Is Nothing OrElse gfTrayAlignment.IsDisposed Then gfTrayAlignment = New frmTrayAlignment
 
             gfTrayAlignment.ShowDialog()
 
@@ -1257,7 +1257,7 @@ Friend Class frmOperator
         If Not QST Is Nothing Then
             QST.QuasiParameters.ReadBias = False
             QST.ShowSpecialForm("Technician", False) : QST.ShowSpecialForm("Calibration", False)
-            gfAbout.Close() : gfSliderSetup.Close() : gfDiagnostics.Close() : gfInputSN.Close() : gfMain.Close() : gfNozzle.Close() : gfPassword.Close() : gfProbeCard.Close() : gfSNSetup.Close() : gfTester.Close() : gfTesterAlignment.Close() : gfTray.Close() : gfTrayAlignment.Close() : gfTrayMap.Close() : gfVision.Close()
+            gfAbout?.Close() : gfSliderSetup?.Close() : gfDiagnostics?.Close() : gfInputSN?.Close() : gfMain?.Close() : gfNozzle?.Close() : gfPassword?.Close() : gfProbeCard?.Close() : gfSNSetup?.Close() : gfTester?.Close() : gfTesterAlignment?.Close() : gfTray?.Close() : gfTrayAlignment?.Close() : gfTrayMap?.Close() : gfVision?.Close()
         End If
 
     End Sub
@@ -1385,7 +1385,7 @@ Friend Class frmOperator
         ' The stored probe location is the current axis 4 position less the slider X size. It is
         ' written to the setup file first, then copied into the EEPROM image and sent.
         objMotion.WProbeLocation = objCont.CurrentPos(4) - objSliderType.SliderSizeX
-        gfProbeCard.txtProbesPos.Text = objMotion.WProbeLocation
+        If gfProbeCard IsNot Nothing Then gfProbeCard.txtProbesPos.Text = objMotion.WProbeLocation
         objTester.WriteToSetupFile()
         objCont.CopyFieldsToEEprom(0)
         objCont.BkBoard.mainEEPROM.EESend()

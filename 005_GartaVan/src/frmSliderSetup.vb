@@ -60,6 +60,7 @@ Partial Friend Class frmSliderSetup
 
     Private Sub frmBar_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Try
+            cmdCalcOCROFFs = New System.Windows.Forms.Button() {_cmdCalcOCROFFs_0, _cmdCalcOCROFFs_1, _cmdCalcOCROFFs_2, _cmdCalcOCROFFs_3}
             cmbUpSlope.Items.Clear()
             cmbDownSlope.Items.Clear()
             cmbUpBiasDir.Items.Clear()

@@ -129,6 +129,7 @@ Partial Friend Class frmTester
 
     Private Sub cmdTechnicianPassword_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTechnicianPassword.Click
         Dim tmppasswd As String
+        If gfPassword Is Nothing OrElse gfPassword.IsDisposed Then gfPassword = New frmPassword
         ' With no current password there is nothing to confirm. PasswordEntered is set to "" so
         ' the check below passes.
         If objTester.TechPassword = "" Then

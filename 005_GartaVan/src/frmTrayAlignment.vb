@@ -176,7 +176,7 @@ Partial Friend Class frmTrayAlignment
 		Dim sliderdesc As New clsSliderDescription
 		formactive = False
 
-		gfTray.lblTraySetup.Text = "Starting Tray Allignmnet"
+		If gfTray IsNot Nothing Then gfTray.lblTraySetup.Text = "Starting Tray Allignmnet"
 
         cmbTrayNum.Items.Clear()
         ' FirstTray ends up 0 when there are trays and -1 when there are none.
@@ -228,7 +228,7 @@ Partial Friend Class frmTrayAlignment
 		
         objTester.PowerLEDs(5, objTester.LED2)
 
-        gfTray.lblTraySetup.Text = "Ready For Tray Allignmnet"
+        If gfTray IsNot Nothing Then gfTray.lblTraySetup.Text = "Ready For Tray Allignmnet"
 
     End Sub
 	Private Sub MoveToCorner(ByVal TrIndex As Short, ByVal Corn As Short)

@@ -10,8 +10,7 @@ Public Class clsQuasiParameters
     Private ReadOnly Host As Application
     Private lTests As Dictionary(Of String, TestShell)
     Private Running As Boolean
-    ''' <summary>0 production, 1 service.</summary>
-    Public SecurityLevel As Short
+    Private lSecurityLevel As Short
     ''' <summary>Set to stop the production run after the current head.</summary>
     Public AbortTest As Boolean
     Public CurrentHead As Short
@@ -25,6 +24,18 @@ Public Class clsQuasiParameters
     Friend Sub New(ByVal app As Application)
         Host = app
     End Sub
+
+    ''' <summary>0 production, 1 service; a change is announced as "QUASI97.SECURITYLEVEL".</summary>
+    Public Property SecurityLevel As Short
+        Get
+            Return lSecurityLevel
+        End Get
+        Set(ByVal value As Short)
+            Dim changed As Boolean = value <> lSecurityLevel
+            lSecurityLevel = value
+            If changed Then Host.QstStatus.Announce("QUASI97.SECURITYLEVEL", CStr(value))
+        End Set
+    End Property
 
     ''' <summary>The host's tests by ID: the production test and a transverse test.</summary>
     Public ReadOnly Property TestListLegacy As Dictionary(Of String, TestShell)
