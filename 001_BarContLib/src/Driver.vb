@@ -52,7 +52,7 @@ Public Class Driver
         End Get
     End Property
 
-    Public ReadOnly Property AutomationEvents() As BarContLib.clsMotion Implements Quasi97.iHOption.AutomationEvents
+    Public ReadOnly Property AutomationEvents() As BarContLib.clsMotion
         Get
             Return objMotion
         End Get
@@ -70,7 +70,7 @@ Public Class Driver
         End Get
     End Property
 
-    Public ReadOnly Property BarInfo() As BarContLib.clsBar Implements Quasi97.iHOption.BarInfo
+    Public ReadOnly Property BarInfo() As BarContLib.clsBar
         Get
             Return objBar
         End Get
@@ -966,6 +966,7 @@ Public Class Driver
     End Sub
 
     Private Sub iHOption_CurrentHeadInitiate(ByRef hdnum As Short) Implements Quasi97.iHOption.CurrentHeadInitiate
+        CurrentHeadInitiate(hdnum)
     End Sub
 
     Public Sub CurrentHeadTerminate(ByVal hdNum As Short) Implements Quasi97.iHOption.CurrentHeadTerminate

@@ -131,7 +131,7 @@ Partial Public Class clsMotion
             ' FocusStartPos is the bottom of the sweep, one amplitude below the current Z. Stored
             ' offsets therefore run from 0 to 2*amplitude, and the centre sits at offset
             ' amplitude.
-            objTester.FocusStartPos = objCont.CurrentPos(MtNum.tMtnZ) - objTester.RefocusAmplitude
+            objTester.FocusStartPos = objCont.CurrentPos(CalveLor.clsController.axis.Z) - objTester.RefocusAmplitude
             objCont.MoveToZ(objTester.RefocusAmplitude + objTester.FocusStartPos)
             ' The upper bound 2*A/S gives 2*A/S+1 rows: A/S+1 points at and above the centre, plus
             ' A/S below it. With amplitude 10 and step 2, that is 11 rows.
@@ -144,7 +144,7 @@ Partial Public Class clsMotion
                 objVideo.PrepareForOCR(0, 0, objTester.OCRChannel)
                 ' The read score lands in column 0 of this row.
                 ReadSN(FocusSummary(CurIndex, 0))
-                FocusSummary(CurIndex, 1) = objCont.CurrentPos(MtNum.tMtnZ) - objTester.FocusStartPos
+                FocusSummary(CurIndex, 1) = objCont.CurrentPos(CalveLor.clsController.axis.Z) - objTester.FocusStartPos
                 ' A position wins only if its score reaches SNAcceptScore and beats the best so
                 ' far. If none does, BestPosition stays 0, which is the centre height.
                 If FocusSummary(CurIndex, 0) >= objBar.SNAcceptScore _
@@ -163,7 +163,7 @@ Partial Public Class clsMotion
                 objCont.MoveToZ(objTester.FocusStartPos + objTester.RefocusAmplitude - objTester.RefocusStep * i)
                 objVideo.PrepareForOCR(0, 0, objTester.OCRChannel)
                 ReadSN(FocusSummary(CurIndex, 0))
-                FocusSummary(CurIndex, 1) = objCont.CurrentPos(MtNum.tMtnZ) - objTester.FocusStartPos
+                FocusSummary(CurIndex, 1) = objCont.CurrentPos(CalveLor.clsController.axis.Z) - objTester.FocusStartPos
                 If FocusSummary(CurIndex, 0) >= objBar.SNAcceptScore _
                         AndAlso FocusSummary(CurIndex, 0) > FocusSummary(BestPosition, 0) Then BestPosition = CurIndex
                 CurIndex += 1
@@ -174,7 +174,7 @@ Partial Public Class clsMotion
 
             objCont.MoveToZ(objTester.FocusStartPos + BestOffset)
             ' This offset is measured from OCRHeight, not from the height the sweep began at.
-            CurrentZOCROffset = objCont.CurrentPos(MtNum.tMtnZ) - objCont.OCRHeight
+            CurrentZOCROffset = objCont.CurrentPos(CalveLor.clsController.axis.Z) - objCont.OCRHeight
 
             objVideo.RestoreOriginalView()
 
@@ -190,22 +190,22 @@ Partial Public Class clsMotion
     ''' </summary>
     Friend Sub PrepareLEDForOCR(ByRef settingsVector() As Double, ByRef dorestore As Boolean)
         Dim rOCRLEDCh As Short
-        ' OCRLED counts from 1, so a value of 1 maps to LED1A.
-        rOCRLEDCh = objTester.OCRLED - 1 + clsTester.LEDReg.LED1A
+        ' OCRLED counts from 1, so a value of 1 maps to the first LED (AlignCAM).
+        rOCRLEDCh = objTester.OCRLED - 1 + clsTester.LEDReg.AlignCAM
 
         If dorestore Then
             If objTester.OCRLED And Not objTester.OCRLedIntensity = 0 Then _
-                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A, CShort(settingsVector(2)))
+                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1, CShort(settingsVector(2)))
             objTester.PowerLEDs(CShort(settingsVector(0)), CShort(settingsVector(1)))
         Else
             ReDim settingsVector(2)
             If objTester.OCRLED Then
                 settingsVector(0) = objTester.PowerLEDsCurrent(0)
                 settingsVector(1) = objTester.PowerLEDsCurrent(1)
-                settingsVector(2) = objTester.GetLEDRegValueI(rOCRLEDCh)
+                settingsVector(2) = objTester.LEDIntensity(rOCRLEDCh)
                 objTester.PowerLEDs(rOCRLEDCh, objTester.LED2)
                 If objTester.OCRLedIntensity Then _
-                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A + rOCRLEDCh - clsTester.LEDReg.LED1A, _
+                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + rOCRLEDCh - clsTester.LEDReg.AlignCAM, _
                                             objTester.OCRLedIntensity)
             End If
         End If
@@ -217,7 +217,7 @@ Partial Public Class clsMotion
         Dim LEDchan As Short = (objTester.PxAlignChan And 120) \ 8
         If dorestore Then
             If LEDchan > 0 Then _
-                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A + LEDchan - clsTester.LEDReg.LED1A, _
+                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + LEDchan - clsTester.LEDReg.AlignCAM, _
                                         CShort(settingsVector(2)))
             objTester.PowerLEDs(CShort(settingsVector(0)), CShort(settingsVector(1)))
         Else
@@ -225,10 +225,10 @@ Partial Public Class clsMotion
             settingsVector(0) = objTester.PowerLEDsCurrent(0)
             settingsVector(1) = objTester.PowerLEDsCurrent(1)
             If LEDchan > 0 Then
-                settingsVector(2) = objTester.GetLEDRegValueI(LEDchan)
+                settingsVector(2) = objTester.LEDIntensity(LEDchan)
                 objTester.PowerLEDs(LEDchan, 0)
                 If objTester.PxLEDPower And LEDchan > 0 Then _
-                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A + LEDchan - clsTester.LEDReg.LED1A, _
+                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + LEDchan - clsTester.LEDReg.AlignCAM, _
                                             objTester.PxLEDPower)
             End If
         End If
@@ -236,21 +236,21 @@ Partial Public Class clsMotion
 
     Friend Sub PrepareLEDforOPA(ByRef settingsVector() As Double, ByRef dorestore As Boolean)
         Dim rOPALEDCh As Short
-        rOPALEDCh = objTester.OPALED - 1 + clsTester.LEDReg.LED1A
+        rOPALEDCh = objTester.OPALED - 1 + clsTester.LEDReg.AlignCAM
         If dorestore Then
             If objTester.OPALED And Not objTester.OPALEDIntensity = 0 Then _
-                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A, CShort(settingsVector(2)))
+                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1, CShort(settingsVector(2)))
             objTester.PowerLEDs(CShort(settingsVector(0)), CShort(settingsVector(1)))
         Else
             ReDim settingsVector(2)
             settingsVector(0) = objTester.PowerLEDsCurrent(0)
             settingsVector(1) = objTester.PowerLEDsCurrent(1)
             ' Unlike the OCR path, the register value is saved even when OPALED is zero.
-            settingsVector(2) = objTester.GetLEDRegValueI(rOPALEDCh)
+            settingsVector(2) = objTester.LEDIntensity(rOPALEDCh)
             If objTester.OPALED Then
                 objTester.PowerLEDs(rOPALEDCh, 0)
                 If objTester.OPALEDIntensity Then _
-                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1A + rOPALEDCh - clsTester.LEDReg.LED1A, _
+                    objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + rOPALEDCh - clsTester.LEDReg.AlignCAM, _
                                             objTester.OPALEDIntensity)
             End If
         End If
@@ -264,7 +264,7 @@ Partial Public Class clsMotion
         Try
             ' Y stays at the slowest speeds through the seek and the probe, and is set back only
             ' after Probe returns.
-            objCont.SetSlowestSpeeds(CalveLor.MtAxID.tMtnY, True)
+            objCont.SetSlowestSpeeds(4, True)
             ' All heads are unprobed before any Y move.
             UnProbe(HeadActive.all)
 
@@ -280,7 +280,7 @@ Partial Public Class clsMotion
 
             objMotion.Probe()
 
-            objCont.SetSlowestSpeeds(CalveLor.MtAxID.tMtnY, False)
+            objCont.SetSlowestSpeeds(4, False)
         Catch ex As Exception
             ExceptionHandler("PadSeekSub", ex, ErrModID)
         End Try

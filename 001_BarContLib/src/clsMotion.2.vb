@@ -293,7 +293,7 @@ Partial Public Class clsMotion
             ' new soft headenable code
             If Not QST Is Nothing Then
                 'security almin only enables heads that have never been tested
-                If QST.QuasiParameters.SecurityLevel() = 1 Then
+                If QST.QuasiParameters.SecurityLevel = 1 Then
 
                     EnableHeads(BarLength, 0, -1, -1)
                 Else
@@ -564,7 +564,7 @@ Partial Public Class clsMotion
                 MoveToBar(CurrentSlider, True, True)
 
                 MoveToY(objCont.YTrayLocation, True)
-                CompleteSimpleMove(1)
+                objCont.CompleteSimpleMove(1)
 
                 ' The approach is one slot width short of the bar, with pressure on, before
                 ' descending.
@@ -595,11 +595,11 @@ Partial Public Class clsMotion
 
                     ' With HoldSensor 1 there is one check, and vacuum stays on only if the bar is
                     ' sensed. With 2 the operator may retry, and Ignore counts the bar as present.
-                    If objTester.HoldSensor() = 1 Then
+                    If objTester.HoldSensor = 1 Then
                         BarOnTray = BarOnHolder()
                         Vacuum = CLogic(BarOnTray)
 
-                    ElseIf objTester.HoldSensor() = 2 Then
+                    ElseIf objTester.HoldSensor = 2 Then
 
                         Result = MsgBoxResult.Retry
 
@@ -685,7 +685,7 @@ Partial Public Class clsMotion
             End If
 
             MoveToY(objCont.YTrayLocation - edgeoffset, True)    ' move Y to a position to bring the bar back to the tray
-            CompleteSimpleMove(1)
+            objCont.CompleteSimpleMove(1)
 
             MoveToX(barPosX, False)   ' don't use easy push up since it loves pushing out the bar
             MoveToZ(objCont.TrayBottomPos - TraysList(CurrentSlider.Tray).PalletOffset)

@@ -523,7 +523,7 @@ Partial Public Class clsMotion
 
             ' Methods from returnFirst upward first look for the bar edge with the Px stage at its
             ' minimum. The stage then returns to 0 before the real search.
-            If objTester.PxAlignDetectMethod >= clsTester.ePXDetectMethod.returnFirst Then
+            If objTester.PxAlignDetectMethod >= clsTester.ePXDetectMethod.ScanFirst Then
 
                 PxStage.MoveToPos(PxStage.GetMin)
 

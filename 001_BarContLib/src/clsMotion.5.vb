@@ -44,7 +44,7 @@ Partial Public Class clsMotion
             SamplesX = 0
             'Abort test if not on tray
 
-            If (CurrentState And clsBar.eCurState.OnTray) = 0 Then
+            If (CurrentState And MOTIONSTATE.loaded) = 0 Then
                 ' Nothing moves unless the bar is on the tray; rv is still 0.
                 Return rv
             End If
@@ -108,7 +108,7 @@ Partial Public Class clsMotion
                     Else
 
                         If objTester.OPAScreenshots Then
-                            DumpOPAScreenshot(DX.ToString("F1"), 2, objCont.EncoderDistance(clsController.eAxis.Yaxis))
+                            DumpOPAScreenshot(DX.ToString("F1"), 2, objCont.EncoderDistance(clsController.axis.Y))
                         End If
 
                         ' Pixel error becomes an offset on top of the current one. Example: DX
@@ -120,7 +120,7 @@ Partial Public Class clsMotion
                         If objTester.CorrectYPosition Then
                             ' Removes the gap between the last commanded Y target and the encoder,
                             ' so e holds only the bar's shift and not stage position error.
-                            e -= (CloseLoopTo - objCont.EncoderDistance(clsController.eAxis.Yaxis))
+                            e -= (CloseLoopTo - objCont.EncoderDistance(clsController.axis.Y))
 
                         End If
 
@@ -317,7 +317,7 @@ Partial Public Class clsMotion
 
                         If objTester.CorrectYPosition Then
 
-                            objCont.CloseLoop(clsController.eAxis.Yaxis, objTester.EDYPosition)
+                            objCont.CloseLoop(clsController.axis.Y, objTester.EDYPosition, 0)
 
                         End If
 
@@ -430,7 +430,7 @@ Partial Public Class clsMotion
         Dim ReturnPosition As Single
         Dim minReturnOnY As Single
 
-        ExitPosition = objCont.CurrentPos(clsController.eAxis.Yaxis)
+        ExitPosition = objCont.CurrentPos(clsController.axis.Y)
         ' ReturnPosition is the clearance point past the forward edge reference, and minReturnOnY
         ' is the matching point for the backward edge.
         ReturnPosition = objCont.EdgeRefYPos + objBar.EROffset + objTester.ERMoveBack
@@ -458,7 +458,7 @@ Partial Public Class clsMotion
 
                 ' Adds the commanded-minus-encoder error so the bump target matches the real edge
                 ' reference.
-                OrError = objCont.EdgeRefYPos + objBar.EROffset + (objCont.CurrentPos(clsController.eAxis.Yaxis) - objCont.EncoderDistance(clsController.eAxis.Yaxis))
+                OrError = objCont.EdgeRefYPos + objBar.EROffset + (objCont.CurrentPos(clsController.axis.Y) - objCont.EncoderDistance(clsController.axis.Y))
 
             Else
 
@@ -487,7 +487,7 @@ Partial Public Class clsMotion
             If objTester.CorrectYPosition Then
 
                 ' Same correction as the forward case, mirrored about ReturnERYPos.
-                OrError = objTester.ReturnERYPos - objBar.EROffset + (objCont.CurrentPos(clsController.eAxis.Yaxis) - objCont.EncoderDistance(clsController.eAxis.Yaxis))
+                OrError = objTester.ReturnERYPos - objBar.EROffset + (objCont.CurrentPos(clsController.axis.Y) - objCont.EncoderDistance(clsController.axis.Y))
 
             Else
 
@@ -518,7 +518,7 @@ Partial Public Class clsMotion
 
                 ' Keeps requesting sliders until a bar is on the tray, no bars remain, or the test
                 ' is aborted.
-                Do While (CurrentState And clsBar.eCurState.OnTray) = 0 And BarsLeftToTest() > 0 And Not QST.QuasiParameters.AbortTest
+                Do While (CurrentState And MOTIONSTATE.loaded) = 0 And BarsLeftToTest() > 0 And Not QST.QuasiParameters.AbortTest
 
                     CurrentSlider = RequestProductionSlider(False)
 
@@ -539,7 +539,7 @@ Partial Public Class clsMotion
 
                 Loop
 
-                If (CurrentState And clsBar.eCurState.OnTray) = 0 Then
+                If (CurrentState And MOTIONSTATE.loaded) = 0 Then
 
                     ' Marks the abort as the end of the run, since no bar reached the tray.
                     CompleteTestInProgress = True
@@ -615,7 +615,7 @@ Partial Public Class clsMotion
                 Dim H As Int16
 
 
-                If (CurrentState And clsBar.eCurState.Probed) <> 0 AndAlso QST IsNot Nothing Then
+                If (CurrentState And MOTIONSTATE.probing) <> 0 AndAlso QST IsNot Nothing Then
                     QST.QuasiParameters.ConnectDevice(0)
                 End If
 
@@ -637,7 +637,7 @@ Partial Public Class clsMotion
                 'Remove the Lx focus during OCR due to PCB not level.
                 If LAxisPresent() Then
 
-                    objCont.IndependentMove(clsController.eAxis.LxAxis, objTester.LzOCR)
+                    objCont.IndependentMove(clsController.axis.w, objTester.LzOCR)
 
                 End If
 
@@ -656,7 +656,7 @@ Partial Public Class clsMotion
                             MoveToY(CloseLoopTo, True)
 
                             If objTester.ApplyOCRtoCurrentED And objTester.CorrectYPosition Then
-                                objCont.CloseLoop(clsController.eAxis.Yaxis, CloseLoopTo)
+                                objCont.CloseLoop(clsController.axis.Y, CloseLoopTo, 0)
                             End If
 
                             If KeepRefocusOCR = 1 And H = 0 Then
@@ -665,7 +665,7 @@ Partial Public Class clsMotion
 
                             MoveToZ(objCont.OCRHeight + CurrentZOCROffset)
 
-                            If LAxisPresent() AndAlso objCont.CurrentPos(clsController.eAxis.LxAxis) <> objTester.LzOCR Then
+                            If LAxisPresent() AndAlso objCont.CurrentPos(clsController.axis.w) <> objTester.LzOCR Then
                                 objCont.MoveToW(objTester.LzOCR)
                             End If
 
@@ -750,7 +750,7 @@ Partial Public Class clsMotion
                         ' Blocks here, pumping messages, until UserSNReady becomes True; nothing
                         ' in this method sets it.
                         Do Until UserSNReady
-                            Application.DoEvents()
+                            System.Windows.Forms.Application.DoEvents()
                         Loop
 
                         FoundHead = UserOCRHeadNum
@@ -835,7 +835,7 @@ Partial Public Class clsMotion
             End If
 
             If objTester.CorrectYPosition Then
-                e -= (objCont.EncoderDistance(clsController.eAxis.Yaxis) - CloseLoopTo)
+                e -= (objCont.EncoderDistance(clsController.axis.Y) - CloseLoopTo)
             End If
 
             ' Result is clamped to ±MaxBarShift: 15 with a maximum of 10 gives 10.

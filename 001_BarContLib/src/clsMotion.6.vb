@@ -22,7 +22,7 @@ Partial Public Class clsMotion
                             NumCharsI = -1
                             ' SNMatrix cells are numbered from 1, hence CharNo + 1. A character
                             ' with no matching cell gets no constraint.
-                            NumCharsI = objBar.SNMatrix.FindIndex(Function(cell As clsBarSN.SNMatrixE) cell.CellNo = CharNo + 1) 'make sure the current number matches
+                            NumCharsI = objBar.SNMatrix.FindIndex(Function(cell As clsBarSN.SNMatrixE) cell.position = CharNo + 1) 'make sure the current number matches
                             If NumCharsI >= 0 Then
                                 ' The constraint position counts down within the region. In a
                                 ' 4-character region the first character is position 4 and the
@@ -51,7 +51,7 @@ Partial Public Class clsMotion
                     Call objVideo.SetOCRRegion(objBar.SNRegions.Item(CInt(i)).X1, objBar.SNRegions.Item(CInt(i)).Y1, objBar.SNRegions.Item(CInt(i)).XSIZE, objBar.SNRegions.Item(CInt(i)).YSIZE)
                     For CharNo = 0 To objBar.SNRegions.Item(0).NumChars - 1
                         NumCharsI = -1
-                        NumCharsI = objBar.SNMatrix.FindIndex(Function(cell As clsBarSN.SNMatrixE) cell.CellNo = CharNo + 1) 'make sure the current number matches
+                        NumCharsI = objBar.SNMatrix.FindIndex(Function(cell As clsBarSN.SNMatrixE) cell.position = CharNo + 1) 'make sure the current number matches
                         If NumCharsI >= 0 Then
                             Call objVideo.SetConstraint(objBar.SNRegions.Item(0).NumChars - CharNo, objBar.SNMatrix.Item(NumCharsI).CharRow)
                         End If

@@ -396,7 +396,7 @@ Partial Public Class clsMotion
                     lstStatus.Items.Insert(0, p & " + " & ostring & " : " & dResistance(0) & " & " & dResistance(3))
                     ' DoEvents lets the list repaint during the sweep. It also lets other UI
                     ' events run while the axes move.
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                 End If
                 If gogo Then Exit For
             Next i
@@ -443,7 +443,7 @@ Partial Public Class clsMotion
                 End If
                 If lstStatus IsNot Nothing Then
                     lstStatus.Items.Insert(0, p & " - " & ostring & " : " & dResistance(0) & " & " & dResistance(3))
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                 End If
                 If gogo Then Exit For
             Next i
@@ -463,7 +463,7 @@ Partial Public Class clsMotion
 
             UnProbe(1) 'thats where getresistance() function leave the probes
             MoveToY(p + newoffs, True)
-            If objTester.CorrectYPosition Then objCont.CloseLoop(2, p + newoffs)
+            If objTester.CorrectYPosition Then objCont.CloseLoop(2, p + newoffs, 0)
         Catch ex As Exception
             ExceptionHandler("SeekPads", ex, ErrModID)
         Finally
@@ -529,7 +529,7 @@ Partial Public Class clsMotion
                 End If
                 If lstStatus IsNot Nothing Then
                     lstStatus.Items.Insert(0, p & " + " & ostring & " : " & dResistance(0) & " & " & dResistance(3))
-                    Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
                 End If
                 If gogo Then Exit For
             Next i

@@ -211,7 +211,7 @@ Partial Public Class clsMotion
             For SearchDirection = TrayCounter To SearchDirection
 
                 If TraysList.Item(SearchDirection).IOTraySelection = 0 Then 'We are looking at input trays, need to order from first bar to last one
-                    For RowCounter = 0 To Me.TraysList.Item(SearchDirection).BarsPerTray - 1                                                                                              'first look for available slider in a row
+                    For RowCounter = 0 To TraysList.Item(SearchDirection).BarsPerTray - 1                                                                                              'first look for available slider in a row
                         CalculateNumberofSliders(SearchDirection, RowCounter, NumberOfSliders, NumberOfEmpties, lTrayPurpose, testtype)                                 'Look only for arranged sliders for test
                         If NumberOfSliders > 0 Then
                             SliderNumber = GetFirstAvailSlider(SearchDirection, RowCounter)                                                                                                                   'found it
@@ -223,7 +223,7 @@ Partial Public Class clsMotion
                 Else 'We are looking at output trays which need to be ordered last bar first available
                     TrayCounter = 1
                     ColCounter = Temparray.Count + 1
-                    For RowCounter = Me.TraysList.Item(SearchDirection).BarsPerTray - 1 To 0 Step -1
+                    For RowCounter = TraysList.Item(SearchDirection).BarsPerTray - 1 To 0 Step -1
                         CalculateNumberofSliders(SearchDirection, RowCounter, NumberOfSliders, NumberOfEmpties, lTrayPurpose, testtype)
                         If NumberOfSliders = 0 Then 'no bar here to worry about
                             TrayCounter += 1

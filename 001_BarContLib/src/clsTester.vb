@@ -375,6 +375,18 @@ Public Class clsTester
         ScanFirst = 1
         twoPtScan = 2
     End Enum
+    ''' <summary>
+    ''' OCROFASequence values, in the order of frmEdgeReference's sequence list.
+    ''' </summary>
+    Public Enum OCROFA As Short
+        OCRFirst = 0
+    End Enum
+    ''' <summary>
+    ''' HoldSensor values, in the order of frmTester's hold sensor list.
+    ''' </summary>
+    Public Enum OPADevice As Short
+        TRAY_LOOP = 2
+    End Enum
 #End Region
 #Region "Indexers and arrays"
     Public OCRLedIntensity As Single

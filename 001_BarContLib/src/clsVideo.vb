@@ -14,6 +14,9 @@ Public Class clsVideo
     ''' its empty default.
     ''' </summary>
     Public VideoLicenses As Integer
+    Public Enum vLicenseBits As Integer
+        vSoftOCR9 = 4
+    End Enum
 
     Public Event DriverChangedEvent()
 

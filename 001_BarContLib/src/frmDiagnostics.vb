@@ -229,7 +229,7 @@ Friend Class frmDiagnostics
                         Loop
 
                         ' Bars go back to the input trays before the map snapshot is restored.
-                        If TrayTypes(0).IOTraySelection = IOTrayOpts.UseInputOutput Then
+                        If TrayTypes(0).IOTraySelection = frmTray.IOTRAYSEL.IO Then
                             objMotion.ReplaceBarToInputTrays()
                         End If
 
@@ -257,7 +257,7 @@ Friend Class frmDiagnostics
 
                 ' Reached only when an abort lands between passes. Motion is stopped only if
                 ' sliders are still held.
-                If objMotion.CurrentState And v_ContainingSliders Then
+                If objMotion.CurrentState And clsMotion.MOTIONSTATE.loaded Then
                     objMotion.StopMotion()      ' Turn the vacuum OFF
                 End If
             End Using
@@ -288,7 +288,7 @@ Friend Class frmDiagnostics
 
 
         Try
-            If objMotion.CurrentState And v_ContainingSliders Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.loaded Then
 
                 savedslider = objMotion.CurrentSlider
                 ' Init
@@ -477,7 +477,7 @@ Friend Class frmDiagnostics
         Dim bars As New List(Of Integer)
 
         Try
-            If objMotion.CurrentState And clsMotion.motionState.v_ContainingSliders Then
+            If objMotion.CurrentState And clsMotion.MOTIONSTATE.loaded Then
                 gUserMSGBox("Unload a bar first", MsgBoxStyle.OkOnly, "Barcont")
                 Exit Sub
             End If
@@ -680,7 +680,7 @@ Friend Class frmDiagnostics
     ''' Restores each slider's outcome from the snapshot. Positions that are now empty are skipped.
     ''' </summary>
     Private Sub ResetToGhostMap()
-        If TrayTypes(0).IOTraySelection = IOTrayOpts.UseInputOutput Then
+        If TrayTypes(0).IOTraySelection = frmTray.IOTRAYSEL.IO Then
             objMotion.ReplaceBarToInputTrays()
         End If
         For t As Short = 0 To UBound(GhostSliderMap, 1)

@@ -43,7 +43,7 @@ Friend Class frmEdgeReference
             ' EDWindowSize is the Y travel across the 640-pixel view, so each step is a tenth of
             ' the view. With 1280 the step is 128.
             Dim MaxShift As Single = Math.Abs(objTester.EDWindowSize) / 10
-            Dim LastYPos As Single = objCont.CurrentPos(AxisConstants.Yaxis)
+            Dim LastYPos As Single = objCont.CurrentPos(clsController.axis.Y)
             objMotion.PrepareLEDForOCR(LEDarr, False)    'No LED Intensity change
             Dim Sign As Short
             If objBar.ReverseMotion <> 0 Then Sign = -1 Else Sign = 1
@@ -110,7 +110,7 @@ Friend Class frmEdgeReference
         Try
             ' A tenth of the 640-pixel view in um. At 0.5 um/pxl each step is 32.
             Dim MaxShift As Single = CSng(Math.Abs(objTester.OPAumScale * 640)) / 10
-            Dim LastYPos As Single = objCont.CurrentPos(AxisConstants.Yaxis)
+            Dim LastYPos As Single = objCont.CurrentPos(clsController.axis.Y)
             objMotion.PrepareLEDforOPA(AutoLEDarr, False)    'No LED Intensity change
             Dim Sign As Short
             If objBar.ReverseMotion <> 0 Then Sign = -1 Else Sign = 1
@@ -317,12 +317,12 @@ Friend Class frmEdgeReference
             MsgBox("You need to first align the probe card before doing this step")
         Else
             If objTester.CorrectYPosition Then
-                ActualYStartPos = objCont.EncoderDistance(AxisConstants.Yaxis, 32000)
+                ActualYStartPos = objCont.EncoderDistance(clsController.axis.Y, 32000)
             Else
-                ActualYStartPos = objCont.CurrentPos(AxisConstants.Yaxis)
+                ActualYStartPos = objCont.CurrentPos(clsController.axis.Y)
             End If
             ' Z is stored relative to BarHeight; cmdGoOPA adds BarHeight back.
-            objTester.OPAZPosition = objCont.CurrentPos(AxisConstants.Zaxis) - objBar.BarHeight
+            objTester.OPAZPosition = objCont.CurrentPos(clsController.axis.Z) - objBar.BarHeight
             txtOPAZpos.Text = objTester.OPAZPosition
 
             DesiredHead = CInt(InputBox("Enter head number crosshair is aligned with (0-based)", "Set OPA XY", objBar.OPAHeads(cmbOPAPosSelect.SelectedIndex).ToString))
@@ -501,7 +501,7 @@ Friend Class frmEdgeReference
 
     Private Sub cmbEdgeReference_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbEdgeReference.SelectedIndexChanged
         Select Case Me.cmbEdgeReference.SelectedIndex
-            Case clsTester.EdgeDetectSE.EdgeDetect, clsTester.EdgeDetectSE.OCRLocate
+            Case clsTester.EdgeDetectSE.Ed, clsTester.EdgeDetectSE.OCR
                 ' Without the pattern licence, EdgeDetectSelection keeps its old value and the
                 ' controls are not refreshed.
                 If (objVideo.VideoLicenses And VidLic.VL_Pattern) = 0 Then
@@ -525,12 +525,12 @@ Friend Class frmEdgeReference
         EdgeReferenceSel = objTester.EdgeDetectSelection
         ' Moveback applies to Single Bump and the Split and Before Test double bumps, not
         ' Conditional.
-        txtERMoveBack.Enabled = EdgeReferenceSel = clsTester.EdgeDetectSE.SingleBump Or EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleBumpSplit Or EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleBumpBeforeTest
+        txtERMoveBack.Enabled = EdgeReferenceSel = clsTester.EdgeDetectSE.ER Or EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleER Or EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleERBefore
         ' Edge-detect fields need both the mode and the pattern licence.
-        txtEDAcceptScore.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.EdgeDetect) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
-        cmdLoadMarker.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.EdgeDetect) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
-        txtEdgeMarker.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.EdgeDetect) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
-        cmbFirstEdge.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleBumpSplit) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleBumpBeforeTest) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.SingleBump) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleBumpConditional)
+        txtEDAcceptScore.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.Ed) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
+        cmdLoadMarker.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.Ed) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
+        txtEdgeMarker.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.Ed) And (objVideo.VideoLicenses And VidLic.VL_Pattern) <> 0
+        cmbFirstEdge.Enabled = (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleER) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleERBefore) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.ER) Or (EdgeReferenceSel = clsTester.EdgeDetectSE.DoubleERCond)
     End Sub
     Private Sub RefreshOPAPositions()
         Try

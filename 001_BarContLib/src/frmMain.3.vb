@@ -341,7 +341,7 @@ Partial Friend Class frmMain
 
             ' ok, bar is not disabled now lets continue...
 
-            If TraysList.Item(tmpTrayNum).IOTraySelection = IOTrayMode.VertLayout And tmpBarNum > 0 Then
+            If TraysList.Item(tmpTrayNum).IOTraySelection = frmTray.IOTRAYSEL.IO And tmpBarNum > 0 Then
 
                 ' we need to do some checking here to make sure the one behind has not been loaded.
 

@@ -102,8 +102,8 @@ Partial Friend Class frmOperator
             cmdAcceptProbeAlign.Enabled = False
             ' Z is stored relative to the bar top, e.g. current Z 12.5 with bar height 0.3 stores
             ' 12.2.
-            objMotion.ZTestProbesPosition = objCont.CurrentPos(clsJog.jogAxisEnum.Zaxis) - objBar.BarHeight
-            objTester.ProbeHeightY = objCont.CurrentPos(clsJog.jogAxisEnum.Yaxis)
+            objMotion.ZTestProbesPosition = objCont.CurrentPos(clsController.axis.Z) - objBar.BarHeight
+            objTester.ProbeHeightY = objCont.CurrentPos(clsController.axis.Y)
             objMotion.SetProbeYPosition(objMotion.CurrentSlider.RC.Y)
             objCont.CopyFieldsToEEprom(0) 'Z test probe position is saved in EPROM
             objTester.WriteToSetupFile()
@@ -138,10 +138,10 @@ Partial Friend Class frmOperator
             ' only on the first click where that channel touches, because OldProbeAlignValue keeps
             ' earlier hits.
             If (ret And 1) <> 0 And (OldProbeAlignValue And 1) = 0 Then
-                CH0TouchDown = objCont.CurrentPos(clsJog.jogAxisEnum.Zaxis)
+                CH0TouchDown = objCont.CurrentPos(clsController.axis.Z)
             End If
             If (ret And 2) <> 0 And (OldProbeAlignValue And 2) = 0 Then
-                CH1TouchDown = objCont.CurrentPos(clsJog.jogAxisEnum.Zaxis)
+                CH1TouchDown = objCont.CurrentPos(clsController.axis.Z)
             End If
             Select Case ret
                 Case 3
@@ -151,9 +151,9 @@ Partial Friend Class frmOperator
                 Case 2
                     ' Only channel 1 is in contact on this click, so the current Z stands in for
                     ' channel 0.
-                    lbldZ.Text = CH1TouchDown - objCont.CurrentPos(clsJog.jogAxisEnum.Zaxis)
+                    lbldZ.Text = CH1TouchDown - objCont.CurrentPos(clsController.axis.Z)
                 Case 1
-                    lbldZ.Text = objCont.CurrentPos(clsJog.jogAxisEnum.Zaxis) - CH0TouchDown
+                    lbldZ.Text = objCont.CurrentPos(clsController.axis.Z) - CH0TouchDown
                 Case 0
                     lbldZ.Text = ""
             End Select
@@ -213,7 +213,7 @@ Partial Friend Class frmOperator
             If Not fMainFinished Or Not fOpFinished Then Exit Sub
             fOpFinished = False
             ' A positive Y position loads the trays; zero or below only moves over them.
-            If objCont.CurrentPos(clsJog.jogAxisEnum.Yaxis) > 0 Then
+            If objCont.CurrentPos(clsController.axis.Y) > 0 Then
                 objMotion.LoadTrays()
             Else
                 objMotion.MoveOverTrays()
@@ -429,10 +429,10 @@ Partial Friend Class frmOperator
     End Sub
     Public Sub SetManualoffset()
         Try
-            ' Example: YTestPosition 50.0 with an Nth-slider offset of 3.2 gives a manual offset
+            ' Example: a Y of 50.0 with an Nth-slider offset of 3.2 gives a manual offset
             ' of 46.8. Called again after probe jogs on index 1 so the offset follows the new
             ' position.
-            objMotion.ManualOffset = objMotion.YTestPosition - OffsetDueToNthSlider(objMotion.ManualStart, True)
+            objMotion.ManualOffset = objMotion(2) - OffsetDueToNthSlider(objMotion.ManualStart, True)
         Catch ex As Exception
             ExceptionHandler("SetManualOffset", ex, ErrModID)
         End Try
@@ -487,9 +487,9 @@ Partial Friend Class frmOperator
             fOpFinished = False
 
             ' Slowest speeds apply only for this step and are switched back afterwards.
-            objCont.SetSlowestSpeeds(clsJog.jogAxisEnum.AllAxis, True)
+            objCont.SetSlowestSpeeds(&H1E, True)
             objCont.MoveIn(ProbeAlignStepSize(Index))
-            objCont.SetSlowestSpeeds(clsJog.jogAxisEnum.AllAxis, False)
+            objCont.SetSlowestSpeeds(&H1E, False)
             If Index = 1 Then SetManualoffset()
         Catch ex As Exception
             ExceptionHandler("cmdProbeMoveIn_Click", ex, ErrModID)
@@ -502,9 +502,9 @@ Partial Friend Class frmOperator
         Try
             If Not fMainFinished Or Not fOpFinished Then Exit Sub
             fOpFinished = False
-            objCont.SetSlowestSpeeds(clsJog.jogAxisEnum.AllAxis, True)
+            objCont.SetSlowestSpeeds(&H1E, True)
             objCont.MoveOut(ProbeAlignStepSize(Index))
-            objCont.SetSlowestSpeeds(clsJog.jogAxisEnum.AllAxis, False)
+            objCont.SetSlowestSpeeds(&H1E, False)
             If Index = 1 Then SetManualoffset()
         Catch ex As Exception
             ExceptionHandler("cmdProbeMoveOut_Click ", ex, ErrModID)

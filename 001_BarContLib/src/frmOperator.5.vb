@@ -56,8 +56,8 @@ Partial Friend Class frmOperator
                 fmeBrokenBar.Visible = objMotion.ManualMode
                 RefreshBarSliderCount()
                 ' Resort and map are enabled only when both trays are selected.
-                CMDResort.Enabled = TrayTypes(0).IOTraySelection = TRAYSELECTOR.BOTH_TRAYS
-                cmdMap.Enabled = TrayTypes(0).IOTraySelection = TRAYSELECTOR.BOTH_TRAYS
+                CMDResort.Enabled = TrayTypes(0).IOTraySelection = frmTray.IOTRAYSEL.IO
+                cmdMap.Enabled = TrayTypes(0).IOTraySelection = frmTray.IOTRAYSEL.IO
             ElseIf TabMoreFeatures.SelectedTab Is tbPNLService Then
                 ' Without QST the bias checkbox keeps its current state.
                 If Not QST Is Nothing Then

@@ -48,7 +48,9 @@ Partial Friend Class frmOperator
 
 
 #Region "Private Data"
-
+    Private ImageFlash As Boolean
+    Private flag As Short
+    Private mTimeLeftMS As Integer
 #End Region
 
 #Region "Button Controls"

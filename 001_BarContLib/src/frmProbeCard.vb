@@ -74,7 +74,7 @@ Friend Class frmProbeCard
 		End If
 		
 		' 2. Then use the left slider
-		If (objMotion.CurrentState And MotionState.bar_in_UTA) = 0 Then
+		If (objMotion.CurrentState And clsMotion.MOTIONSTATE.Stress) = 0 Then
 			'   To correct for tilt and present yaw error when doing 2nd bump
 			'   CurrentEdofferror =[ CLR -Distance of left slider from YPositionOffset] - NthOffset of the Left slider
 			'   Same like for top bump
@@ -133,7 +133,7 @@ Friend Class frmProbeCard
 
             If Button = MsgBoxResult.Ok Then
 
-                objMotion.ZTestProbesPosition = CSng(objCont.CurrentPos(3) - objBar.BarHeight())
+                objMotion.ZTestProbesPosition = CSng(objCont.CurrentPos(3) - objBar.BarHeight)
 
                 objTester.ProbeHeightY = CSng(objCont.CurrentPos(2))
 
@@ -145,8 +145,8 @@ Friend Class frmProbeCard
             'Issue a warning when the Z holding height is lower than the sum of zprobeposition, bar height and 0 pt offset
             'The holding height in BarCont is the negative of that used in the distance board.
             'Therefore to comply with the original comment the sign of the holding height in BarCont has changed.
-            If objMotion.ZTestProbesPosition() + objBar.BarHeight() + objTester.ZeroPointOffset() > objCont.HoldingHeight Then
-                sTitle = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & CStr(objBar.BarHeight() + objMotion.ZTestProbesPosition() + objTester.ZeroPointOffset()) & " or lower."
+            If objMotion.ZTestProbesPosition() + objBar.BarHeight + objTester.ZeroPointOffset > objCont.HoldingHeight Then
+                sTitle = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & CStr(objBar.BarHeight + objMotion.ZTestProbesPosition() + objTester.ZeroPointOffset) & " or lower."
                 Style = Microsoft.VisualBasic.MsgBoxStyle.Exclamation
                 Msg = "Barcont"
                 Call gUserMSGBox(sTitle, Style, Msg)
@@ -171,7 +171,7 @@ Friend Class frmProbeCard
 
             Dim temp As Short
             temp = objMotion.CurrentState
-            objMotion.CurrentState = objMotion.CurrentState And Not MotionState.bar_in_UTA
+            objMotion.CurrentState = objMotion.CurrentState And Not clsMotion.MOTIONSTATE.Stress
             objMotion.SetProbeYPosition(False)
             objMotion.CurrentState = temp
             txtProbeCardYLocation.Text = CStr(objMotion.YTestPositionOffset)
@@ -243,7 +243,7 @@ Friend Class frmProbeCard
                 'no error and contact found
                 MsgBox("Contact Detected", MsgBoxStyle.Information Or MsgBoxStyle.SystemModal)
                 ' contact_detected is set only when FindFirstContact returns True.
-                objMotion.CurrentState = objMotion.CurrentState Or MotionState.contact_detected
+                objMotion.CurrentState = objMotion.CurrentState Or clsMotion.MOTIONSTATE.probing
             End If
 
             cmdFindFirstContact.Enabled = True
@@ -563,8 +563,8 @@ Friend Class frmProbeCard
             'Issue a warning when the Z holding height is lower than the sum of zprobeposition, bar height and 0 pt offset
             'The holding height in BarCont is the negative of that used in the distance board.
             'Therefore to comply with the original comment the sign of the holding height in BarCont has changed.
-            If objMotion.ZTestProbesPosition() + objBar.BarHeight() + objTester.ZeroPointOffset() > objCont.HoldingHeight Then
-                Msg = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & CStr(objBar.BarHeight() + objMotion.ZTestProbesPosition() + objTester.ZeroPointOffset()) & " or lower."
+            If objMotion.ZTestProbesPosition() + objBar.BarHeight + objTester.ZeroPointOffset > objCont.HoldingHeight Then
+                Msg = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & CStr(objBar.BarHeight + objMotion.ZTestProbesPosition() + objTester.ZeroPointOffset) & " or lower."
                 Style = Microsoft.VisualBasic.MsgBoxStyle.Exclamation
                 Title = "Barcont"
                 Call gUserMSGBox(Msg, Style, Title)

@@ -271,7 +271,7 @@ Friend Class frmPxAlign
 
             PxStage.MoveToPos(0)
             If objMotion.ProbePxAlign() = 0 Then
-                objTester.PxTargetY = -objMotion.CurProbePxTarget() / objTester.ProbeAlignScale
+                objTester.PxTargetY = -objMotion.CurProbePxTarget / objTester.ProbeAlignScale
             End If
             objMotion.CurProbePxTarget = 0
             PxStage.MoveToPos(0)

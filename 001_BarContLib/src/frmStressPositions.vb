@@ -30,9 +30,9 @@ Friend Class frmStressPositions
 
             ' Z is stored relative to the bar surface, so the bar height must be set first. For
             ' example, Z 12.5 with bar height 0.3 stores 12.2.
-            objTester.StressProbeZPos = objCont.CurrentPos(OptNum.GetZId) - objBar.BarHeight
+            objTester.StressProbeZPos = objCont.CurrentPos(CalveLor.clsController.axis.Z) - objBar.BarHeight
 
-            objTester.StressProbeHeightY = objCont.CurrentPos(OptNum.GetYId)
+            objTester.StressProbeHeightY = objCont.CurrentPos(CalveLor.clsController.axis.Y)
 
             txtProbeHeightY.Text = objTester.StressProbeHeightY
 
@@ -60,7 +60,7 @@ Friend Class frmStressPositions
 
             ' The previous state is saved so it can be put back on both the cancel path and the
             ' normal path.
-            objMotion.CurrentState = objMotion.CurrentState Or enumCurrentState.SingleSliderTestingMode
+            objMotion.CurrentState = objMotion.CurrentState Or clsMotion.MOTIONSTATE.Stress
 
             strInput = InputBox("Please enter the head number of where the ESD Probe Card is contacting now. (0-" & objMotion.TotalSliders - 1 & ")")
             ' InputBox returns an empty string on Cancel, so empty input is treated as cancel.

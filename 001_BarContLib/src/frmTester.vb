@@ -282,9 +282,9 @@ Friend Class frmTester
             ' there but at n in cmbLEDSelection. Those three must keep one item more than
             ' cmbLEDSelection.
             For index = 0 To cmbLEDSelection.Items.Count - 1
-                ' Name index 0 maps to clsLEDEnable.AlignLED. Item 0 reads "1 - " followed by that
+                ' Name index 0 maps to clsTester.LEDReg.AlignCAM. Item 0 reads "1 - " followed by that
                 ' name.
-                lednameindex = index + clsLEDEnable.AlignLED
+                lednameindex = index + clsTester.LEDReg.AlignCAM
                 capstring = objTester.getledname(lednameindex)
                 capstring = index + 1 & " - " & capstring
                 cmbLEDON(0).Items.Item(index + 1) = capstring
@@ -353,8 +353,8 @@ Friend Class frmTester
             cmbOCRChannel.Enabled = CBool(objTester.OCREnable)
             ' LED1 equal to AlignLED selects index 1, and AlignLED-1 selects "NONE". _formLoaded
             ' is still False here, so PowerLEDs is not called.
-            cmbLEDON(0).SelectedIndex = (objTester.LED1 - clsLEDEnable.AlignLED) + 1
-            cmbLEDON(1).SelectedIndex = (objTester.LED2 - clsLEDEnable.AlignLED) + 1
+            cmbLEDON(0).SelectedIndex = (objTester.LED1 - clsTester.LEDReg.AlignCAM) + 1
+            cmbLEDON(1).SelectedIndex = (objTester.LED2 - clsTester.LEDReg.AlignCAM) + 1
 
             ' Set before selecting the first LED so that cmbLEDSelection_SelectedIndexChanged
             ' loads its intensity and name. Finally sets it again so the form still responds if a
@@ -418,11 +418,11 @@ Friend Class frmTester
 			' The guard stops the slider ValueChanged from writing the value it is only showing
 			' back into LEDValue.
 			SWRefreshing = True
-            txtIntensityControl.Text = CStr(objTester.LEDValue(cmbLEDSelection.SelectedIndex + clsLEDEnable.AlignLED))
+            txtIntensityControl.Text = CStr(objTester.LEDIntensity(cmbLEDSelection.SelectedIndex + clsTester.LEDReg.AlignCAM))
             ' The slider works in tenths with Maximum 1000: LEDValue 37.5 gives 375. A value over
             ' 100 gives a slider value out of range.
-            sldLEDIntensity.Value = 10 * objTester.LEDValue(cmbLEDSelection.SelectedIndex + clsLEDEnable.AlignLED)
-            txtLEDName.Text = objTester.getledname(cmbLEDSelection.SelectedIndex + clsLEDEnable.AlignLED)
+            sldLEDIntensity.Value = 10 * objTester.LEDIntensity(cmbLEDSelection.SelectedIndex + clsTester.LEDReg.AlignCAM)
+            txtLEDName.Text = objTester.getledname(cmbLEDSelection.SelectedIndex + clsTester.LEDReg.AlignCAM)
 			SWRefreshing = False
 		End If
 	End Sub
@@ -455,7 +455,7 @@ Friend Class frmTester
 	Private Sub UpdateLEDIntensity()
 		If Not SWRefreshing Then
 			' Slider 375 stores 37.5. The text update below is guarded so it does not re-enter.
-			objTester.LEDValue(cmbLEDSelection.SelectedIndex + clsLEDEnable.AlignLED) = sldLEDIntensity.Value / 10
+			objTester.LEDIntensity(cmbLEDSelection.SelectedIndex + clsTester.LEDReg.AlignCAM) = sldLEDIntensity.Value / 10
 			SWRefreshing = True
             txtIntensityControl.Text = CStr(CDbl(sldLEDIntensity.Value) / 10)
 			SWRefreshing = False
@@ -467,9 +467,9 @@ Friend Class frmTester
 		If _formLoaded Then
 			If eventSender Is cmbLED0 Then
 				' The inverse of the load mapping: "NONE" at index 0 stores AlignLED-1.
-				objTester.LED1 = clsLEDEnable.AlignLED + cmbLEDON(0).SelectedIndex - 1
+				objTester.LED1 = clsTester.LEDReg.AlignCAM + cmbLEDON(0).SelectedIndex - 1
 			Else
-				objTester.LED2 = clsLEDEnable.AlignLED + cmbLEDON(1).SelectedIndex - 1
+				objTester.LED2 = clsTester.LEDReg.AlignCAM + cmbLEDON(1).SelectedIndex - 1
 			End If
 			objTester.PowerLEDs(objTester.LED1, objTester.LED2)
 		End If
@@ -481,7 +481,7 @@ Friend Class frmTester
             Dim LedName As String = CStr(txtLEDName.Text)
             Dim chX As Short = CShort((cmbLEDSelection.SelectedIndex))
             ' After a rename, all four LED combos are relabelled at the same offsets used in Load.
-            objTester.Letledname(chX + clsLEDEnable.AlignLED, LedName)
+            objTester.Letledname(chX + clsTester.LEDReg.AlignCAM, LedName)
             LedName = chX + 1 & " - " & CStr(LedName)
             cmbLEDSelection.Items.Item(chX) = LedName
             cmbLEDON(0).Items.Item(chX + 1) = LedName

@@ -34,9 +34,9 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdCalculateTrayBottom_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCalculateTrayBottom.Click
 		
-		' Tray bottom and holding height come from BarZPos, while the edge reference and OCR
-		' height use CurrentPos(3).
-		objCont.Field("TrayBottomPos") = objMotion.BarZPos
+		' Tray bottom and holding height come from the bar's Z (objMotion(3)), while the edge
+		' reference and OCR height use CurrentPos(3).
+		objCont.Field("TrayBottomPos", objMotion(3))
 		txtTrayBottomPosition.Text = objCont.TrayBottomPos
 		
 	End Sub
@@ -65,7 +65,7 @@ Partial Friend Class frmTesterAlignment
 		
 		' Park is the current X less the first enabled bar's distance. For example, X at 150 with
 		' a distance of 40 gives a park of 110.
-		objCont.Field("XPark") = objCont.CurrentPos(1) - DistancetoBar
+		objCont.Field("XPark", objCont.CurrentPos(1) - DistancetoBar)
 		txtXParkPosition.Text = objCont.XPark
 		
 	End Sub
@@ -190,14 +190,14 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdSetEdgeReference_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetEdgeReference.Click
 		
-		objCont.Field("EdgeRefZPos") = objCont.CurrentPos(3)
+		objCont.Field("EdgeRefZPos", objCont.CurrentPos(3))
 		txtZEdgeRef.Text = objCont.EdgeRefZPos
 		
 	End Sub
 	
 	Private Sub cmdSetEdgeRefY_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetEdgeRefY.Click
 		
-		objCont.Field("EdgeRefYPos") = objCont.CurrentPos(2)
+		objCont.Field("EdgeRefYPos", objCont.CurrentPos(2))
 		txtYEdgeRef.Text = objCont.EdgeRefYPos
 		
 	End Sub
@@ -227,7 +227,7 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdSetOCRZPos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetOCRZPos.Click
 		
-		objCont.Field("OCRHeight") = objCont.CurrentPos(3)
+		objCont.Field("OCRHeight", objCont.CurrentPos(3))
 		txtZOCR.Text = objCont.OCRHeight
 		' Teaching a new OCR height also clears the running Z OCR offset back to zero.
 		objMotion.CurrentZOCROffset = 0
@@ -243,7 +243,7 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdSetYTrayPos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetYTrayPos.Click
 		
-		objCont.Field("YTrayLocation") = objCont.CurrentPos(2)
+		objCont.Field("YTrayLocation", objCont.CurrentPos(2))
 		txtSetYTrayPos.Text = objCont.YTrayLocation
 		
 	End Sub
@@ -263,7 +263,7 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdZHoldingHeight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdZHoldingHeight.Click
 		
-		objCont.Field("HoldingHeight") = objMotion.BarZPos
+		objCont.Field("HoldingHeight", objMotion(3))
 		txtHoldingHeight.Text = objCont.HoldingHeight
 		
 	End Sub
@@ -329,7 +329,7 @@ Partial Friend Class frmTesterAlignment
 		
 		' The text must parse as a Single, or an empty or non-numeric box throws here. The edit
 		' changes only the field in memory until Save copies it to the EEPROM and setup file.
-		objCont.Field("HoldingHeight") = Single.Parse(txtHoldingHeight.Text)
+		objCont.Field("HoldingHeight", Single.Parse(txtHoldingHeight.Text))
 		
 		
 	End Sub
@@ -362,26 +362,26 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub txtSetYTrayPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSetYTrayPos.Leave
 		
-		objCont.Field("YTrayLocation") = Single.Parse(txtSetYTrayPos.Text)
+		objCont.Field("YTrayLocation", Single.Parse(txtSetYTrayPos.Text))
 		
 	End Sub
 	
 	Private Sub txtTrayBottomPosition_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayBottomPosition.Leave
 		
-		objCont.Field("TrayBottomPos") = Single.Parse(txtTrayBottomPosition.Text)
+		objCont.Field("TrayBottomPos", Single.Parse(txtTrayBottomPosition.Text))
 		
 		
 	End Sub
 	
 	Private Sub txtXParkPosition_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtXParkPosition.Leave
 		
-		objCont.Field("XPark") = Single.Parse(txtXParkPosition.Text)
+		objCont.Field("XPark", Single.Parse(txtXParkPosition.Text))
 		
 	End Sub
 	
 	Private Sub txtYEdgeRef_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYEdgeRef.Leave
 		
-		objCont.Field("EdgeRefYPos") = Single.Parse(txtYEdgeRef.Text)
+		objCont.Field("EdgeRefYPos", Single.Parse(txtYEdgeRef.Text))
 		
 	End Sub
 	
@@ -393,13 +393,13 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub txtZEdgeRef_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZEdgeRef.Leave
 		
-		objCont.Field("EdgeRefZPos") = Single.Parse(txtZEdgeRef.Text)
+		objCont.Field("EdgeRefZPos", Single.Parse(txtZEdgeRef.Text))
 		
 	End Sub
 	
 	Private Sub txtZOCR_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZOCR.Leave
 		
-		objCont.Field("OCRHeight") = Single.Parse(txtZOCR.Text)
+		objCont.Field("OCRHeight", Single.Parse(txtZOCR.Text))
 		
 	End Sub
 End Class

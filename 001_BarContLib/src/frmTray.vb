@@ -162,7 +162,7 @@ Friend Class frmTray
     Private Sub cmdPalletHeight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPalletHeight.Click
         ' The offset is taken from the live axis position. For example, a tray bottom of 5000 with
         ' the block at 4200 gives 800.
-        TrayPtr.PalletOffset = objCont.TrayBottomPos - objMotion.Pos(ENUM_GEN_AXIS.axTopBarBlock)
+        TrayPtr.PalletOffset = objCont.TrayBottomPos - objMotion(3)
 
     End Sub
 

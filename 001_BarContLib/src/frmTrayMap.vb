@@ -482,7 +482,7 @@ Partial Friend Class frmTrayMap
             If specialpurp Then
                 CMBpurp = varCMBSliderOutcome(cmbTestOutcome.SelectedIndex)
             Else
-                CMBpurp = CSldTestOtComes.Blank
+                CMBpurp = clsTray.PurposeEnum.disabled
             End If
 
 
@@ -542,7 +542,7 @@ Partial Friend Class frmTrayMap
 
             enableB = (eventSender Is cmdSliderPresent)
             If enableB Then
-                CMB_Purpose = csldFunctionalPurposes.Test
+                CMB_Purpose = clsTray.PurposeEnum.Inputonly
             Else
                 CMB_Purpose = 0
             End If
@@ -1032,7 +1032,7 @@ Partial Friend Class frmTrayMap
                 If doSelect Then
                     curslider.TestOutComeNumeric = varCMBSliderOutcome(cmbTestOutcome.SelectedIndex)
                 Else
-                    curslider.TestOutComeNumeric = CSldTestOtComes.Blank
+                    curslider.TestOutComeNumeric = clsTray.PurposeEnum.disabled
                 End If
             End If
 
@@ -1076,7 +1076,7 @@ Partial Friend Class frmTrayMap
                     curslider = New clsSliderDescription
                     curslider.Tray = t
                     curslider.RC = RC
-                    curslider.TestOutComeNumeric = CSldTestOtComes.Pass 'slider was added to tray 
+                    curslider.TestOutComeNumeric = clsTray.PurposeEnum.Inputonly 'slider was added to tray 
                     objMotion.SetSlider(t, curslider.RC, curslider)
                 End If
 

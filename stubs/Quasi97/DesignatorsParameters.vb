@@ -6,7 +6,7 @@ End Class
 
 Public Class clsDesignatorsParameters
     Private ReadOnly Host As Application
-    Private Designators(,) As String
+    Private Designators As clsXarrayShell
 
     Friend Sub New(ByVal app As Application)
         Host = app
@@ -14,17 +14,14 @@ Public Class clsDesignatorsParameters
 
     ''' <summary>Clears the table and sizes it to the host's heads.</summary>
     Public Sub RedimDesignators()
-        ReDim Designators(Math.Max(Host.SystemParameters.NumberOfHeads, 1) - 1, 4)
+        Designators = New clsXarrayShell(Math.Max(Host.SystemParameters.NumberOfHeads, 1), 5)
     End Sub
 
-    Public Property HdSerNumber(ByVal dev As Integer, ByVal column As Integer) As String
+    ''' <summary>The table by device and column; HdSerNumber(dev, column) reads or sets one entry.</summary>
+    Public ReadOnly Property HdSerNumber As clsXarrayShell
         Get
             If Designators Is Nothing Then RedimDesignators()
-            Return Designators(dev, column)
+            Return Designators
         End Get
-        Set(ByVal value As String)
-            If Designators Is Nothing Then RedimDesignators()
-            Designators(dev, column) = value
-        End Set
     End Property
 End Class
