@@ -59,7 +59,10 @@ Public Class clsQuasiParameters
         If DeviceConnected Then Host.Barx2G3Parameters.DeviceConnected()
     End Sub
 
-    ''' <summary>True starts a production run on the message loop (it reads True until the run ends); False stops it.</summary>
+    ''' <summary>
+    ''' True starts the device at once (StartStopDeviceInitiate/Terminate(True)); unless an option refuses, the run then
+    ''' goes on from the message loop and Start reads True until it ends. False stops a run after the current head.
+    ''' </summary>
     Public Property Start As Boolean
         Get
             Return Running
@@ -70,13 +73,23 @@ Public Class clsQuasiParameters
                 Return
             End If
             If Running Then Return
+            Dim opts As List(Of Object) = Host.HOptionManager.Handlers()
+            Dim state As Boolean = True
+            AbortTest = False
+            For Each o As Object In opts
+                o.StartStopDeviceInitiate(state)
+            Next
+            If Not state Then Return
+            For Each o As Object In opts
+                o.StartStopDeviceTerminate(state)
+            Next
             Running = True
             Dim t As New System.Windows.Forms.Timer With {.Interval = 1}
             AddHandler t.Tick, Sub()
                                    t.Stop()
                                    t.Dispose()
                                    Try
-                                       RunProduction()
+                                       RunProduction(opts)
                                    Finally
                                        Running = False
                                    End Try
@@ -85,17 +98,8 @@ Public Class clsQuasiParameters
         End Set
     End Property
 
-    Private Sub RunProduction()
-        Dim opts As List(Of Object) = Host.HOptionManager.Handlers()
-        Dim state As Boolean = True
-        AbortTest = False
-        For Each o As Object In opts
-            o.StartStopDeviceInitiate(state)
-        Next
-        If Not state Then Return
-        For Each o As Object In opts
-            o.StartStopDeviceTerminate(state)
-        Next
+    ''' <summary>The cycles over the selected heads, then the device stop.</summary>
+    Private Sub RunProduction(ByVal opts As List(Of Object))
         For cycle As Integer = 1 To Host.TestSequencer.Cycles
             If AbortTest Then Exit For
             For Each o As Object In opts
@@ -110,7 +114,7 @@ Public Class clsQuasiParameters
             Next
             System.Windows.Forms.Application.DoEvents()
         Next
-        state = False
+        Dim state As Boolean = False
         For Each o As Object In opts
             o.StartStopDeviceInitiate(state)
         Next
