@@ -17,7 +17,9 @@ Public Class Report
     Private Const PixelsPerChar As Integer = 8
 
     Public Sub Load(ByVal fileName As String)
-        Template = XDocument.Load(fileName).Root
+        Using reader As New IO.StreamReader(fileName)
+            Template = XDocument.Load(reader).Root
+        End Using
         Pages.Clear()
     End Sub
 
