@@ -93,9 +93,9 @@ Friend Class DlgOpenSetup
                 Dim setupFile As String
 
                 i = 0
-                ' With a three-letter extension this pattern also matches longer extensions such
-                ' as .stpx.
-                For Each setupFile In IO.Directory.EnumerateFiles(setupDir, "*.stp")
+                ' The pattern takes .stp and longer extensions such as .stpx, as a three-letter
+                ' extension pattern does on Windows.
+                For Each setupFile In IO.Directory.EnumerateFiles(setupDir, "*.stp*")
 
                     FileList.Add(Path.GetFileName(setupFile))
                     ' EnumerateFiles returns full paths, so this matches only if BarSetup holds

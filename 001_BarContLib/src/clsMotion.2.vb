@@ -520,6 +520,8 @@ Partial Public Class clsMotion
             ReDim CurrentRow(0)
             lCurrentBarLength = 0
             lCurrentBarType = clsBar.HeadType.DOWN
+            RestoreDefaults()
+            VideoEvents = objVideo
             TestHeadType = -1
             objVideo.InitializeED(objTester.EdgeMarker)
             ' This depends on BarType and BarLength having been set just above.

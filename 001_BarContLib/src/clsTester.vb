@@ -523,8 +523,8 @@ Public Class clsTester
         VideoShortcutOn = Keys.F1
         VideoShortCutOff = Keys.F2
         fMainSCut = Keys.F3
-        BarSetup = AppDataPath & "\Generic.xstp"
-        TraySetup = AppDataPath & "\default.xtry"
+        BarSetup = AppDataPath & "\Generic.stpx"
+        TraySetup = AppDataPath & "\default.tryx"
         XBarPickupOffset = 150
         Find1ContactStepSize = 10
         Find1ContactMaxDistance = 50
