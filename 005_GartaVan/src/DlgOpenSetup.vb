@@ -85,9 +85,9 @@ Friend Class DlgOpenSetup
             Dim i As Short = 0
 
 
-            ' A three-letter extension pattern also matches longer extensions starting with it, so
-            ' .stpx files are listed too.
-            For Each FoundFile As String In IO.Directory.EnumerateFiles(SetupPath, "*." & oldSetupExt)
+            ' The trailing "*" lists .stpx files too (Windows also matches them with "*.stp", Mono
+            ' does not).
+            For Each FoundFile As String In IO.Directory.EnumerateFiles(SetupPath, "*." & oldSetupExt & "*")
                 FileList.Add(IO.Path.GetFileName(FoundFile))
                 ' FoundFile includes SetupPath, so BarSetup must be in the same form to match;
                 ' with no match defselection stays 0.
