@@ -1094,7 +1094,7 @@ Public Class clsTray
                     SliderRecord.TestOutComeNumeric = 0
                 End If
             Else
-                bwp = 1 + sliderDesc.DestRC.X * Columns + sliderDesc.DestRC.Y
+                bwp = sliderDesc.DestRC.X * Columns + sliderDesc.DestRC.Y
 
                 SliderRecord.row = sliderDesc.DestRC.X + 1
                 SliderRecord.col = sliderDesc.DestRC.Y + 1
