@@ -532,6 +532,7 @@ Public Class clsLanneVan
             .DtrEnable = True   'the stage requires data terminal ready
             .Handshake = Handshake.None
             ' DiscardNull stays at its default, False: Mono's SerialPort throws on any set of it.
+            .Encoding = System.Text.Encoding.GetEncoding(1252) 'the diagnostics window writes and reads bytes as ANSI characters (Chr, Asc); the default ASCII sends and shows every byte from 80 hex as 3F
         End With
 
         'Set the created port as the IO port.
