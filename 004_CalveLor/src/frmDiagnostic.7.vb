@@ -69,7 +69,7 @@ Partial Friend Class frmDiagnostic
 #Region "Loopback & Walking ones/zeros tests"
     Public Sub cmdWalkingOnesTest_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWalkingOnesTest.Click
         Dim OutData16 As Integer
-        Dim InData16 As Integer
+        Dim InData16 As UShort
         ' Both the write and the readback are limited to the low 16 bits, matching the 16
         ' single-bit patterns below.
         Dim RWMask As Integer = &HFFFF
@@ -231,7 +231,7 @@ Partial Friend Class frmDiagnostic
 
     Public Sub cmdWalkingZerosTest_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWalkingZerosTest.Click
         Dim OutData16 As Integer
-        Dim InData16 As Integer
+        Dim InData16 As UShort
         Dim RWMask As Integer = &HFFFF
         ' The count covers all 16 steps of this run and is reset on each click.
         Dim NumFailures As Integer = 0

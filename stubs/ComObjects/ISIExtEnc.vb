@@ -1,8 +1,9 @@
 ' Stand-in for the external encoder behind the COM class "ISIExtEnc.Application" (a device: an interferometer
 ' on the Y stage). It measures the travel of the simulated Y stage on the motion board stand-in (FlexMotion32.dll,
-' board 1, axis 2) since Initialize or StartMeasurement, at 1.5625 um per motor step (10 mm per 6400-step
-' revolution, the Y stage of the shipped Setup.xbct), and keeps the readings of a measurement run to give a
-' six-point fit of the error against the expected position.
+' board 1, axis 2) since Initialize or StartMeasurement: 1.5625 um per motor step (10 mm per 6400-step
+' revolution, the Y stage of the shipped Setup.xbct) plus the stage's lead screw error, 2 um once per 10 mm
+' turn and 10 um per 100 mm of travel, which the motor's own encoder cannot see. It keeps the readings of a
+' measurement run to give a six-point fit of the error against the expected position.
 Namespace ISIExtEnc
     Public Class Application
         Private Declare Function flex_read_pos_rtn Lib "FlexMotion32.dll" (ByVal boardID As Short, ByVal axis As Short, ByRef position As Integer) As Integer
@@ -20,6 +21,12 @@ Namespace ISIExtEnc
             Return pos
         End Function
 
+        ''' <summary>Where the stage really is, in mm, for a motor position in steps.</summary>
+        Private Shared Function StageMM(ByVal steps As Integer) As Double
+            Dim nominal As Double = steps * MicronsPerStep / 1000.0
+            Return nominal + (2.0 * Math.Sin(2 * Math.PI * nominal / 10.0) + 0.1 * nominal) / 1000.0
+        End Function
+
         Public Sub Initialize()
             Zero = StageSteps()
             Readings.Clear()
@@ -32,7 +39,7 @@ Namespace ISIExtEnc
 
         ''' <summary>The stage travel in mm; AtPos (mm) is the position expected there, kept with the reading.</summary>
         Public Function Measure(ByVal AtPos As Single, ByVal EncErr As Single) As Double
-            Dim mm As Double = (StageSteps() - Zero) * MicronsPerStep / 1000.0
+            Dim mm As Double = StageMM(StageSteps()) - StageMM(Zero)
             Readings.Add({AtPos, mm})
             Show("Position " & mm.ToString("F4") & " mm, expected " & AtPos.ToString("F4") & " mm")
             Return mm
@@ -76,7 +83,7 @@ Namespace ISIExtEnc
                 Readout = New Label With {.Dock = DockStyle.Fill}
                 Window.Controls.Add(Readout)
             End If
-            Show("Position " & ((StageSteps() - Zero) * MicronsPerStep / 1000.0).ToString("F4") & " mm")
+            Show("Position " & (StageMM(StageSteps()) - StageMM(Zero)).ToString("F4") & " mm")
             Window.Show()
         End Sub
 

@@ -25,7 +25,9 @@ Public Module ADOUtils
         Next
         If sec Is Nothing Then
             If Not Create Then Return Nothing
-            sec = ds.Tables("Section").Rows.Add(Section)
+            sec = ds.Tables("Section").NewRow()
+            sec("Name") = Section
+            ds.Tables("Section").Rows.Add(sec)
         End If
         For Each r As DataRow In sec.GetChildRows("Section_Setting")
             If String.Equals(CStr(r("Name")), Name, StringComparison.OrdinalIgnoreCase) Then Return r

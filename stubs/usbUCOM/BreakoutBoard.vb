@@ -1,7 +1,8 @@
 ' Stand-in for the USB breakout board behind usbUCOM (a device), simulated. The boards, their switch inputs and
 ' the contents of their serial EEPROMs live in usbUCOM.Boards.xml beside the program (shipped in stubs/usbUCOM);
 ' EEPROM writes are saved back there, and the switch inputs are read again whenever the file changes, so editing
-' it while the program runs presses EMO, opens the cover, turns the service key or switches the 4xDriver off.
+' it while the program runs presses EMO, opens the cover, turns the service key, switches the 4xDriver off or
+' changes the temperature and the nozzle sensor's voltage.
 ' Registers (16 bit):
 '   write 0 valves; 1, 3, 4 kept; 5 bit 0 reset (rising edge clears the safety latches);
 '   write 2 or 34 the serial interface: bits 0-3 device address, bit 4 enable (a rising edge starts a transfer
@@ -139,6 +140,7 @@ Friend Class BreakoutBoard
                 Dim wasOn As Boolean = (Wr(2) And &H10) <> 0, isOn As Boolean = (data And &H10) <> 0
                 If wasOn AndAlso Not isOn AndAlso ActiveDevice IsNot Nothing Then ActiveDevice.Finish() : ActiveDevice = Nothing
                 If isOn AndAlso Not wasOn Then
+                    RefreshInputs()
                     Devices.TryGetValue(data And &HF, ActiveDevice)
                     If ActiveDevice IsNot Nothing Then ActiveDevice.Start()
                 End If
