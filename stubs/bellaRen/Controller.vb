@@ -37,7 +37,7 @@ Public Class Controller
     ''' <summary>The active set in the controller's RAM (36 bytes: the stage parameters, EEPROM bytes 4 to 39).</summary>
     Public Active(35) As Byte
     ''' <summary>The full block (2560 bytes) the controller last read from the stage EEPROM.</summary>
-    Public Full(2559) As Byte
+    Private ReadOnly Full(2559) As Byte
 
     Private ReadOnly Regs As New Dictionary(Of Integer, Integer)
     Private ReadOnly BusyUntil As New Dictionary(Of Integer, DateTime)

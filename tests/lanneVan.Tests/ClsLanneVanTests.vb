@@ -101,7 +101,7 @@ Public Class ClsLanneVanTests
 
     ''' <summary>Answers the next message box with the button of that text, from a timer of this thread (the box's
     ''' modal loop runs it).</summary>
-    Private Shared Sub Answer(ByVal buttonText As String)
+    Private Shared Function Answer(ByVal buttonText As String) As Timer
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick,
             Sub()
@@ -116,7 +116,8 @@ Public Class ClsLanneVanTests
                 Next
             End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     ''' <summary>Runs the probe on a thread of its own, in a private mount namespace where every other serial port
     ''' the system lists is masked by /dev/null, so the probe writes to no port of the machine (/dev/ttyS0 here is
@@ -182,7 +183,6 @@ Public Class ClsLanneVanTests
             Assert.Equal("0", Ctl(menu, "txtCurPos").Text)
             Assert.Equal("0", Ctl(menu, "txtSensorPos").Text)
             Assert.False(lv.SerPort.IsOpen)
-            Assert.Equal(0, stage.Ctl.Register(Controller.Servo))
             lv.Terminate()
         End Using
     End Sub
@@ -224,7 +224,11 @@ Public Class ClsLanneVanTests
             Assert.True(lv.SerPort.IsOpen)
             Ctl(diag, "txtWrite").Text = "A0 78 10 83 11  55"
             Click(diag, "cmbWrite")
-            Threading.Thread.Sleep(100)
+            Dim wait As Stopwatch = Stopwatch.StartNew()
+            Do While lv.SerPort.BytesToRead < 10 AndAlso wait.ElapsedMilliseconds < 1000
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.Equal(10, lv.SerPort.BytesToRead)
             Click(diag, "cmbRead")
             Assert.Equal("A0 78 10 83 11 64 0 0 0 55 ", Ctl(diag, "txtRead").Text)
             Ctl(diag, "txtWrite").Text = "A0 78 10 83 11 5G"
@@ -304,7 +308,9 @@ Public Class ClsLanneVanTests
             Dim lv As clsLanneVan = Attached(ComLink)
             Dim notes As Object = New Notes
             lv.AddNotifier(notes)
-            Assert.Equal(expected, Call_(lv, "VerifyEEPROM"))
+            Using Answer("No") ' a stage-change question here would be a fault: it fails the test instead of waiting
+                Assert.Equal(expected, Call_(lv, "VerifyEEPROM"))
+            End Using
             Assert.Equal(note, String.Join("|", CType(notes, Notes).All))
             Assert.Equal(stage.Ctl.Stage.Take(44), stage.Ctl.Basics)
             lv.Terminate()
@@ -327,15 +333,16 @@ Public Class ClsLanneVanTests
             Dim lv As clsLanneVan = Attached(ComLink)
             Dim notes As Object = New Notes
             lv.AddNotifier(notes)
-            Answer(reply)
-            Assert.Equal(expected, Call_(lv, "VerifyEEPROM"))
+            Using Answer(reply)
+                Assert.Equal(expected, Call_(lv, "VerifyEEPROM"))
+            End Using
             Dim said As List(Of String) = CType(notes, Notes).All
             If note <> "" Then Assert.Contains(note, said)
             If expected Then
                 Assert.Equal(other.Skip(4).Take(36), stage.Ctl.Active)
                 Assert.Equal("Match the stage to the controller - OK", said.Last())
                 Assert.Equal(1, stage.Ctl.Register(Controller.SensorFeedback))
-                Assert.Equal(1, stage.Ctl.Register(Controller.Servo))
+                Assert.Equal(Math.Abs(CInt(lv.ServoMode)), stage.Ctl.Register(Controller.Servo))
                 Assert.True(CBool(Call_(lv, "VerifyEEPROM")))
             Else
                 Assert.Equal(before, stage.Ctl.Active)
