@@ -31,6 +31,7 @@ Public Class Report
     Public Function Prepare() As Boolean
         If Template Is Nothing Then Throw New InvalidOperationException("No report loaded")
         Pages.Clear()
+        Dim title As New List(Of String)
         Dim lines As New List(Of String)
         Dim header As New List(Of String)
         Dim current As New Dictionary(Of String, DataRow)(StringComparer.OrdinalIgnoreCase)
@@ -38,8 +39,8 @@ Public Class Report
             For Each band As XElement In page.Elements()
                 Select Case band.Name.LocalName
                     Case "ReportTitleBand"
-                        lines.Add(BandLine(band, current))
-                        lines.Add("")
+                        title.Add(BandLine(band, current))
+                        title.Add("")
                     Case "PageHeaderBand"
                         header.Add(BandLine(band, current))
                     Case "DataBand"
@@ -47,13 +48,17 @@ Public Class Report
                 End Select
             Next
         Next
-        ' Pages of LinesPerPage lines, each starting with the page header.
-        Dim body As Integer = LinesPerPage - header.Count
-        For start As Integer = 0 To Math.Max(lines.Count - 1, 0) Step body
-            Dim pg As New List(Of String)(header)
-            pg.AddRange(lines.Skip(start).Take(body))
-            Pages.Add(pg)
+        ' Pages of LinesPerPage lines, each starting with the page header; the first page starts with the title.
+        Dim pg As New List(Of String)(title)
+        pg.AddRange(header)
+        For Each line As String In lines
+            If pg.Count >= LinesPerPage Then
+                Pages.Add(pg)
+                pg = New List(Of String)(header)
+            End If
+            pg.Add(line)
         Next
+        Pages.Add(pg)
         If Preview IsNot Nothing Then Preview.SetPages(Pages)
         Return True
     End Function
