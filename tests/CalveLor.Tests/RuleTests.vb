@@ -228,6 +228,34 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub R09_RestoreAndReadFromFile_TakeTheSavedImageIntoTheReadColumn()
+        Using op As New Answerer
+            Dim ee As EEPROM = Rig.Ctl.BkBoard.mainEEPROM
+            Rig.Drv.ShowUserMenu()
+            Dim f As Form = Rig.FindForm("frmDiagnostic")
+            Try
+                Rig.Ctrl(Of ComboBox)(f, "cmbEEPROM").SelectedIndex = 0
+                For Each r As DataRow In ee.EEImg.Rows
+                    r(2) = ""
+                Next
+                Rig.Ctrl(Of Button)(f, "cmdEEPROMRestore").PerformClick()
+                Assert.Equal("MTNDIST1", ee.EEGetReadField(0))
+                Assert.Equal("BarCont", ee.EEGetReadField(20))
+                For Each r As DataRow In ee.EEImg.Rows
+                    r(2) = ""
+                Next
+                Rig.Ctrl(Of CheckBox)(f, "chkReadFromFile").Checked = True
+                Rig.Ctrl(Of Button)(f, "btnEERead").PerformClick()
+                Assert.Equal("MTNDIST1", ee.EEGetReadField(0))
+                Assert.Equal("BarCont", ee.EEGetReadField(20))
+                Assert.Empty(op.Messages)
+            Finally
+                f.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Z_Terminate_ClosesTheWindowAndLeavesTheStagesShutDown()
         Using op As New Answerer
             Dim d As Driver = Rig.Drv
