@@ -2,6 +2,8 @@
 
 ''' <summary>The routines of modMain the jobs rest on, on a tester and bar built from their defaults.</summary>
 Public Class ModMainTests
+    Implements IDisposable
+
     Public Sub New()
         SkipReadingFromISITester = True
         objTester = New clsTester
@@ -49,6 +51,15 @@ Public Class ModMainTests
         Assert.Equal(3S, GetGradePurposeNumber("FAIL"))
         res.PASSLIST.Add(2)
         Assert.Equal(6S, GetGradePurposeNumber("PASS"))
+        QST = Nothing
+    End Sub
+
+    ''' <summary>The module's globals back as a start finds them.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        TrayTypes.Clear()
+        TraysList.Clear()
+        objTester = Nothing
+        objBar = Nothing
         QST = Nothing
     End Sub
 End Class
