@@ -76,7 +76,7 @@ Friend Module modMain
     Public gfConfirmAlignment As New frmConfirmAlignment
     Public gfrConfirmAlignUR As Short  '1 abort, 2 proceed, 3 retest
     Public gfInputSN As frmInputSN
-    Public ProductionTestCompleteForm As frmProductionComplete
+    Public ProductionTestCompleteForm As New frmProductionComplete
     Public gfAbout As frmAbout
     Public gfBar As frmBar
     Public gfDiagnostics As frmDiagnostics
@@ -125,10 +125,11 @@ Friend Module modMain
     End Enum
 
     ''' <summary>
-    ''' The host's security levels (QuasiParameters.SecurityLevel): 0 production, 1 service.
+    ''' The host's security levels (QuasiParameters.SecurityLevel): 0 the production operator, who starts a
+    ''' production run from the operator window, 1 service.
     ''' </summary>
     Public Enum ESecurityLevels As Short
-        eAmmity = 1
+        eAmmity = 0
     End Enum
 
     ''' <summary>

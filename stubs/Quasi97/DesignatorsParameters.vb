@@ -14,7 +14,14 @@ Public Class clsDesignatorsParameters
 
     ''' <summary>Clears the table and sizes it to the host's heads.</summary>
     Public Sub RedimDesignators()
-        Designators = New clsXarrayShell(Math.Max(Host.SystemParameters.NumberOfHeads, 1), 5)
+        Dim rows As Integer = Math.Max(Host.SystemParameters.NumberOfHeads, 1)
+        If Designators Is Nothing Then Designators = New clsXarrayShell(rows, 5)
+        Designators.Resize(rows)
+        For r As Integer = 0 To rows - 1
+            For c As Integer = 0 To 4
+                Designators(r, c) = Nothing
+            Next
+        Next
     End Sub
 
     ''' <summary>The table by device and column; HdSerNumber(dev, column) reads or sets one entry.</summary>

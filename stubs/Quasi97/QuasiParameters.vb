@@ -108,6 +108,8 @@ Public Class clsQuasiParameters
             For hd As Short = 0 To CShort(Host.SystemParameters.NumberOfHeads - 1)
                 If AbortTest Then Exit For
                 If CBool(Host.OptionsParameters.hdSelect(hd, 1)) Then TestHead(opts, hd)
+                ' An option may ask to test the device again from its first head.
+                If Host.TestSequencer.StartOverProductionTest Then Host.TestSequencer.StartOverProductionTest = False : hd = -1S
             Next
             For Each o As Object In opts
                 o.ProductionTestEvents_RunTestTerminate()
@@ -182,10 +184,17 @@ Public Class clsQuasiParameters
         For Each o As Object In opts
             o.GradeHeadTerminate(grade)
         Next
+        CountConsecutiveFailures(opts, ch, result.FAILLIST.Count > 0)
         Dim dev As Integer = 0
         For h As Integer = 0 To hd - 1
             If CBool(Host.OptionsParameters.hdSelect(h, 1)) Then dev += 1
         Next
+        ' The part ID of the head, as the options may complete it.
+        Dim partID As String = CStr(Host.DesignatorsParameters.HdSerNumber(dev, 1))
+        For Each o As Object In opts
+            o.FillOutPartIDTerminate(hd, partID)
+        Next
+        Host.DesignatorsParameters.HdSerNumber(dev, 1) = partID
         result.AddResult("Serial Number", Host.DesignatorsParameters.HdSerNumber(dev, 1), 0)
         result.AddResult("Comments", Host.SystemParameters.Comments, 0)
         History.Add(result)

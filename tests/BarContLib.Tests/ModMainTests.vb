@@ -3,6 +3,7 @@
 ''' <summary>The routines of modMain the jobs rest on, on a tester and bar built from their defaults.</summary>
 Public Class ModMainTests
     Implements IDisposable
+    Private ReadOnly Saved As Object() = {objTester, objBar, objMotion, QST, TrayTypes.ToList(), TraysList.ToList()}
 
     Public Sub New()
         SkipReadingFromISITester = True
@@ -54,12 +55,15 @@ Public Class ModMainTests
         QST = Nothing
     End Sub
 
-    ''' <summary>The module's globals back as a start finds them.</summary>
+    ''' <summary>The module's globals back as they were (a started driver's, or none).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        objTester = CType(Saved(0), clsTester)
+        objBar = CType(Saved(1), clsBar)
+        objMotion = CType(Saved(2), clsMotion)
+        QST = CType(Saved(3), Quasi97.Application)
         TrayTypes.Clear()
+        TrayTypes.AddRange(CType(Saved(4), List(Of clsTray)))
         TraysList.Clear()
-        objTester = Nothing
-        objBar = Nothing
-        QST = Nothing
+        TraysList.AddRange(CType(Saved(5), List(Of clsTray)))
     End Sub
 End Class

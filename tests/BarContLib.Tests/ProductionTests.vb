@@ -1,0 +1,46 @@
+''' <summary>BC3: the production run as the host stand-in drives it.</summary>
+Public Class ProductionTests
+    Public Sub New()
+        DriverHost.Start()
+    End Sub
+
+    ''' <summary>The records (serial, outcome) of one row of a tray map file, Trays\n.txt.</summary>
+    Private Shared Function TrayRow(ByVal tray As Integer, ByVal row As Integer) As String()
+        Dim text As String = IO.File.ReadAllText(IO.Path.Combine(AppDataPath, "Trays", tray & ".txt"))
+        Return Enumerable.Range(0, 4).Select(Function(c) text.Substring((row * 4 + c) * 40 + 6, 32).Trim() & "/" & text.Substring((row * 4 + c) * 40 + 38, 2).Trim()).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ProductionRun_ProbesGradesAndSortsEveryBar()
+        Dim q As Quasi97.Application = DriverHost.Q
+        q.SystemParameters.PartID = "000100"
+        DriverHost.Drv.ShowUserMenu()
+        gFROperator.btnClose.PerformClick()
+        Assert.True(DialogAnswerer.WaitFor(Function() Not q.QuasiParameters.Start, 120000))
+        Assert.Equal("COMPLETE", q.GetMainModNew.ProductionNotice)
+        ' Four bars of four sliders, graded by the resistance the front-end board measured, serial numbers counted
+        ' along each bar from the part ID.
+        Dim h As List(Of Quasi97.ResultNet) = q.QuasiParameters.History
+        Assert.Equal(16, h.Count)
+        Dim sortRow As Integer = 0
+        For bar As Integer = 0 To 3
+            Dim heads = h.Skip(bar * 4).Take(4).ToList()
+            Dim expected(3) As String
+            For s As Integer = 0 To 3
+                Dim res As Double = CDbl(heads(s).GetResult("Resistance"))
+                Assert.Equal(If(res >= 20 And res <= 400, "PASS", "FAIL"), heads(s).Grade)
+                Assert.Equal("00010" & s, heads(s).GetResult("Serial Number"))
+                expected(s) = "00010" & s & "/" & If(heads(s).Grade = "PASS", "4", "3")
+            Next
+            ' A bar with half its sliders failed goes to the sort tray, any other back to its place.
+            If heads.Where(Function(r) r.Grade = "FAIL").Count() >= 2 Then
+                Assert.Equal(expected, TrayRow(2, sortRow))
+                Assert.Equal("----------/0", TrayRow(1, bar)(0))
+                sortRow += 1
+            Else
+                Assert.Equal(expected, TrayRow(1, bar))
+            End If
+        Next
+        Assert.True(sortRow > 0)
+    End Sub
+End Class
