@@ -272,8 +272,8 @@ Friend Class frmOperator
             If gfMainFinished = False Or gfOpFinished = False Then Exit Sub
             ' The text boxes hold 1-based positions, and RC is zero-based. Math.Abs makes "-3" act
             ' like "3", giving index 2. An empty box gives Val 0 and so -1.
-            RC.X = Math.Abs(Val(txtSliderY(Index).Text)) - 1
-            RC.Y = Math.Abs(Val(txtSliderX(Index).Text)) - 1
+            RC.X = Math.Abs(Val(txtSliderX(Index).Text)) - 1
+            RC.Y = Math.Abs(Val(txtSliderY(Index).Text)) - 1
             ' The channel tray combos are offset by 2: channel 0 uses _cmbTrayNum_2 and channel 1
             ' uses _cmbTrayNum_3. These combos have no "ALL" entry, so SelectedIndex is the
             ' zero-based tray index.
@@ -888,9 +888,9 @@ Friend Class frmOperator
     Private Sub txtSliderX_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles _txtSliderX_0.Validating, _txtSliderX_1.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim Index As Short = Array.IndexOf(txtSliderX, eventSender)
-        'Max Cols in tray
+        'Max Rows in tray
 
-        If Math.Abs(Val(txtSliderX(Index).Text)) > Trays(cmbTrayNum(2 + Index).SelectedIndex).Columns Then
+        If Math.Abs(Val(txtSliderX(Index).Text)) > Trays(cmbTrayNum(2 + Index).SelectedIndex).Rows Then
             Cancel = True
         End If
         eventArgs.Cancel = Cancel
@@ -899,9 +899,9 @@ Friend Class frmOperator
     End Sub
     Private Sub txtSliderY_Validating(ByVal eventSender As Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles _txtSliderY_0.Validating, _txtSliderY_1.Validating
         Dim Index As Short = Array.IndexOf(txtSliderY, eventSender)
-        'Max Rows in tray
+        'Max Cols in tray
 
-        If Math.Abs(Val(txtSliderY(Index).Text)) > Trays(cmbTrayNum(2 + Index).SelectedIndex).Rows Then
+        If Math.Abs(Val(txtSliderY(Index).Text)) > Trays(cmbTrayNum(2 + Index).SelectedIndex).Columns Then
             eventArgs.Cancel = True
         End If
 

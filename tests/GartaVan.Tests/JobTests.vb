@@ -32,7 +32,7 @@ Public Class JobTests
         Dim d As Driver = Rig.Drv
         Using op As New Answerer
             Dim start As Integer = Rig.Host.QuasiParameters.History.Count
-            Rig.Raise(gfOperator, "cmbStartTest_Click")
+            Rig.Ready() : Rig.Raise(gfOperator, "cmbStartTest_Click")
             Assert.True(Rig.WaitFor(Function() Not Rig.Host.QuasiParameters.Start, 120000))
             Assert.Equal("", String.Join(vbLf, op.Messages))
             Dim heads As List(Of Quasi97.ResultNet) = Rig.Host.QuasiParameters.History.Skip(start).ToList()
@@ -59,5 +59,221 @@ Public Class JobTests
             Next
             Assert.Equal(4, placed)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV4_OperatorWindow_LoadsAChannelAndSortsByRowAndColumn()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Using ans As New Answerer
+            ans.Answer = Function(m) DialogResult.Yes
+            Rig.Raise(op, "frmOperator_Activated")
+            ' Load channel 0 from input tray row 2, column 1, then unload it to row 2, column 2 of the same tray.
+            op._cmbTrayNum_2.SelectedIndex = 0
+            op._txtSliderX_0.Text = "2" : op._txtSliderY_0.Text = "1"
+            Rig.Ready() : Rig.Raise(op, "cmdLoad_Click", op._cmdLoad_0)
+            Assert.True((objMotion.CurrentState And 2) <> 0, String.Join(vbLf, ans.Messages))
+            Assert.Equal(New Drawing.Point(1, 0), objMotion(0).RC)
+            Assert.Null(Trays(0).GetSliderState(0, New Drawing.Point(1, 0)))
+            Trays(0).SetSliderState(0, New Drawing.Point(1, 1), Nothing)   ' that pocket's slider taken off the tray
+            op._txtSliderY_0.Text = "2"
+            Rig.Ready() : Rig.Raise(op, "cmdUnload_Click", op._cmdUnload_0)
+            Assert.Equal(0, objMotion.CurrentState And 2)
+            Assert.NotNull(Trays(0).GetSliderState(0, New Drawing.Point(1, 1)))
+            ' Sort: every slider of the input tray to the OCR reject tray, by row and column.
+            Rig.Raise(op, "frmOperator_Activated")
+            op.cmbSortOption.SelectedIndex = clsMotion.SortOptEnum.RowCol
+            op._cmbTrayNum_0.SelectedIndex = 1
+            op._cmbTrayNum_1.SelectedIndex = 4
+            op.cmbTestOutcome.SelectedIndex = 0
+            Rig.Raise(op, "cmdSelect_Click")
+            Rig.Raise(op, "cmdStartSort_Click")
+            Assert.True(Rig.WaitFor(Function() Not op.tmrSort.Enabled, 60000))
+            Assert.Equal("Manual Sort COMPLETE", gfProductionTestComplete.MainMessage.Text)
+            Assert.Empty(ans.Messages)
+        End Using
+        Dim total, n As Short
+        Trays(0).CalculateNumberofSliders(0, total, n)
+        Assert.Equal(0S, total)
+        Trays(3).CalculateNumberofSliders(3, total, n)
+        Assert.Equal(3S, total)
+    End Sub
+
+    <Fact>
+    Public Sub GV4_OperatorWindow_PasswordOpensTheEngineerTabs()
+        Dim d As Driver = Rig.Drv
+        Dim op As frmOperator = gfOperator
+        objTester.TechPassword = "tech"
+        Try
+            PasswordEntered = ""
+            op.UpdateTabs()
+            Assert.False(op.tabEngineer.Enabled)
+            Using ans As New Answerer
+                ans.OnForm = Rig.TypePassword("wrong")
+                Rig.Raise(op, "TabMoreFeatures_DblClick")
+                Assert.False(op.tabEngineer.Enabled)
+                ans.OnForm = Rig.TypePassword("tech")
+                Rig.Raise(op, "TabMoreFeatures_DblClick")
+                Assert.True(op.tabEngineer.Enabled)
+                Assert.True(op.tabService.Enabled)
+            End Using
+        Finally
+            objTester.TechPassword = ""
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GV5_EngineeringWindow_JogsPicksUpAndPutsDown()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        Using ans As New Answerer
+            d.ShowDiagnostics()
+            Dim m As frmMain = gfMain
+            Dim x0 As Single = objCont.CurrentPos(1)
+            m.txtStepX.Text = "500"
+            Rig.Ready() : Rig.Raise(m, "btnMoveRight_Click")
+            Assert.Equal(500, Math.Abs(objCont.CurrentPos(1) - x0), 0)
+            m.cmbTrayNum.SelectedIndex = 0
+            m.txtSliderX.Text = "1" : m.txtSliderY.Text = "1"
+            Rig.Ready() : Rig.Raise(m, "cmdPickUp_Click")
+            Assert.NotEqual(0, objMotion.CurrentState And 1)
+            Assert.Null(Trays(0).GetSliderState(0, New Drawing.Point(0, 0)))
+            m.cmbTrayNum.SelectedIndex = 1
+            Rig.Ready() : Rig.Raise(m, "cmdPutDown_Click")
+            Assert.Equal(0, objMotion.CurrentState And 1)
+            Assert.NotNull(Trays(1).GetSliderState(1, New Drawing.Point(0, 0)))
+            ' File menu: the slider setup saved under another name opens again.
+            Dim copy As String = IO.Path.Combine(Rig.AppData, "Copy.stpx")
+            objSliderType.SliderSizeZ = 260
+            objSliderType.Save(copy)
+            objSliderType.SliderSizeZ = 230
+            Assert.True(OpenBarSetup(copy))
+            Assert.Equal(260.0F, objSliderType.SliderSizeZ)
+            Assert.True(OpenBarSetup(IO.Path.Combine(Rig.AppData, "Generic.stpx")))
+            Assert.Empty(ans.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV6_SetupWindows_SaveWhatTheyShow()
+        Dim d As Driver = Rig.Drv
+        Using ans As New Answerer
+            ' Tester options: a value changed in the window is in AlveTec.XML after Save.
+            GShowForm(gfTester)
+            objTester.CoverTouchThreshold = 75
+            gfTester.cmdSave.PerformClick()
+            Dim t As New clsTester
+            Assert.Equal(75.0, t.CoverTouchThreshold)
+            ' Tray setup: the pitch typed into the window is in the tray setup file after Save.
+            GShowForm(gfTray)
+            gfTray.txtXSliderPitch.Text = "2100"
+            Rig.Raise(gfTray, "txtXSliderPitch_Leave")
+            gfTray.cmdSave.PerformClick()
+            Dim tr As New clsTray
+            tr.OpenTray(objTester.TraySetup)
+            Assert.Equal(2100.0F, tr.XSliderPitch)
+            ' Slider setup: a size typed into the window is in the slider setup after Save.
+            GShowForm(gfSliderSetup)
+            gfSliderSetup.txtSliderSizeX.Text = "900"
+            gfSliderSetup.txtSliderSizeX.Focus()
+            Rig.Raise(gfSliderSetup, "GenericTextLeave", gfSliderSetup.txtSliderSizeX)
+            gfSliderSetup.cmdSave.PerformClick()
+            Dim s As New clsSlider
+            s.ReadFromSetupFile(objSliderType.Filename)
+            Assert.Equal(900.0F, s.SliderSizeX)
+            ' Serial numbers: the accept score typed into the window is saved too.
+            GShowForm(gfSNSetup)
+            gfSNSetup.txtAcceptScore.Text = "65"
+            Rig.Raise(gfSNSetup, "txtacceptscore_checkedChanged")
+            gfSNSetup.cmdSave.PerformClick()
+            s.ReadFromSetupFile(objSliderType.Filename)
+            Assert.Equal(65.0, s.SNAcceptScore)
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV7_TrayMap_SkipsExportsAndRereads()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        Using ans As New Answerer
+            ans.Answer = Function(m) DialogResult.Yes
+            GShowForm(gfTrayMap)
+            Dim map As frmTrayMap = gfTrayMap
+            map.ShowForSort = False
+            map.ShowTray = 0
+            ' Skip row 1, column 2 of the input tray: the map file then has no slider there.
+            map.lv.ClearSelection()
+            map.lv.Rows(0).Cells(2).Selected = True
+            Rig.Raise(map, "cmdSkip_Click")
+            Rig.Raise(map, "cmdReread_Click")
+            Assert.Equal(0S, Trays(0).GetSliderState(0, New Drawing.Point(0, 1)).TestOutComeNumeric)
+            Rig.Raise(map, "cmdExportExcel_Click")
+            Dim csv() As String = IO.File.ReadAllLines(IO.Path.Combine(Rig.AppData, "Trays", "Input.CSV"))
+            Assert.Equal(4, csv.Length)
+            Assert.Equal("UNKNOWN,1,1,2,0", csv(1))
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV8_Diagnostics_RunsThePneumaticsTest()
+        Dim d As Driver = Rig.Drv
+        Using ans As New Answerer
+            ans.Answer = Function(m) If(m.Contains("abort"), DialogResult.No, DialogResult.OK)
+            GShowForm(gfDiagnostics)
+            Rig.Raise(gfDiagnostics, "cmdTestVacuumSense_Click")
+            Assert.Equal("Basic pneumatics Test PASSED!", ans.Messages.Last())
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV9_BiasSignPinReverseAcceleratorsAndProbeCardCounts()
+        Dim d As Driver = Rig.Drv
+        ' A down slider whose bias direction is inverted gets the negated bias and reads back the requested sign.
+        objMotion.SliderType = 0
+        objSliderType.DownHdBiasDir = 1
+        Dim bias As Single = 5
+        d.SetBiasInitiate(0, bias)
+        Assert.Equal(-5.0F, bias)
+        d.GetBiasTerminate(0, bias)
+        Assert.Equal(5.0F, bias)
+        objSliderType.DownHdBiasDir = 0
+        ' Pin reverse: a transverse result whose slope has the wrong sign is marked "1".
+        objSliderType.PinReverse = 1
+        objSliderType.DownSlope = 0
+        Dim trans As Quasi97.TestShell = Rig.Host.QuasiParameters.TestObj("Transverse", 1)
+        Assert.True(trans.colResultNames.Contains("Pin Reverse"))
+        trans.colResults.Clear()
+        Dim r As New Quasi97.ResultNet
+        r.AddResult("Slope (uV/Oe)", "-12.5", 0)
+        trans.colResults.Add(r)
+        d.SingleTestGradeTestInitiate(trans, 0)
+        Assert.Equal("1", r.GetResult("Pin Reverse"))
+        objSliderType.PinReverse = 0
+        ' The video shortcut key from the host's production window turns the camera view on.
+        objTester.VideoShortcutOn = Keys.F1
+        d.ProductionFormKeyDown(CShort(Keys.F1), 0)
+        Assert.True(objVideo.Screen)
+        objVideo.Screen = False
+        ' Probe-card counters: one count per newly probed slider, due at the verification interval.
+        objTester.EnableProbeCardMaintenance = True
+        objTester.ProbeLifeTime = clsTester.FreqEnum.sliders
+        objTester.VerificationInterval = 1
+        objTester.ResetAllCounters()
+        Assert.False(ProbeCardTime())
+        objMotion(0) = New clsSliderDescription
+        objMotion.CurrentState = objMotion.CurrentState Or 2S
+        IncrementProbeCardCounter()
+        IncrementProbeCardCounter()
+        Assert.Equal(1, objTester.SliderCH0Counter)
+        Assert.True(ProbeCardTime())
+        objMotion.CurrentState = objMotion.CurrentState And Not 2S
+        objMotion(0) = Nothing
+        objTester.EnableProbeCardMaintenance = False
+        objTester.ResetAllCounters()
     End Sub
 End Class

@@ -9,8 +9,8 @@ Imports Xunit.Sdk
 ''' <summary>
 ''' Puts the shipped data in place (the handler's and the motion driver's AppDataPath, the boards' data file beside
 ''' the program), with the input tray cut to a few sliders, and starts the handler as the host does: the host
-''' stand-in creates "GartaVan.Driver" for "Main" (which gets the motion driver and the camera) and then opens its
-''' setup (OpenSetupFileTerminate), choosing the one setup file in the list.
+''' stand-in creates "GartaVan.Driver" for "Main" (which gets the motion driver and the camera), opens its setup
+''' (OpenSetupFileTerminate), choosing the one setup file in the list, and shows its user menu.
 ''' </summary>
 Public Module Rig
     Public ReadOnly AppData As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData), "Northwind Metrology", "BlazerX5")
@@ -59,6 +59,7 @@ Public Module Rig
                     Host.HOptionManager.RegisterFunction("AlignVideo", "AlignVideo.VideoDriver", "AlignVideo")
                     lDriver = CType(Host.HOptionManager.GetPointerByNameNET("GartaVan.Driver", "Main").GetHandle(), Driver)
                     lDriver.OpenSetupFileTerminate("", Nothing)
+                    lDriver.ShowUserMenu()
                     StartMessages.AddRange(op.Messages)
                 End Using
             End If
@@ -76,6 +77,33 @@ Public Module Rig
         lst.SelectedIndex = 0
         Ctrl(Of Button)(f, "OKButton").PerformClick()
         Return True
+    End Function
+
+    ''' <summary>Every tray map as after a tray change: input trays full, the others empty (and the map files so).</summary>
+    Public Sub ResetTrays()
+        For Each t As clsTray In TrayTypes
+            t.ReadSliderMap(True, True)
+        Next
+    End Sub
+
+    ''' <summary>Waits until the windows accept the next command (their debounce timers have run out).</summary>
+    Public Sub Ready()
+        WaitFor(Function() gfOpFinished And gfMainFinished, 5000)
+    End Sub
+
+    ''' <summary>Shows a form as its window gaining focus does (no window manager runs here).</summary>
+    Public Sub Activate(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers the password window (frmPassword) with the given entry.</summary>
+    Public Function TypePassword(ByVal entry As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If f.Name <> "frmPassword" Then Return False
+                   Ctrl(Of TextBox)(f, "txtPassword").Text = entry
+                   Ctrl(Of Button)(f, "cmdOK").PerformClick()
+                   Return True
+               End Function
     End Function
 
     Public Function FindForm(ByVal name As String) As Form
@@ -100,7 +128,8 @@ Public Module Rig
     ''' <summary>Calls a form's event handler by name, as the control's event does.</summary>
     Public Sub Raise(ByVal f As Object, ByVal handler As String, Optional ByVal sender As Object = Nothing)
         Try
-            f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(f, {sender, EventArgs.Empty})
+            Dim m As MethodInfo = f.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+            m.Invoke(f, If(m.GetParameters().Length = 0, Nothing, {sender, EventArgs.Empty}))
         Catch ex As TargetInvocationException
             Throw ex.InnerException
         End Try
