@@ -512,6 +512,7 @@ Public Class Driver
                 QST.QuasiParameters.ConnectDevice(0)
                 objMotion.UnProbe(1)
 
+                If gfConfirmAlignment.IsDisposed Then gfConfirmAlignment = New frmConfirmAlignment
                 gfConfirmAlignment.ShowMessage( _
                 "Quasi97 shows that " & myThresh & " consecutive sliders on" & _
                 " CH " & (state - 1) & " failed. " & "Please confirm alignment and click to continue.")

@@ -10,13 +10,21 @@ Public Class ProductionTests
         Return Enumerable.Range(0, 4).Select(Function(c) text.Substring((row * 4 + c) * 40 + 6, 32).Trim() & "/" & text.Substring((row * 4 + c) * 40 + 38, 2).Trim()).ToArray()
     End Function
 
+    ''' <summary>A fresh tray map (every bar untested), then the operator starts the run from the operator window.</summary>
+    Private Shared Sub RunProduction()
+        Dim q As Quasi97.Application = DriverHost.Q
+        objMotion.UpdateSliderMap(True, True)
+        q.QuasiParameters.History.Clear()
+        DriverHost.Drv.ShowUserMenu()
+        gFROperator.btnClose.PerformClick()
+        Assert.True(DialogAnswerer.WaitFor(Function() Not q.QuasiParameters.Start, 120000))
+    End Sub
+
     <Fact>
     Public Sub ProductionRun_ProbesGradesAndSortsEveryBar()
         Dim q As Quasi97.Application = DriverHost.Q
         q.SystemParameters.PartID = "000100"
-        DriverHost.Drv.ShowUserMenu()
-        gFROperator.btnClose.PerformClick()
-        Assert.True(DialogAnswerer.WaitFor(Function() Not q.QuasiParameters.Start, 120000))
+        RunProduction()
         Assert.Equal("COMPLETE", q.GetMainModNew.ProductionNotice)
         ' Four bars of four sliders, graded by the resistance the front-end board measured, serial numbers counted
         ' along each bar from the part ID.
@@ -42,5 +50,36 @@ Public Class ProductionTests
             End If
         Next
         Assert.True(sortRow > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ConsecutiveFailures_AskTheOperatorToConfirmAlignment()
+        Dim q As Quasi97.Application = DriverHost.Q
+        Dim board As Quasi97.cls2xBarG3 = q.Barx2G3Parameters
+        Dim reasons As New List(Of String)
+        ' The operator continues the first time and aborts the second.
+        Dim confirm As Func(Of Form, Boolean) = Function(f)
+                                                    Dim c As frmConfirmAlignment = TryCast(f, frmConfirmAlignment)
+                                                    If c Is Nothing Then Return False
+                                                    reasons.Add(c.lblReasonForMenu.Text)
+                                                    If reasons.Count = 1 Then c.cmdProceed.PerformClick() Else c.cmdAbortTest.PerformClick()
+                                                    Return True
+                                                End Function
+        DriverHost.Dialogs.FormHandlers.Add(confirm)
+        q.OptionsParameters.EnabConsecutiveFailure = True
+        q.OptionsParameters.ConsecutiveFailureLimit = 2
+        board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500
+        Try
+            RunProduction()
+        Finally
+            board.HeadResistanceMin = 10 : board.HeadResistanceMax = 500
+            q.OptionsParameters.EnabConsecutiveFailure = False
+            DriverHost.Dialogs.FormHandlers.Remove(confirm)
+        End Try
+        ' Heads 0 and 2 test on channel 0, heads 1 and 3 on channel 1: the second failure on each channel asks.
+        Assert.Equal({"Quasi97 shows that 2 consecutive sliders on CH 0 failed. Please confirm alignment and click to continue.",
+                      "Quasi97 shows that 2 consecutive sliders on CH 1 failed. Please confirm alignment and click to continue."}, reasons)
+        Assert.Equal(4, q.QuasiParameters.History.Count)
+        Assert.Equal("ABORTED", q.GetMainModNew.ProductionNotice)
     End Sub
 End Class
