@@ -276,4 +276,126 @@ Public Class JobTests
         objTester.EnableProbeCardMaintenance = False
         objTester.ResetAllCounters()
     End Sub
+
+    ' The rules and error paths the jobs rest on.
+
+    <Fact>
+    Public Sub R1_FullGradeTray_AsksForAnEmptyTrayAndCancelStopsTheRun()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        For r As Integer = 0 To Trays(1).Rows - 1
+            For c As Integer = 0 To Trays(1).Columns - 1
+                Trays(1).SetSliderState(1, New Drawing.Point(r, c), New clsSliderDescription)
+            Next
+        Next
+        Dim s As clsSliderDescription = Trays(0).GetSliderState(0, New Drawing.Point(0, 0))
+        s.DestTray = 0 : s.DestRC = s.RC
+        Rig.Host.QuasiParameters.AbortTest = False
+        Using ans As New Answerer
+            ans.Answer = Function(m) DialogResult.Cancel
+            Trays(0).SetSliderNewPosition(4, s)
+            Assert.StartsWith("PASS tray is  Full.", ans.Messages.Single())
+        End Using
+        Assert.True(Rig.Host.QuasiParameters.AbortTest)
+        Assert.Equal(0S, s.DestTray)
+        Rig.Host.QuasiParameters.AbortTest = False
+    End Sub
+
+    <Fact>
+    Public Sub R2_ASliderLeftInAPocket_RefusesTheStart()
+        Dim d As Driver = Rig.Drv
+        objMotion.CurrentState = objMotion.CurrentState Or 2S
+        Try
+            Using ans As New Answerer
+                Rig.Host.QuasiParameters.Start = True
+                Assert.False(Rig.Host.QuasiParameters.Start)
+                Assert.Equal("There Is a slider In one Of the pockets. Please unload the slider first", ans.Messages.Single())
+            End Using
+        Finally
+            objMotion.CurrentState = objMotion.CurrentState And Not 2S
+            objMotion.Startinprogress = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R3_NoVacuumOnTheNozzle_FailsThePickAndCountsIt()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        objTester.ProductionVacuumSense = True
+        ' The board's nozzle sensor follows output 8, so with it off the nozzle senses no slider.
+        objMotion.Valve(clsMotion.USBValveDef.MainPressure) = 0
+        Try
+            Using ans As New Answerer
+                objMotion.ProductionVacuumCounter = 0
+                objMotion.CurrentSlider = Trays(0).GetSliderState(0, New Drawing.Point(0, 0))
+                Assert.False(objMotion.PickUp(0, True, False))
+                Assert.Equal(1S, objMotion.ProductionVacuumCounter)
+                Assert.Equal(0, objMotion.CurrentState And 1)
+                Assert.Empty(ans.Messages)
+            End Using
+        Finally
+            objMotion.Valve(clsMotion.USBValveDef.MainPressure) = 1
+            objTester.ProductionVacuumSense = False
+            objMotion.CurrentSlider = Nothing
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R4_Miscontact_ReprobesThenSkipsTheHead()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        ' Two sliders in the input tray; the probes add 10 ohm, outside ContactResMin..ContactResMax (1..4).
+        Trays(0).SetSliderState(0, New Drawing.Point(1, 0), Nothing)
+        Trays(0).SetSliderState(0, New Drawing.Point(1, 1), Nothing)
+        objTester.ReprobeSliderIfFailed = True
+        objTester.SkipHeadOnMiscontact = True
+        objTester.VerifyCredence = 1
+        Rig.Host.Barx2G3Parameters.ContactResistance = 10
+        Try
+            Using ans As New Answerer
+                Dim start As Integer = Rig.Host.QuasiParameters.History.Count
+                Rig.Host.QuasiParameters.Start = True
+                Assert.True(Rig.WaitFor(Function() Not Rig.Host.QuasiParameters.Start, 120000))
+                Dim heads As List(Of Quasi97.ResultNet) = Rig.Host.QuasiParameters.History.Skip(start).ToList()
+                Assert.Equal({"SKIPPED", "SKIPPED"}, heads.Select(Function(h) h.Grade).ToArray())
+                Assert.Empty(ans.Messages)
+            End Using
+            ' Skipped heads go back to the input tray.
+            Dim total, n As Short
+            Trays(0).CalculateNumberofSliders(0, total, n)
+            Assert.Equal(2S, total)
+        Finally
+            Rig.Host.Barx2G3Parameters.ContactResistance = 2.5
+            objTester.ReprobeSliderIfFailed = False
+            objTester.SkipHeadOnMiscontact = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R5_WithoutLicences_OCRAndTheModelFinderStayOff()
+        Dim d As Driver = Rig.Drv
+        Assert.Equal(0, objVideo.VideoLicenses)
+        Using ans As New Answerer
+            objTester.OCREnable = True
+            objTester.CheckLicenses(objVideo.VideoLicenses)
+            Assert.False(objTester.OCREnable)
+            Assert.Equal("You video driver does not support OCR. OCR Option will be disabled", ans.Messages.Single())
+        End Using
+        objVideo.LoadModel(objTester.TraySetup)
+        Assert.Equal(0S, objVideo.TotalModels())
+        Assert.False(objVideo.FindShift(1, 0, 0))
+    End Sub
+
+    <Fact>
+    Public Sub Z_Terminate_SavesTheRunStatusAndClosesTheWindows()
+        Dim d As Driver = Rig.Drv
+        Using ans As New Answerer
+            d.Terminate()
+            Assert.Empty(ans.Faults)
+        End Using
+        Assert.True(gfOperator.IsDisposed)
+        Dim ds As DataSet = Quasi97.ADOUtils.initXMLDataSet()
+        ds.ReadXml(IO.Path.Combine(Rig.AppData, "AlveTec.XML"))
+        Assert.False(Quasi97.ADOUtils.GetXMLItem(ds, "Tester Specific", "Improper Shutdown", True))
+    End Sub
 End Class
