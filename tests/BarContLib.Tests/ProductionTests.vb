@@ -11,13 +11,19 @@ Public Class ProductionTests
     End Function
 
     ''' <summary>A fresh tray map (every bar untested), then the operator starts the run from the operator window.</summary>
-    Private Shared Sub RunProduction()
+    Private Shared Sub RunProduction(Optional ByVal bars As Integer = 4)
         Dim q As Quasi97.Application = DriverHost.Q
+        For r As Integer = 0 To 3
+            TrayTypes(0).BarList.Rows(r)(1) = r < bars
+        Next
         objMotion.UpdateSliderMap(True, True)
         q.QuasiParameters.History.Clear()
         DriverHost.Drv.ShowUserMenu()
         gFROperator.btnClose.PerformClick()
         Assert.True(DialogAnswerer.WaitFor(Function() Not q.QuasiParameters.Start, 120000))
+        For r As Integer = 0 To 3
+            TrayTypes(0).BarList.Rows(r)(1) = True
+        Next
     End Sub
 
     <Fact>
@@ -70,7 +76,7 @@ Public Class ProductionTests
         q.OptionsParameters.ConsecutiveFailureLimit = 2
         board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500
         Try
-            RunProduction()
+            RunProduction(2)
         Finally
             board.HeadResistanceMin = 10 : board.HeadResistanceMax = 500
             q.OptionsParameters.EnabConsecutiveFailure = False
@@ -81,5 +87,86 @@ Public Class ProductionTests
                       "Quasi97 shows that 2 consecutive sliders on CH 1 failed. Please confirm alignment and click to continue."}, reasons)
         Assert.Equal(4, q.QuasiParameters.History.Count)
         Assert.Equal("ABORTED", q.GetMainModNew.ProductionNotice)
+    End Sub
+
+    <Fact>
+    Public Sub NoBarOnGripper_SkipsTheBarOrStopsTheRun()
+        Dim q As Quasi97.Application = DriverHost.Q
+        ' The gripper's vacuum sensor reads no bar (the board's sensor 8 follows its valve 8).
+        objCont.BkBoard.MultipleVacuum(8) = 0
+        Try
+            ' Used to skip bars: the missing bar leaves the map and the run goes on without it.
+            objTester.HoldSensor = 1
+            RunProduction(1)
+            Assert.Empty(q.QuasiParameters.History)
+            Assert.Null(objMotion.GetSlider(0, New Point(0, 0)))
+            ' Used to stop the test: the operator is asked, and Abort stops the run.
+            objTester.HoldSensor = 2
+            DriverHost.Dialogs.Messages.Clear()
+            RunProduction(1)
+            Assert.Empty(q.QuasiParameters.History)
+            Assert.StartsWith("The bar is missing", DriverHost.Dialogs.Messages.Last())
+        Finally
+            objTester.HoldSensor = 0
+            PrepareValvesForNormalOp(True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub VacuumSensorOnWithVacuumOff_RefusesTheStart()
+        Dim q As Quasi97.Application = DriverHost.Q
+        objTester.HoldSensor = 2
+        DriverHost.Dialogs.Messages.Clear()
+        Try
+            RunProduction(1)
+        Finally
+            objTester.HoldSensor = 0
+        End Try
+        Assert.StartsWith("The vacuum sensor shows that there is a bar on the gripper with the vacuum turned off.", DriverHost.Dialogs.Messages(0))
+        Assert.Empty(q.QuasiParameters.History)
+        Assert.False(objMotion.StartInProgress)
+    End Sub
+
+    <Fact>
+    Public Sub Miscontact_ReprobesThenSkipsTheHead()
+        Dim q As Quasi97.Application = DriverHost.Q
+        q.Barx2G3Parameters.ContactResistance = 50
+        objTester.ReprobeSliderIfFailed = 1
+        Try
+            RunProduction(1)
+        Finally
+            q.Barx2G3Parameters.ContactResistance = 2.5
+            objTester.ReprobeSliderIfFailed = 0
+        End Try
+        Assert.Equal(4, q.QuasiParameters.History.Count)
+        Assert.All(q.QuasiParameters.History, Sub(r) Assert.Equal("SKIPPED", r.Grade))
+        Assert.Equal(0S, objMotion.GetSlider(0, New Point(0, 2)).TestOutComeNumeric)
+    End Sub
+
+    <Fact>
+    Public Sub FullSortTray_AbortsTheRun()
+        Dim q As Quasi97.Application = DriverHost.Q
+        Dim board As Quasi97.cls2xBarG3 = q.Barx2G3Parameters
+        board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500
+        DriverHost.Dialogs.Messages.Clear()
+        ' Bars already fill every row of the sort tray.
+        AddHandler objMotion.LoadBarTerminate, AddressOf FillSortTray
+        Try
+            RunProduction(2)
+        Finally
+            RemoveHandler objMotion.LoadBarTerminate, AddressOf FillSortTray
+            board.HeadResistanceMin = 10
+        End Try
+        Assert.Contains("One of the trays is full. Test will be aborted.", DriverHost.Dialogs.Messages)
+        Assert.Equal("ABORTED", q.GetMainModNew.ProductionNotice)
+        Assert.Equal(3S, objMotion.GetSlider(0, New Point(0, 0)).TestOutComeNumeric)
+    End Sub
+
+    Private Shared Sub FillSortTray()
+        For r As Integer = 0 To 3
+            For c As Integer = 0 To 3
+                objMotion.SetSlider(1, New Point(r, c), New clsSliderDescription(1, New Point(r, c)) With {.TestOutComeNumeric = 4})
+            Next
+        Next
     End Sub
 End Class

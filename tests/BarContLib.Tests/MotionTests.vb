@@ -1,0 +1,43 @@
+''' <summary>BC3 beside the run: a bar loaded by hand, retested and moved between the test and stress probes.</summary>
+Public Class MotionTests
+    Public Sub New()
+        DriverHost.Start()
+    End Sub
+
+    ''' <summary>The Y where slider n of the loaded bar sits under the test probes or (stress) the stress probe.</summary>
+    Private Shared Function SliderY(ByVal n As Short, ByVal stress As Boolean) As Single
+        Dim edge As Single = objMotion.CurrentEDOffset - objBar.HeadOffset(objMotion.BarType, objMotion.BarLength)
+        Return If(stress, objTester.StressProbeYPos, objMotion.YTestPositionOffset) + edge + OffsetDueToNthSlider(n, Not stress)
+    End Function
+
+    <Fact>
+    Public Sub LoadedBar_RetestsAndMovesBetweenTestAndStressProbes()
+        Dim d As Driver = DriverHost.Drv
+        objMotion.UpdateSliderMap(True, True)
+        objTester.StressProbeCardPresent = True
+        objMotion.CurrentSlider = objMotion.GetFirstAvailSlider(0, 1)
+        Try
+            Assert.True(objMotion.LoadBar())
+            objMotion.CurrentSlider = objMotion.GetCurRowSlider(3)
+            objMotion.MoveToSlider()
+            objMotion.Probe()
+            Assert.Equal(7S, objMotion.CurrentState)
+            Assert.Equal(SliderY(3, False), objCont.CurrentPos(2), 0)
+            d.LoadOnStress()
+            Assert.Equal(15S, objMotion.CurrentState)
+            Assert.Equal(SliderY(3, True), objCont.CurrentPos(2), 0)
+            d.LoadOnTest()
+            Assert.Equal(7S, objMotion.CurrentState)
+            Assert.Equal(SliderY(3, False), objCont.CurrentPos(2), 0)
+            d.RetestSlider()
+            Assert.Equal(7S, objMotion.CurrentState)
+            Assert.True(DriverHost.Q.QuasiParameters.DeviceConnected)
+        Finally
+            objTester.StressProbeCardPresent = False
+            objMotion.UnProbe()
+            objMotion.UnloadBar()
+        End Try
+        Assert.Equal(0S, objMotion.CurrentState)
+        Assert.DoesNotContain(DriverHost.Dialogs.Messages, Function(m) m.StartsWith("["))
+    End Sub
+End Class
