@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The host's part for the tests: puts the shipped data files in the tester's data folder, creates the host
-''' stand-in with the camera stand-in as its "AlignVideo" option, loads BarContLib.Driver as the host does (which
+''' stand-in with the camera stand-in as its "AlignVideo" option and lanneVan as its "PxStage", loads BarContLib.Driver as the host does (which
 ''' starts it on the simulated hardware) and opens its setup. Message boxes are answered by Dialogs.
 ''' </summary>
 Public Class DriverHost
@@ -37,6 +37,7 @@ Public Class DriverHost
         End If
         Q = New Quasi97.Application
         Q.HOptionManager.RegisterFunction("AlignVideo", "AlignVideo.VideoDriver", "AlignVideo")
+        Q.HOptionManager.RegisterFunction("PxStage", "lanneVan.clsLanneVan", "Host\\COM4")
         Drv = CType(Q.HOptionManager.GetPointerByNameNET("BarContLib.Driver", "").GetHandle(), Driver)
         Drv.OpenSetupFileTerminate("", Nothing)
     End Sub

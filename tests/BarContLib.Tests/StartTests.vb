@@ -12,6 +12,7 @@ Public Class StartTests
         Assert.Equal(0S, d.Status)
         Assert.Equal(2, TraysList.Count)
         Assert.Equal(4S, objMotion.TotalSliders)
+        Assert.IsType(Of lanneVan.clsLanneVan)(PxStage)
         Assert.DoesNotContain(DriverHost.Dialogs.Messages, Function(m) m.StartsWith("["))
         d.ShowUserMenu()
         Assert.True(gFROperator.Visible)
