@@ -102,6 +102,21 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV4_OperatorWindow_DetectsTheProbesAndAcceptsTheirPosition()
+        Dim d As Driver = Rig.Drv
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Using ans As New Answerer
+            Rig.Ready() : Rig.Raise(op, "cmdDetectProbes_Click")
+            Assert.True(op._shpProbeAlign_0.Checked)
+            Assert.True(op._shpProbeAlign_1.Checked)
+            Rig.Raise(op, "cmdAcceptProbeAlign_Click")
+            Assert.Equal(objCont.CurrentPos(4) - objSliderType.SliderSizeX, objMotion.WProbeLocation, 0)
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV4_OperatorWindow_PasswordOpensTheEngineerTabs()
         Dim d As Driver = Rig.Drv
         Dim op As frmOperator = gfOperator
