@@ -34,4 +34,62 @@ Public Class WindowTests
             Assert.Contains(n, opened)
         Next
     End Sub
+
+    <Fact>
+    Public Sub SetupWindows_SaveTheirSettings()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Dialogs.Messages.Clear()
+        Dim tester As String = IO.Path.Combine(AppDataPath, "ISITester.XML")
+        ' Each window, the file its Save writes, and the form it opens.
+        Dim windows() As Tuple(Of String, String, Func(Of Form)) = {
+            Tuple.Create("mnuBarSetup", objTester.BarSetup, CType(Function() gfBar, Func(Of Form))),
+            Tuple.Create("mnuSN", objTester.BarSetup, CType(Function() gfSNSetup, Func(Of Form))),
+            Tuple.Create("mnuTraySetup", objTester.TraySetup, CType(Function() gfTray, Func(Of Form))),
+            Tuple.Create("mnuTester", tester, CType(Function() gfTester, Func(Of Form))),
+            Tuple.Create("mnuTesterAlignment", tester, CType(Function() gfTesterAlignment, Func(Of Form))),
+            Tuple.Create("mnuPadSeek", tester, CType(Function() gfEdgeReference, Func(Of Form))),
+            Tuple.Create("mnuPxAlign", tester, CType(Function() gfPxAlign, Func(Of Form))),
+            Tuple.Create("mnuProbeCard", tester, CType(Function() gfProbeCard, Func(Of Form))),
+            Tuple.Create("mnuProbeMaintenance", tester, CType(Function() gfProbeCardMaintenance, Func(Of Form))),
+            Tuple.Create("mnuStressProbe", tester, CType(Function() gfStressPositions, Func(Of Form)))}
+        For Each w In windows
+            Click(gfMain, w.Item1 & "_Click")
+            IO.File.SetLastWriteTime(w.Item2, New Date(2000, 1, 1))
+            Click(w.Item3.Invoke(), "cmdSave_Click")
+            Assert.True(IO.File.GetLastWriteTime(w.Item2) > New Date(2000, 1, 1), w.Item1)
+            w.Item3.Invoke().Close()
+        Next
+        Assert.Empty(DriverHost.Dialogs.Messages)
+        ' What the tester window saved is what a tester reads back.
+        objTester.MaxBarShift = 650
+        Click(gfMain, "mnuTester_Click")
+        Click(gfTester, "cmdSave_Click")
+        Assert.Equal(650.0F, New clsTester().MaxBarShift)
+    End Sub
+
+    <Fact>
+    Public Sub TrayMap_SkipsAndEmptiesBarsInMemoryAndFile()
+        objMotion.UpdateSliderMap(True, True)
+        DriverHost.Dialogs.Messages.Clear()
+        Click(gFROperator, "cmdViewTrayMap_Click")
+        Dim map As frmTrayMap = gfTrayMap
+        Dim file As String = IO.Path.Combine(AppDataPath, "Trays", "1.txt")
+        ' Tray view: row = bar, column pair = tray. CLEAR skips every slider of bar 2, Empty takes bar 3 away.
+        map.tv.ClearSelection()
+        map.tv.Rows(1).Cells(1).Selected = True
+        map.cmdSkip.PerformClick()
+        Assert.Equal(0S, objMotion.GetSlider(0, New Point(1, 3)).TestOutComeNumeric)
+        Assert.Equal("0 ", IO.File.ReadAllText(file).Substring((1 * 4 + 3) * 40 + 38, 2))
+        map.tv.ClearSelection()
+        map.tv.Rows(2).Cells(1).Selected = True
+        map.cmdNoSlider.PerformClick()
+        Assert.Null(objMotion.GetSlider(0, New Point(2, 0)))
+        Assert.Equal("----------", IO.File.ReadAllText(file).Substring((2 * 4) * 40 + 6, 10))
+        ' Re-read brings the memory map back to the files.
+        objMotion.GetSlider(0, New Point(0, 0)).TestOutComeNumeric = 9
+        map.cmdReread.PerformClick()
+        Assert.Equal(1S, objMotion.GetSlider(0, New Point(0, 0)).TestOutComeNumeric)
+        Assert.Empty(DriverHost.Dialogs.Messages)
+        map.Close()
+    End Sub
 End Class
