@@ -10,6 +10,12 @@ Public Class WindowTests
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
+    ''' <summary>Activates a window as a window manager does when the operator clicks it (Xvfb alone has none).</summary>
+    Private Shared Sub Activate(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
     <Fact>
     Public Sub EngineeringMenus_OpenEverySetupWindow()
         DriverHost.Drv.ShowDiagnostics()
@@ -91,5 +97,47 @@ Public Class WindowTests
         Assert.Equal(1S, objMotion.GetSlider(0, New Point(0, 0)).TestOutComeNumeric)
         Assert.Empty(DriverHost.Dialogs.Messages)
         map.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OperatorEngineeringTab_LoadsAndUnloadsTheChosenBar()
+        objMotion.UpdateSliderMap(True, True)
+        DriverHost.Drv.ShowUserMenu()
+        Activate(gFROperator)
+        DriverHost.Dialogs.Messages.Clear()
+        gFROperator._cmbTrayNum_0.SelectedIndex = 0
+        gFROperator._cmbBarNum_0.SelectedIndex = 1
+        Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
+        Click(gFROperator, "cmdStart_Click")
+        Assert.Equal(1S, CShort(objMotion.CurrentState And 1))
+        Assert.Null(objMotion.GetSlider(0, New Point(1, 0)))
+        Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
+        Click(gFROperator, "cmdAbort_Click")
+        Assert.Equal(0S, objMotion.CurrentState)
+        Assert.NotNull(objMotion.GetSlider(0, New Point(1, 0)))
+        Assert.Empty(DriverHost.Dialogs.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub EngineeringWindow_JogsSwitchesVacuumAndSavesTheBarSetup()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Dialogs.Messages.Clear()
+        Dim x As Single = objCont.CurrentPos(1)
+        gfMain._txtStep_1.Text = "250"
+        Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
+        gfMain.btnMoveRight.PerformClick()
+        Assert.Equal(250.0F, Math.Abs(objCont.CurrentPos(1) - x), 0)
+        Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
+        gfMain.btnMoveLeft.PerformClick()
+        Assert.Equal(x, objCont.CurrentPos(1), 0)
+        gfMain.chkVacuum.Enabled = True
+        gfMain.chkVacuum.Checked = True
+        Assert.Equal(1S, CShort(Math.Abs(objCont.BkBoard.MultipleVacuum(10))))
+        gfMain.chkVacuum.Checked = False
+        Assert.Equal(0S, objCont.BkBoard.MultipleVacuum(10))
+        IO.File.SetLastWriteTime(objTester.BarSetup, New Date(2000, 1, 1))
+        gfMain.mnuBarSave_Click(gfMain._mnuBarSave_0, EventArgs.Empty)
+        Assert.True(IO.File.GetLastWriteTime(objTester.BarSetup) > New Date(2000, 1, 1))
+        Assert.Empty(DriverHost.Dialogs.Messages)
     End Sub
 End Class
