@@ -611,6 +611,10 @@ Friend Module modMain
             Next
             objVideo.InitializeNew(Nothing)
             objMotion = Nothing
+            ' The tray types live as long as the process; a driver started again after this one
+            ' adds its own in HardwareInitialize.
+            TrayTypes.Clear()
+            TraysList.Clear()
         Catch ex As System.Exception
             ExceptionHandler("ExitApp", ex, ErrModID)
         End Try

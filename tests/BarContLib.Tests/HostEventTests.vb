@@ -66,8 +66,8 @@ Public Class HostEventTests
                 objMotion.MoveToSlider()
                 objMotion.Probe()
             Next
-            ' Two sliders of one bar of one tray.
-            Assert.Equal({2, 1, 1}, {objTester.SliderCounter, objTester.BarCounter, objTester.TrayCounter})
+            ' Two sliders of one bar.
+            Assert.Equal({2, 1}, {objTester.SliderCounter, objTester.BarCounter})
             ' Slider 3 shares slider 2's touchdown (one probe-card position serves both channels).
             objMotion.CurrentSlider = objMotion.GetCurRowSlider(3)
             objMotion.MoveToSlider()

@@ -26,11 +26,27 @@ Public Class ProductionTests
         Next
     End Sub
 
+    Private Shared BarsLoaded As Integer
+
+    ''' <summary>The heads of the first bar read above the test's limit, those of the others within it.</summary>
+    Private Shared Sub FirstBarFails()
+        BarsLoaded += 1
+        Dim board As Quasi97.cls2xBarG3 = DriverHost.Q.Barx2G3Parameters
+        If BarsLoaded = 1 Then board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500 Else board.HeadResistanceMin = 50 : board.HeadResistanceMax = 350
+    End Sub
+
     <Fact>
     Public Sub ProductionRun_ProbesGradesAndSortsEveryBar()
         Dim q As Quasi97.Application = DriverHost.Q
         q.SystemParameters.PartID = "000100"
-        RunProduction()
+        BarsLoaded = 0
+        AddHandler objMotion.LoadBarTerminate, AddressOf FirstBarFails
+        Try
+            RunProduction()
+        Finally
+            RemoveHandler objMotion.LoadBarTerminate, AddressOf FirstBarFails
+            q.Barx2G3Parameters.HeadResistanceMin = 10 : q.Barx2G3Parameters.HeadResistanceMax = 500
+        End Try
         Assert.Equal("COMPLETE", q.GetMainModNew.ProductionNotice)
         ' Four bars of four sliders, graded by the resistance the front-end board measured, serial numbers counted
         ' along each bar from the part ID.
@@ -55,7 +71,7 @@ Public Class ProductionTests
                 Assert.Equal(expected, TrayRow(1, bar))
             End If
         Next
-        Assert.True(sortRow > 0)
+        Assert.Equal(1, sortRow)
     End Sub
 
     <Fact>

@@ -39,6 +39,11 @@ Public Class WindowTests
                                  "frmProbeCard", "frmProbeCardMaintenance", "frmStressPositions", "frmProbeProfiler", "frmDiagnostics"}
             Assert.Contains(n, opened)
         Next
+        ' Closed again, so that none of them acts on a later test (their controls' Leave events reread the map).
+        For Each f As Form In {gfBar, gfSNSetup, gfTray, gfTester, gfTesterAlignment, gfEdgeReference, gfPxAlign, gfProbeCard,
+                               gfProbeCardMaintenance, gfStressPositions, gfProbeProfiler, gfDiagnostics}
+            f.Close()
+        Next
     End Sub
 
     <Fact>
