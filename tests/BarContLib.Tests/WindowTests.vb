@@ -33,7 +33,6 @@ Public Class WindowTests
             opened.AddRange(System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name))
         Next
         DriverHost.Dialogs.FormHandlers.Remove(about)
-        IO.File.WriteAllLines("/tmp/scratch/msgs.txt", DriverHost.Dialogs.Messages)
         Assert.Empty(DriverHost.Dialogs.Messages)
         For Each n As String In {"frmBar", "frmSNSetup", "frmTray", "frmTester", "frmTesterAlignment", "frmEdgeReference", "frmPxAlign",
                                  "frmProbeCard", "frmProbeCardMaintenance", "frmStressPositions", "frmProbeProfiler", "frmDiagnostics"}
