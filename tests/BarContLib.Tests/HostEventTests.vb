@@ -57,6 +57,9 @@ Public Class HostEventTests
     <Fact>
     Public Sub ProbeCardCounters_CountTouchdownsUntilMaintenanceIsDue()
         objMotion.UpdateSliderMap(True, True)
+        ' The last touchdown was on another bar (the counters remember it across tests).
+        objMotion.CurrentSlider = objMotion.GetFirstAvailSlider(0, 0)
+        IncrementProbeCardCounter()
         objTester.ResetAllCounters()
         objMotion.CurrentSlider = objMotion.GetFirstAvailSlider(0, 2)
         Try
