@@ -10,12 +10,15 @@ Public Class DiagnosticsTests
         System.Windows.Forms.Application.DoEvents()
     End Sub
 
-    ''' <summary>Every bar of the input tray present and untested, the diagnostics window open.</summary>
-    Private Shared Function OpenDiagnostics() As frmDiagnostics
+    ''' <summary>The first bars of the input tray present and untested (the others disabled), the diagnostics window open.</summary>
+    Private Shared Function OpenDiagnostics(Optional ByVal bars As Integer = 4) As frmDiagnostics
+        For r As Integer = 0 To 3
+            TrayTypes(0).BarList.Rows(r)(1) = r < bars
+        Next
+        objMotion.UpdateSliderMap(True, True)
         For r As Integer = 0 To 3
             TrayTypes(0).BarList.Rows(r)(1) = True
         Next
-        objMotion.UpdateSliderMap(True, True)
         DriverHost.Drv.ShowDiagnostics()
         Click(gfMain, "mnuBarContDiag_Click")
         DriverHost.Dialogs.Messages.Clear()
@@ -104,14 +107,20 @@ Public Class DiagnosticsTests
 
     <Fact>
     Public Sub ProductionCycles_StartTheHostsRunAsOftenAsAsked()
-        Dim d As frmDiagnostics = OpenDiagnostics()
+        Dim d As frmDiagnostics = OpenDiagnostics(1)
         Dim q As Quasi97.Application = DriverHost.Q
         q.QuasiParameters.History.Clear()
         d.txtNumCycles.Text = "2"
-        Run(d, d.rbProducionTest, 240000)
+        ' Heads within the limits: the bar passes and goes back to its place.
+        q.Barx2G3Parameters.HeadResistanceMin = 50 : q.Barx2G3Parameters.HeadResistanceMax = 350
+        Try
+            Run(d, d.rbProducionTest, 240000)
+        Finally
+            q.Barx2G3Parameters.HeadResistanceMin = 10 : q.Barx2G3Parameters.HeadResistanceMax = 500
+        End Try
         Assert.Equal("2", d.txtCurCycle.Text)
-        ' The first cycle probes the four bars of the input tray; they are in the sort trays when the second starts.
-        Assert.True(q.QuasiParameters.History.Count >= 16)
+        ' The first cycle probes the bar of the input tray; it is back in its place, untested again, when the second starts.
+        Assert.Equal(8, q.QuasiParameters.History.Count)
         Assert.False(q.QuasiParameters.Start)
         d.Close()
     End Sub

@@ -27,10 +27,12 @@ Public Class ProductionTests
     End Sub
 
     Private Shared BarsLoaded As Integer
+    Private Shared ReadOnly RowsLoaded As New List(Of Integer)
 
     ''' <summary>The heads of the first bar read above the test's limit, those of the others within it.</summary>
     Private Shared Sub FirstBarFails()
         BarsLoaded += 1
+        RowsLoaded.Add(objMotion.CurrentSlider.RC.X)
         Dim board As Quasi97.cls2xBarG3 = DriverHost.Q.Barx2G3Parameters
         If BarsLoaded = 1 Then board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500 Else board.HeadResistanceMin = 50 : board.HeadResistanceMax = 350
     End Sub
@@ -40,6 +42,7 @@ Public Class ProductionTests
         Dim q As Quasi97.Application = DriverHost.Q
         q.SystemParameters.PartID = "000100"
         BarsLoaded = 0
+        RowsLoaded.Clear()
         AddHandler objMotion.LoadBarTerminate, AddressOf FirstBarFails
         Try
             RunProduction()
@@ -52,9 +55,12 @@ Public Class ProductionTests
         ' along each bar from the part ID.
         Dim h As List(Of Quasi97.ResultNet) = q.QuasiParameters.History
         Assert.Equal(16, h.Count)
+        ' Every bar once, in the order the run chose.
+        Assert.Equal({0, 1, 2, 3}, RowsLoaded.OrderBy(Function(r) r).ToArray())
         Dim sortRow As Integer = 0
-        For bar As Integer = 0 To 3
-            Dim heads = h.Skip(bar * 4).Take(4).ToList()
+        For n As Integer = 0 To 3
+            Dim bar As Integer = RowsLoaded(n)
+            Dim heads = h.Skip(n * 4).Take(4).ToList()
             Dim expected(3) As String
             For s As Integer = 0 To 3
                 Dim res As Double = CDbl(heads(s).GetResult("Resistance"))
