@@ -478,9 +478,12 @@ Partial Friend Class frmDiagnostic
                     End If
                     ' While cycle is at most txtRepeats, each cycle also runs the positioning test
                     ' through its click handler with this button as sender. For example, 3 repeats
-                    ' logs cycles 1, 2 and 3, and the loop exits once cycle reaches 4.
+                    ' logs cycles 1, 2 and 3, and the loop exits once cycle reaches 4. The handler
+                    ' claims the test slot itself, so it is handed over and taken back around it.
                     If cycle <= Val(txtRepeats.Text) Then
+                        TestInProgress = False
                         Me.cmdTestPositioning_ClickEvent(cmdTestPosExtEnc, New System.EventArgs())
+                        TestInProgress = True
                     End If
                     cycle = cycle + 1
                 Loop Until Motion.DigIO.SuspendAll <> 0 Or cycle > Short.Parse(txtRepeats.Text)

@@ -348,8 +348,9 @@ Module modMain
 
 
         If FieldSize - Len(tmpstr) > 0 And decplaces <> 0 Then
-            ' Example: -3.25 with FieldSize 8 gives "-3" plus mask ".00000", which is "-3.25000".
-            tmpstr = tmpstr & Format(decplaces, Left(".0000000000", FieldSize - Len(tmpstr)))
+            ' Example: -3.25 with FieldSize 8 gives "-" plus 3.25 in mask "#.00000", which is "-3.25000". The number
+            ' is rounded whole, so 99.9999998 carries into "100.00000" and is cut to the field: "100.0000".
+            tmpstr = Left(IIf(number < 0, "-", "") & Format(Math.Abs(number), "#" & Left(".0000000000", FieldSize - Len(tmpstr))), FieldSize)
         End If
 
         '

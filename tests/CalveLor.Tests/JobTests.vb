@@ -228,6 +228,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub CL08a_TestPositionExtEnc_RunsThePositioningTestEachRepeat()
+        Using op As New Answerer
+            Dim f As Form = Diagnostics()
+            Unlock(f, op, "Quasi97")
+            ShowTab(f, "tbMotiontests")
+            Rig.Ctrl(Of RadioButton)(f, "_optPosY").Checked = True
+            Rig.Ctrl(Of RadioButton)(f, "_optTestposExtEnc").Checked = True
+            Rig.Ctrl(Of TextBox)(f, "txtRange1").Text = "1000"
+            Rig.Ctrl(Of TextBox)(f, "txtRange2").Text = "2000"
+            Rig.Ctrl(Of TextBox)(f, "txtLoop").Text = "1"
+            Rig.Ctrl(Of TextBox)(f, "txtRepeats").Text = "2"
+            Rig.Ctrl(Of TextBox)(f, "txtPositionTestDelayMS").Text = "1"
+            Rig.Ctrl(Of TextBox)(f, "txtMoveSettleDelay").Text = "1"
+            Dim encoder As String = IO.Path.Combine(Rig.DocData, "Encoder.csv")
+            IO.File.Delete(encoder)
+            Rig.Ctrl(Of Button)(f, "cmdTestPosExtEnc").PerformClick()
+            Dim rows() As String = IO.File.ReadAllLines(encoder)
+            Assert.Equal(2, rows.Length)
+            Assert.Equal("1000", rows(1).Split(","c)(0))
+            Assert.Equal(3, IO.File.ReadAllLines(IO.Path.Combine(Rig.DocData, "ExtEnc.csv")).Length)
+            Assert.Empty(op.Messages)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CL08b_InterferometerCalibration_FitsTheYStageErrorIntoTheEeprom()
         Using op As New Answerer
             Dim c As clsController = Rig.Ctl

@@ -256,6 +256,14 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub R10_FormatEENum_RoundsTheWholeNumberToTheField()
+        Dim format As Reflection.MethodInfo = GetType(Driver).Assembly.GetType("CalveLor.modMain").GetMethod("FormatEENum")
+        Assert.Equal("100.0000", format.Invoke(Nothing, {99.9999998, 8S}))
+        Assert.Equal("-3.25000", format.Invoke(Nothing, {-3.25, 8S}))
+        Assert.Equal("0", format.Invoke(Nothing, {0.0, 8S}))
+    End Sub
+
+    <Fact>
     Public Sub Z_Terminate_ClosesTheWindowAndLeavesTheStagesShutDown()
         Using op As New Answerer
             Dim d As Driver = Rig.Drv
