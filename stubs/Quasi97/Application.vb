@@ -1,12 +1,17 @@
 ' Stand-in for the Quasi97 host program's Application object: the members its plug-ins call.
 Partial Public Class Application
-    Public ReadOnly HOptionManager As New HOptionManager(Me)
+    Public ReadOnly HOptionManager As HOptionManager
+
+    Public Sub New()
+        HOptionManager = New HOptionManager(Me)
+    End Sub
 End Class
 
 ''' <summary>
 ''' Creates hardware options by class name (as CreateObject finds a class by its ProgId or full name) and by
 ''' function. Which class serves a function comes from RegisterFunction or from HOptions.xml beside the program
-''' (ADOUtils layout: one section per function with the settings ProgID and Instance).
+''' (ADOUtils layout: one section per function with the settings ProgID and Instance). Its section "Host" holds the
+''' host's run options the operator sets: EnabConsecutiveFailure, ConsecutiveFailureLimit, MinRes and MaxRes.
 ''' </summary>
 Public Class HOptionManager
     Private ReadOnly App As Application
@@ -21,8 +26,17 @@ Public Class HOptionManager
         ds.ReadXml(file)
         For Each sec As DataRow In ds.Tables("Section").Rows
             Dim func As String = CStr(sec("Name"))
-            RegisterFunction(func, GetXMLItem(ds, func, "ProgID", ""), GetXMLItem(ds, func, "Instance", func))
+            If func <> "Host" Then RegisterFunction(func, GetXMLItem(ds, func, "ProgID", ""), GetXMLItem(ds, func, "Instance", func))
         Next
+        ' A run option that is absent keeps its default.
+        With host.OptionsParameters
+            .EnabConsecutiveFailure = GetXMLItem(ds, "Host", "EnabConsecutiveFailure", .EnabConsecutiveFailure)
+            .ConsecutiveFailureLimit = GetXMLItem(ds, "Host", "ConsecutiveFailureLimit", .ConsecutiveFailureLimit)
+        End With
+        With host.TestSequencer
+            .MinRes = GetXMLItem(ds, "Host", "MinRes", .MinRes)
+            .MaxRes = GetXMLItem(ds, "Host", "MaxRes", .MaxRes)
+        End With
     End Sub
 
     Public Sub RegisterFunction(ByVal FunctionName As String, ByVal ProgID As String, ByVal Instance As String)

@@ -82,8 +82,7 @@ Public Class ProductionTests
 
     <Fact>
     Public Sub ConsecutiveFailures_AskTheOperatorToConfirmAlignment()
-        Dim q As Quasi97.Application = DriverHost.Q
-        Dim board As Quasi97.cls2xBarG3 = q.Barx2G3Parameters
+        Dim q As Quasi97.Application
         Dim reasons As New List(Of String)
         ' The operator continues the first time and aborts the second.
         Dim confirm As Func(Of Form, Boolean) = Function(f)
@@ -94,14 +93,22 @@ Public Class ProductionTests
                                                     Return True
                                                 End Function
         DriverHost.Dialogs.FormHandlers.Add(confirm)
-        q.OptionsParameters.EnabConsecutiveFailure = True
-        q.OptionsParameters.ConsecutiveFailureLimit = 2
-        board.HeadResistanceMin = 450 : board.HeadResistanceMax = 500
+        ' The operator's host settings: the check on at 2 failures, limits no head meets; the host reads them at its start.
+        Dim settings As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "HOptions.xml")
+        Dim ds As DataSet = Quasi97.ADOUtils.initXMLDataSet()
+        Quasi97.ADOUtils.SetXMLitem(ds, "Host", "EnabConsecutiveFailure", True)
+        Quasi97.ADOUtils.SetXMLitem(ds, "Host", "ConsecutiveFailureLimit", 2)
+        Quasi97.ADOUtils.SetXMLitem(ds, "Host", "MinRes", 1)
+        Quasi97.ADOUtils.SetXMLitem(ds, "Host", "MaxRes", 2)
+        ds.WriteXml(settings)
         Try
+            DriverHost.Stop()
+            DriverHost.Start()
+            q = DriverHost.Q
             RunProduction(2)
         Finally
-            board.HeadResistanceMin = 10 : board.HeadResistanceMax = 500
-            q.OptionsParameters.EnabConsecutiveFailure = False
+            IO.File.Delete(settings)
+            DriverHost.Stop()
             DriverHost.Dialogs.FormHandlers.Remove(confirm)
         End Try
         ' Heads 0 and 2 test on channel 0, heads 1 and 3 on channel 1: the second failure on each channel asks.
