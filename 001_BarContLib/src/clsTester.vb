@@ -364,6 +364,7 @@ Public Class clsTester
         Minutes = 3
         Hours = 4
         Days = 5
+        Months = 6
     End Enum
     Public Enum OPAFailAct As Byte
         opaResume = 0

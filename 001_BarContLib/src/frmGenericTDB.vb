@@ -75,7 +75,7 @@ Partial Friend Class frmGenericTDB
                 AdjColumn.Visible = (ColAttr(j).ColWidth <> 0)
                 If ColAttr(j).ColWidth < 0 Then
                     AdjColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells
-                Else
+                ElseIf ColAttr(j).ColWidth > 0 Then
                     ' Autosizing is cleared first so the fixed width set next is not overridden.
                     AdjColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
                     AdjColumn.Width = ColAttr(j).ColWidth

@@ -909,6 +909,8 @@ Partial Friend Class frmMain
 		'sldY
 		'
 		Me.sldY.Location = New System.Drawing.Point(494, 289)
+		Me.sldY.Maximum = 100
+		Me.sldY.Minimum = -100
 		Me.sldY.Name = "sldY"
 		Me.sldY.Size = New System.Drawing.Size(151, 45)
 		Me.sldY.TabIndex = 25

@@ -72,6 +72,7 @@ Partial Friend Class frmProbeCardMaintenance
             cmbTimeVars.Items.Add("Minute")
             cmbTimeVars.Items.Add("Hour")
             cmbTimeVars.Items.Add("Day")
+            cmbTimeVars.Items.Add("Month")
 
             ' The item order must match the values stored in PCAction.
             cmbAction.Items.Clear()

@@ -854,7 +854,7 @@ Partial Friend Class frmTrayMap
         Try
 
             With bv.CurrentCell
-                Dim RC As New Point(.RowIndex, .ColumnIndex)
+                Dim RC As New Point(cmbBarNum.SelectedIndex, cmbTrayNum.SelectedIndex)
 
 
                 If bv.CurrentCell.OwningColumn.DataPropertyName = "SN" Then

@@ -532,6 +532,8 @@ Friend Module modMain
                     Return CLng(Now.Subtract(.LastCheck).TotalMinutes) \ 60 >= .VerInterval
                 Case clsTester.FreqEnum.Days
                     Return CLng(Now.Subtract(.LastCheck).TotalMinutes) \ (60 * 24) >= .VerInterval
+                Case clsTester.FreqEnum.Months
+                    Return Now >= .LastCheck.AddMonths(.VerInterval)
             End Select
         End With
         Return False

@@ -84,6 +84,13 @@ Public Class HostEventTests
             objMotion.MoveToSlider()
             Assert.Equal(0, objTester.SliderCounter)
             Assert.True(objTester.EnableProbeCardMaintenance)
+            ' Counted in months, maintenance is due a month after the last check, not 20 days after it.
+            objTester.VerFreqVar = clsTester.FreqEnum.Months
+            objTester.VerInterval = 1
+            objTester.LastCheck = Now.AddDays(-20)
+            Assert.False(ProbeCardTime())
+            objTester.LastCheck = Now.AddMonths(-1)
+            Assert.True(ProbeCardTime())
         Finally
             objTester.EnableProbeCardMaintenance = False
             objMotion.UnProbe()

@@ -104,6 +104,42 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub TrayMap_WritesASerialEditedInBarViewToItsTrayFile()
+        objMotion.UpdateSliderMap(True, True)
+        DriverHost.Dialogs.Messages.Clear()
+        Click(gFROperator, "cmdViewTrayMap_Click")
+        Dim map As frmTrayMap = gfTrayMap
+        Dim trays As String = IO.Path.Combine(AppDataPath, "Trays")
+        ' Bar view of tray 1, bar 2: the operator types the first slider's serial, then fills bar 3, which writes the map.
+        map.TabCtrl.SelectedTab = map.tbBarView
+        map.cmbTrayNum.SelectedIndex = 0
+        map.cmbBarNum.SelectedIndex = 1
+        map.bv.CurrentCell = map.bv.Rows(0).Cells(2)
+        map.bv.BeginEdit(True)
+        map.bv.EditingControl.Text = "100200"
+        map.bv.EndEdit()
+        map.cmbBarNum.SelectedIndex = 2
+        map.cmdSliderPresent.PerformClick()
+        Assert.Equal("100200 ", IO.File.ReadAllText(IO.Path.Combine(trays, "1.txt")).Substring((1 * 4) * 40 + 6, 7))
+        Assert.False(IO.File.Exists(IO.Path.Combine(trays, "3.txt")))
+        Assert.Empty(DriverHost.Dialogs.Messages)
+        map.Close()
+    End Sub
+
+    <Fact>
+    Public Sub GenericGrid_HidesAColumnOfWidthZero()
+        DriverHost.Dialogs.Messages.Clear()
+        Dim dt As New DataTable
+        dt.Columns.Add("Hd") : dt.Columns.Add("Has SN")
+        dt.Rows.Add(1, True)
+        Dim grid As New frmGenericTDB
+        grid.SetGrid("SN", dt, {New frmGenericTDB.ColAttributes(True, "Hd", -1), New frmGenericTDB.ColAttributes(True, "Has SN", 0)})
+        Assert.Empty(DriverHost.Dialogs.Messages)
+        Assert.False(grid.tdbHeadID.Columns(1).Visible)
+        grid.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub OperatorEngineeringTab_LoadsAndUnloadsTheChosenBar()
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Drv.ShowUserMenu()
