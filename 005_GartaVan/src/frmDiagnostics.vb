@@ -359,9 +359,12 @@ CleanupPneumaticTest:
 					For xyz = 1 To objTray.Rows
 						k = k + 1
 						System.Windows.Forms.Application.DoEvents()
+						objMotion.CurrentSlider = New clsSliderDescription
 						objMotion.CurrentSlider.RC.Y = CShort(abc - 1)
 						objMotion.CurrentSlider.RC.X = CShort(xyz - 1)
 						objMotion.CurrentSlider.Tray = 1
+						objMotion.CurrentSlider.DestRC = objMotion.CurrentSlider.RC
+						objMotion.CurrentSlider.DestTray = 1
 						txtCycles.Text = CStr(Cycle) & " - " & CStr(abc)
 						objMotion.MoveToSlider(objMotion.CurrentSlider, True)
 						objMotion.PickUp((-1), True, False)

@@ -752,6 +752,8 @@ Partial Class frmMain
         'sldZ
         '
         Me.sldZ.Location = New System.Drawing.Point(3, 194)
+        Me.sldZ.Maximum = 100
+        Me.sldZ.Minimum = -100
         Me.sldZ.Name = "sldZ"
         Me.sldZ.Size = New System.Drawing.Size(156, 45)
         Me.sldZ.TabIndex = 77

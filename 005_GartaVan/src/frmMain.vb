@@ -1090,6 +1090,7 @@ Friend Class frmMain
         ' keeps that button until mouse-up, and None means no jog.
         If Not (eventArgs.Button = System.Windows.Forms.MouseButtons.None Or Not My.Computer.Keyboard.ShiftKeyDown()) Then
             VelocityMoveRunning = eventArgs.Button
+            If eventArgs.Button = System.Windows.Forms.MouseButtons.Right Then StartPOS = eventArgs.Y Else StartPOS = eventArgs.X
             sldZ.Visible = True
 
 

@@ -1416,14 +1416,14 @@ Friend Class frmOperator
 
     Private Sub TabMoreFeatures_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabMoreFeatures.SelectedIndexChanged
         Try
-            If sender Is tabProduction Then
+            If TabMoreFeatures.SelectedTab Is tabProduction Then
 
                 UpdateTabs()
 
                 cmbStartTest.Enabled = mvarStartButton
                 cmdRunOCRReject.Enabled = mvarRetestButton
 
-            ElseIf sender Is tabSort Then
+            ElseIf TabMoreFeatures.SelectedTab Is tabSort Then
                 UpdateTabs()
                 cmbSortOption.SelectedIndex = objMotion.SortOption
                 fmeDest.Enabled = objMotion.SortOption <> clsMotion.SortOptEnum.Verify
@@ -1442,7 +1442,7 @@ Friend Class frmOperator
 
                 chkUniqueIDs.Checked = objMotion.SortUniqueIDs
 
-            ElseIf sender Is tabService Then
+            ElseIf TabMoreFeatures.SelectedTab Is tabService Then
                 If QST Is Nothing = False Then btnBias.Checked = QST.QuasiParameters.ReadBias
 
             End If

@@ -140,6 +140,22 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV4_OperatorWindow_SortTabShowsTheSavedSortOption()
+        Dim d As Driver = Rig.Drv
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Using ans As New Answerer
+            Rig.Raise(op, "frmOperator_Activated")
+            op.TabMoreFeatures.SelectedTab = op.tabProduction
+            op.cmbSortOption.SelectedIndex = clsMotion.SortOptEnum.Verify
+            objMotion.SortOption = clsMotion.SortOptEnum.RowCol
+            op.TabMoreFeatures.SelectedTab = op.tabSort
+            Assert.Equal(CInt(clsMotion.SortOptEnum.RowCol), op.cmbSortOption.SelectedIndex)
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV5_EngineeringWindow_JogsPicksUpAndPutsDown()
         Dim d As Driver = Rig.Drv
         Rig.ResetTrays()
@@ -231,6 +247,33 @@ Public Class JobTests
             Assert.Equal("UNKNOWN,1,1,2,0", csv(1))
             Assert.Empty(ans.Faults)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub GV8_Diagnostics_OCRTestPutsEachSliderBackInItsSlot()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        ' The test reads tray 1 (Pass), one pass per slot; no licence, so the camera reads nothing.
+        For r As Integer = 0 To Trays(1).Rows - 1
+            For c As Integer = 0 To Trays(1).Columns - 1
+                Trays(1).SetSliderState(1, New Drawing.Point(r, c), New clsSliderDescription)
+            Next
+        Next
+        Using ans As New Answerer
+            GShowForm(gfDiagnostics)
+            gfDiagnostics.lstOCRResults.Items.Clear()
+            gfDiagnostics._optTest_2.Checked = True
+            gfDiagnostics.txtCycles.Text = "1"
+            Rig.Raise(gfDiagnostics, "cmdRunTest_Click")
+            Assert.Empty(ans.Messages)
+        End Using
+        Assert.Equal(Trays(1).Rows * Trays(1).Columns, gfDiagnostics.lstOCRResults.Items.Count)
+        Assert.Equal(0, objMotion.CurrentState And 1)
+        For r As Integer = 0 To Trays(1).Rows - 1
+            For c As Integer = 0 To Trays(1).Columns - 1
+                Assert.Equal(New Drawing.Point(r, c), Trays(1).GetSliderState(1, New Drawing.Point(r, c)).RC)
+            Next
+        Next
     End Sub
 
     <Fact>
