@@ -4,12 +4,6 @@ Public Class DiagnosticsTests
         DriverHost.Start()
     End Sub
 
-    ''' <summary>Runs a handler of a form as its control would.</summary>
-    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
-        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
     ''' <summary>The first bars of the input tray present and untested (the others disabled), the diagnostics window open.</summary>
     Private Shared Function OpenDiagnostics(Optional ByVal bars As Integer = 4) As frmDiagnostics
         For r As Integer = 0 To 3
@@ -20,7 +14,7 @@ Public Class DiagnosticsTests
             TrayTypes(0).BarList.Rows(r)(1) = True
         Next
         DriverHost.Drv.ShowDiagnostics()
-        Click(gfMain, "mnuBarContDiag_Click")
+        DriverHost.Click(gfMain, "mnuBarContDiag_Click")
         DriverHost.Dialogs.Messages.Clear()
         Return gfDiagnostics
     End Function
@@ -28,7 +22,7 @@ Public Class DiagnosticsTests
     ''' <summary>Selects a routine and presses Run; the routine has ended when Run is enabled again.</summary>
     Private Shared Sub Run(ByVal d As frmDiagnostics, ByVal routine As RadioButton, Optional ByVal ms As Integer = 60000)
         routine.Checked = True
-        Click(d, "btnRunTest_Click")
+        DriverHost.Click(d, "btnRunTest_Click")
         Assert.True(DialogAnswerer.WaitFor(Function() d.btnRunTest.Enabled, ms))
     End Sub
 
@@ -37,7 +31,7 @@ Public Class DiagnosticsTests
         Dim d As frmDiagnostics = OpenDiagnostics()
         ' The simulated breakout board loops valve 8 (main pressure, switched on for normal operation) back to
         ' the gripper's sensor 8, so the empty gripper reads as holding a bar: the engineer aborts and the test fails.
-        Click(d, "cmdTestVacuumSense_Click")
+        DriverHost.Click(d, "cmdTestVacuumSense_Click")
         Assert.Equal(2, DriverHost.Dialogs.Messages.Count)
         Assert.StartsWith("The vacuum sensor shows that there is a bar on the gripper with the vacuum turned off.", DriverHost.Dialogs.Messages(0))
         Assert.Equal("Basic pneumatics Test FAILED!", DriverHost.Dialogs.Messages(1))
@@ -45,7 +39,7 @@ Public Class DiagnosticsTests
         DriverHost.Dialogs.Messages.Clear()
         PrepareValvesForNormalOp(False)
         Try
-            Click(d, "cmdTestVacuumSense_Click")
+            DriverHost.Click(d, "cmdTestVacuumSense_Click")
         Finally
             PrepareValvesForNormalOp(True)
         End Try
@@ -74,7 +68,7 @@ Public Class DiagnosticsTests
         ' The operator presses ABORT once the first bar is on the probes.
         Dim abortOnLoad As clsMotion.LoadBarTerminateEventHandler = Sub()
                                                                       loads += 1
-                                                                      Click(d, "cmdAbortTest_Click")
+                                                                      DriverHost.Click(d, "cmdAbortTest_Click")
                                                                   End Sub
         AddHandler objMotion.LoadBarTerminate, abortOnLoad
         Try
@@ -130,9 +124,9 @@ Public Class DiagnosticsTests
         Dim d As frmDiagnostics = OpenDiagnostics()
         Assert.False(d.rbMagnetProfiler.Visible)
         ' The profiler is hidden until the engineer double-clicks the group box; then it opens COM1 for the meter.
-        Click(d, "GroupBox2_DoubleClick")
+        DriverHost.Click(d, "GroupBox2_DoubleClick")
         Assert.NotNull(d.com232)
-        Click(d, "cmdMeasure_Click")
+        DriverHost.Click(d, "cmdMeasure_Click")
         Assert.Single(DriverHost.Dialogs.Messages)
         Assert.StartsWith("[MagnetMeasure]", DriverHost.Dialogs.Messages(0))
         Assert.False(d.com232.IsOpen)

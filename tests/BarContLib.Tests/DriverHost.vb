@@ -49,6 +49,18 @@ Public Class DriverHost
         Drv = Nothing
     End Sub
 
+    ''' <summary>Runs a handler of a form as its control would (the handlers are the forms' own event methods).</summary>
+    Public Shared Sub Click(ByVal f As Form, ByVal handler As String)
+        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
+    ''' <summary>Activates a window as a window manager does when the operator clicks it (Xvfb alone has none).</summary>
+    Public Shared Sub Activate(ByVal f As Form)
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+        System.Windows.Forms.Application.DoEvents()
+    End Sub
+
     ''' <summary>The setup dialog: the operator picks the first setup listed.</summary>
     Private Shared Function OpenFirstSetup(ByVal f As Form) As Boolean
         Dim d As DlgOpenSetup = TryCast(f, DlgOpenSetup)

@@ -4,17 +4,6 @@ Public Class OperatorModeTests
         DriverHost.Start()
     End Sub
 
-    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
-        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
-    ''' <summary>Activates a window as a window manager does when the operator clicks it (Xvfb alone has none).</summary>
-    Private Shared Sub Activate(ByVal f As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
     Private Shared Sub Ready()
         Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
     End Sub
@@ -28,7 +17,7 @@ Public Class OperatorModeTests
         objMotion.UpdateSliderMap(True, True)
         q.QuasiParameters.History.Clear()
         DriverHost.Drv.ShowUserMenu()
-        Activate(gFROperator)
+        DriverHost.Activate(gFROperator)
         DriverHost.Dialogs.Messages.Clear()
         gFROperator.chkBrokenBar.Checked = True
         Try
@@ -36,22 +25,22 @@ Public Class OperatorModeTests
             gFROperator._cmbTrayNum_1.SelectedIndex = 0
             gFROperator._cmbBarNum_1.SelectedIndex = 2
             Ready()
-            Click(gFROperator, "cmdManualLoad_Click")
+            DriverHost.Click(gFROperator, "cmdManualLoad_Click")
             ' The bar is taken as loaded and raised without a pick.
             Assert.Equal(3S, objMotion.CurrentState)
             Assert.Null(objMotion.GetSlider(0, New Point(2, 0)))
             ' The operator tests sliders 1 to 2 of it.
             gFROperator.txtSliderNumber.Text = "1"
-            Click(gFROperator, "txtSliderNumber_Leave")
+            DriverHost.Click(gFROperator, "txtSliderNumber_Leave")
             gFROperator.txtEnd.Text = "2"
-            Click(gFROperator, "txtEnd_Leave")
+            DriverHost.Click(gFROperator, "txtEnd_Leave")
             Ready()
-            Click(gFROperator, "cmdManualStart_Click")
+            DriverHost.Click(gFROperator, "cmdManualStart_Click")
             Assert.True(DialogAnswerer.WaitFor(Function() Not q.QuasiParameters.Start, 120000))
             Assert.Equal(2, q.QuasiParameters.History.Count)
             Assert.Equal(3S, objMotion.CurrentState)
             Ready()
-            Click(gFROperator, "cmdManualUnload_Click")
+            DriverHost.Click(gFROperator, "cmdManualUnload_Click")
             Assert.Equal(0S, objMotion.CurrentState)
             ' Back at its place with the two outcomes (a pass grade purpose is 4 on, a failure 3); the others not to test.
             For c As Integer = 0 To 3
@@ -73,13 +62,13 @@ Public Class OperatorModeTests
         Next
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Drv.ShowUserMenu()
-        Activate(gFROperator)
+        DriverHost.Activate(gFROperator)
         DriverHost.Dialogs.Messages.Clear()
         ' The input tray type has one tray, so a bar marked for resorting there has no tray to go to (bar names are "Bar n").
         objMotion.GetSlider(0, New Point(1, 0)).Marked = True
         Try
             Ready()
-            Click(gFROperator, "CMDResort_Click")
+            DriverHost.Click(gFROperator, "CMDResort_Click")
         Finally
             objMotion.GetSlider(0, New Point(1, 0)).Marked = False
         End Try

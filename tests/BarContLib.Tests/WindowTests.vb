@@ -4,18 +4,6 @@ Public Class WindowTests
         DriverHost.Start()
     End Sub
 
-    ''' <summary>Runs a handler of a form as its control would (the handlers are the forms' own event methods).</summary>
-    Private Shared Sub Click(ByVal f As Form, ByVal handler As String)
-        f.GetType().GetMethod(handler, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(f, {f, EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
-    ''' <summary>Activates a window as a window manager does when the operator clicks it (Xvfb alone has none).</summary>
-    Private Shared Sub Activate(ByVal f As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
-        System.Windows.Forms.Application.DoEvents()
-    End Sub
-
     <Fact>
     Public Sub EngineeringMenus_OpenEverySetupWindow()
         DriverHost.Drv.ShowDiagnostics()
@@ -29,7 +17,7 @@ Public Class WindowTests
         Dim opened As New List(Of String)
         For Each m As String In {"mnuBarSetup", "mnuSN", "mnuTraySetup", "mnuTester", "mnuTesterAlignment", "mnuPadSeek", "mnuPxAlign",
                                  "mnuProbeCard", "mnuProbeMaintenance", "mnuStressProbe", "mnuProbeProfiler", "mnuBarContDiag", "mnuAbout"}
-            Click(gfMain, m & "_Click")
+            DriverHost.Click(gfMain, m & "_Click")
             opened.AddRange(System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible).Select(Function(f) f.GetType().Name))
         Next
         DriverHost.Dialogs.FormHandlers.Remove(about)
@@ -63,17 +51,17 @@ Public Class WindowTests
             Tuple.Create("mnuProbeMaintenance", tester, CType(Function() gfProbeCardMaintenance, Func(Of Form))),
             Tuple.Create("mnuStressProbe", tester, CType(Function() gfStressPositions, Func(Of Form)))}
         For Each w In windows
-            Click(gfMain, w.Item1 & "_Click")
+            DriverHost.Click(gfMain, w.Item1 & "_Click")
             IO.File.SetLastWriteTime(w.Item2, New Date(2000, 1, 1))
-            Click(w.Item3.Invoke(), "cmdSave_Click")
+            DriverHost.Click(w.Item3.Invoke(), "cmdSave_Click")
             Assert.True(IO.File.GetLastWriteTime(w.Item2) > New Date(2000, 1, 1), w.Item1)
             w.Item3.Invoke().Close()
         Next
         Assert.Empty(DriverHost.Dialogs.Messages)
         ' What the tester window saved is what a tester reads back.
         objTester.MaxBarShift = 650
-        Click(gfMain, "mnuTester_Click")
-        Click(gfTester, "cmdSave_Click")
+        DriverHost.Click(gfMain, "mnuTester_Click")
+        DriverHost.Click(gfTester, "cmdSave_Click")
         Assert.Equal(650.0F, New clsTester().MaxBarShift)
     End Sub
 
@@ -81,7 +69,7 @@ Public Class WindowTests
     Public Sub TrayMap_SkipsAndEmptiesBarsInMemoryAndFile()
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Dialogs.Messages.Clear()
-        Click(gFROperator, "cmdViewTrayMap_Click")
+        DriverHost.Click(gFROperator, "cmdViewTrayMap_Click")
         Dim map As frmTrayMap = gfTrayMap
         Dim file As String = IO.Path.Combine(AppDataPath, "Trays", "1.txt")
         ' Tray view: row = bar, column pair = tray. CLEAR skips every slider of bar 2, Empty takes bar 3 away.
@@ -107,7 +95,7 @@ Public Class WindowTests
     Public Sub TrayMap_WritesASerialEditedInBarViewToItsTrayFile()
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Dialogs.Messages.Clear()
-        Click(gFROperator, "cmdViewTrayMap_Click")
+        DriverHost.Click(gFROperator, "cmdViewTrayMap_Click")
         Dim map As frmTrayMap = gfTrayMap
         Dim trays As String = IO.Path.Combine(AppDataPath, "Trays")
         ' Bar view of tray 1, bar 2: the operator types the first slider's serial, then fills bar 3, which writes the map.
@@ -143,16 +131,16 @@ Public Class WindowTests
     Public Sub OperatorEngineeringTab_LoadsAndUnloadsTheChosenBar()
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Drv.ShowUserMenu()
-        Activate(gFROperator)
+        DriverHost.Activate(gFROperator)
         DriverHost.Dialogs.Messages.Clear()
         gFROperator._cmbTrayNum_0.SelectedIndex = 0
         gFROperator._cmbBarNum_0.SelectedIndex = 1
         Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
-        Click(gFROperator, "cmdStart_Click")
+        DriverHost.Click(gFROperator, "cmdStart_Click")
         Assert.Equal(1S, CShort(objMotion.CurrentState And 1))
         Assert.Null(objMotion.GetSlider(0, New Point(1, 0)))
         Assert.True(DialogAnswerer.WaitFor(Function() fOpFinished And fMainFinished, 5000))
-        Click(gFROperator, "cmdAbort_Click")
+        DriverHost.Click(gFROperator, "cmdAbort_Click")
         Assert.Equal(0S, objMotion.CurrentState)
         Assert.NotNull(objMotion.GetSlider(0, New Point(1, 0)))
         Assert.Empty(DriverHost.Dialogs.Messages)
