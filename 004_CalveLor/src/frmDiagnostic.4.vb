@@ -224,7 +224,7 @@ Partial Friend Class frmDiagnostic
 
                 ' One file is written per pass. All passes share the start timestamp and differ by
                 ' the pass number.
-                Using sw As New System.IO.StreamWriter(DocPath & "\" & StartTime.ToString("mmm d yyyy h-m-s") & " InterferometerCal" & correctionCount & ".csv", False)
+                Using sw As New System.IO.StreamWriter(DocPath & "\" & StartTime.ToString("MMM d yyyy h-m-s") & " InterferometerCal" & correctionCount & ".csv", False)
 
                     If cmbCorrectionType.SelectedIndex = 2 Then
                         myWriteline(sw, "EncoderPosition", "External Feedback Position")

@@ -1062,7 +1062,8 @@ Public Class clsTray
 
     ''' <summary>
     ''' Writes one 40-character record into the tray's map file "&lt;1 + Tray&gt;.txt", the same
-    ''' file ReadSliderMap names. When PassedBW is Nothing, the file is opened and closed here; a
+    ''' file ReadSliderMap names; with UseSourceLocation False the record goes to the destination
+    ''' pocket DestRC in the file of DestTray. When PassedBW is Nothing, the file is opened and closed here; a
     ''' passed writer is left open for the caller. MarkFull False writes the dash placeholder and
     ''' outcome 0.
     ''' </summary>
@@ -1077,7 +1078,7 @@ Public Class clsTray
         UpdateTrayMapFiles = False
         Try
 
-            If PassedBW Is Nothing Then bw = New IO.BinaryWriter(IO.File.OpenWrite(AppDataPath & "\Trays\" & 1 + sliderDesc.Tray & ".txt"))
+            If PassedBW Is Nothing Then bw = New IO.BinaryWriter(IO.File.OpenWrite(AppDataPath & "\Trays\" & 1 + IIf(UseSourceLocation, sliderDesc.Tray, sliderDesc.DestTray) & ".txt"))
 
             If UseSourceLocation Then
                 ' Record index is row * Columns + column; row and col are stored 1-based.
