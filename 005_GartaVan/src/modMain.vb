@@ -1067,7 +1067,7 @@ Module modMain
         Dim IsPurposeCorrect As Boolean = True
         ReadTrayMapMainFile_ALL = False
         Try
-            If Not File.Exists(AppDataPath & "\Trays\all.txt") Or Not File.Exists(objTester.TraySetup) Then
+            If Not File.Exists(AppDataPath & "\Trays\All.txt") Or Not File.Exists(objTester.TraySetup) Then
                 Return False
             End If
 

@@ -94,8 +94,8 @@ Public Class JobTests
             Assert.Equal("Manual Sort COMPLETE", gfProductionTestComplete.MainMessage.Text)
             Assert.Empty(ans.Messages)
         End Using
-        ' Read back from the tray files, as the tray map's Reread does.
-        Trays(0).ReadSliderMap(False, False)
+        ' Read back from the tray files, as each start does.
+        RestoreTrayMap()
         Dim total, n As Short
         Trays(0).CalculateNumberofSliders(0, total, n)
         Assert.Equal(0S, total)
