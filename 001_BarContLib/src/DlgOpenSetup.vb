@@ -12,6 +12,7 @@ Friend Class DlgOpenSetup
 	''' </summary>
 	Dim AllowKeyUp As Boolean
 	Dim defselection As Short
+	Dim defFile As String = ""
 	
 	Private Const errmodID As String = "dlgOpenSetup"
 	Private Const SetupExt As String = "stpx"
@@ -76,6 +77,9 @@ Friend Class DlgOpenSetup
             temp = CStr(FileList(i))
             Me.lstFileList.Items.Insert(i, temp)
         Next i
+        If defFile <> "" Then
+            defselection = CShort(lstFileList.Items.IndexOf(defFile))
+        End If
 		lstFileList.Focus()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 	End Sub
@@ -102,6 +106,7 @@ Friend Class DlgOpenSetup
                     ' the full path. The index counts files in enumeration order.
                     If setupFile = cur_setup Then
                         defselection = i
+                        defFile = Path.GetFileName(setupFile)
                     End If
                     i = CShort(i + 1)
                 Next setupFile 
