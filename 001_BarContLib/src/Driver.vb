@@ -350,7 +350,7 @@ Public Class Driver
 
 
         'Control driver 010605
-        If (llDriver.LastStatus And 16) = 0 Then
+        If llDriver IsNot Nothing AndAlso (llDriver.LastStatus And 16) = 0 Then
             Dim tempb As Boolean = objMotion.BarOnHolder
             If Not gfMain.IsDisposed Then gfMain.shpBarOnHolder.Checked = tempb
             If Not gFROperator.IsDisposed Then gFROperator.shpBarOnHolder.Checked = tempb
