@@ -25,6 +25,7 @@ Public Class LEDIndicator : Inherits Label
             Dim sb As Brush = New SolidBrush(Me.ForeColor)
             ' The fill is inset one more pixel inside the black outline.
             e.Graphics.FillEllipse(sb, Rectangle.Inflate(r, -1, -1))
+            sb.Dispose()
         End If
     End Sub
 
