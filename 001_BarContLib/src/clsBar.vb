@@ -388,7 +388,7 @@ Public Class clsBar
             ' The default single region spans 0,0 to 640,480.
             SNRegions.Add(New SNRegion(0, 0, 640, 480))
             SNMatrix.Clear()
-            For ax As Integer = 0 To lSNSize - 1
+            For ax As Integer = 0 To SNSize - 1
                 SNMatrix.Add(New BarSN.clsBarSN.SNMatrixE)
                 SNMatrix.Item(ax).position = ax + 1
                 SNMatrix.Item(ax).CharRow = ""
@@ -945,7 +945,7 @@ Public Class clsBar
                 Dim DestFile As String = Path.GetDirectoryName(objLogDataLogFile) & "\" & RemoteSNFileName
                 Dim fInfo As New FileInfo(DestFile)
                 ' Appending stops once RemoteSN.csv reaches MAXREMOTESNFILESIZE bytes (100,000).
-                If fInfo.Length < MAXREMOTESNFILESIZE Then
+                If Not fInfo.Exists OrElse fInfo.Length < MAXREMOTESNFILESIZE Then
                     Using Writer As New StreamWriter(DestFile, True)
                         ' The end row uses the same eight columns as the instruction rows, with -1
                         ' as the slider and 0 as the score.
@@ -971,7 +971,7 @@ Public Class clsBar
             Dim DestFile As String = Path.GetDirectoryName(objLogDataLogFile) & "\" & RemoteSNFileName
             Dim logfn As String = Path.GetFileNameWithoutExtension(objLogDataLogFile)
             Dim dt As New FileInfo(DestFile)
-            If dt.Length < MAXREMOTESNFILESIZE Then
+            If Not dt.Exists OrElse dt.Length < MAXREMOTESNFILESIZE Then
                 Using Writer As New StreamWriter(DestFile, True)
                     ' Columns: log file name, generic SN, image file name, best match, setup file,
                     ' slider, bar letter (index 0 gives A), score.
@@ -983,6 +983,7 @@ Public Class clsBar
             End If
         Catch ex As Exception
             ExceptionHandler("AddInstructionForRemoteSN", ex, "")
+            Return False
         End Try
         Return True
     End Function
