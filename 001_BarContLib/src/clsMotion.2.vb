@@ -31,7 +31,7 @@ Partial Public Class clsMotion
                 If TotalSliders > 0 Then
                     ' Preserve keeps the sliders already on the lifter when only the array size
                     ' changes.
-                    If UBound(CurrentRow) <> TotalSliders - 1 Then
+                    If CurrentRow Is Nothing OrElse UBound(CurrentRow) <> TotalSliders - 1 Then
                         ReDim Preserve CurrentRow(TotalSliders - 1)
                     End If
                 Else
