@@ -497,9 +497,9 @@ Partial Public Class clsMotion
         End If
         'if Step = 1 Then delete old files from the directory and create a new file
         If Step_Renamed = 1 Then
-            If Directory.Exists(DocPath & "\OPA\" & OPAScreenshotCounter & "-*.bmp") Then
-                Directory.Delete(DocPath & "\OPA\" & filename)
-            End If
+            For Each filename In Directory.GetFiles(DocPath & "\OPA", OPAScreenshotCounter & "-*.bmp")
+                File.Delete(filename)
+            Next
             objVideo.SaveScreen(DocPath & "\OPA\" & OPAScreenshotCounter & "-.bmp", "")
         ElseIf Step_Renamed = 2 Then
             Call Rename(DocPath & "\OPA\" & OPAScreenshotCounter & "-.bmp", DocPath & "\OPA\" & OPAScreenshotCounter & "-" & shiftval & " " & YPos & ".bmp")
@@ -602,6 +602,7 @@ Partial Public Class clsMotion
             End If
 
         Catch ex As Exception
+            ProbePxAlign = 1
             ExceptionHandler("ProbePxAlign", ex, ErrModID)
         End Try
     End Function
