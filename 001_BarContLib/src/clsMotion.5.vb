@@ -592,7 +592,6 @@ Partial Public Class clsMotion
         Dim FN As String
         Dim SliderPo As Single
         Dim SNHead As Int16, BestSNImageName As String = ""
-        Dim BestSNScore As Double
         Dim OCRLED() As Double = Nothing
         Dim KeepRefocusOCR As Int16
 
@@ -799,7 +798,7 @@ Partial Public Class clsMotion
             gFROperator.OperatorStatus = "OCR - " & CurSN & " | Score - " & score.ToString("F2") & "%"
 
             objVideo.RestoreOriginalView()
-            score = Math.Round(BestSNScore, 2)
+            score = Math.Round(score, 2)
 
         Catch ex As Exception
             ExceptionHandler("ReadSequenceSNs", ex, ErrModID)
