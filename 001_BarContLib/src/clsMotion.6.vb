@@ -44,7 +44,7 @@ Partial Public Class clsMotion
                                 PerCharAr(CharNo) = NumCharsA(CharNo - PrevRegLen)
                             Next CharNo
                         End If
-                        PrevRegLen = objBar.SNRegions.Item(CInt(i)).NumChars
+                        PrevRegLen = PrevRegLen + objBar.SNRegions.Item(CInt(i)).NumChars
                     Next i
                 Else
                     'Need to consider two rows of serial numbers here
@@ -272,6 +272,7 @@ Partial Public Class clsMotion
                     Call objCont.Field("Zheight", failed)
 
                     DlgPressKey.Close()
+                    DlgPressKey = New DlgPressKey
                     GenericUserInfoMessage = "System detected miscontact. Please check your bar and probe card and rerun the test. Press any key to continue."
                     DlgPressKey.ShowDialog()
                     'Wait for the wokcell operator to press a key on the dialog box
@@ -351,14 +352,13 @@ Partial Public Class clsMotion
             ' 1 creates the COM object named there. Any other value adds nothing.
             Select Case (1 + objTester.PCAction)
                 Case 1
-                    ' An empty ParameterString leaves the Sub here, so the operator warning below
-                    ' is not shown.
-                    If objTester.ParameterString = "" Then Exit Sub
+                    ' An empty ParameterString leaves the Select here, so nothing is appended.
+                    If objTester.ParameterString = "" Then Exit Select
                     Using sw As System.IO.StreamWriter = New System.IO.StreamWriter(objTester.ParameterString, True)
                         sw.WriteLine(RecText)
                     End Using
                 Case 2
-                    If objTester.ParameterString = "" Then Exit Sub
+                    If objTester.ParameterString = "" Then Exit Select
                     CreateObject(objTester.ParameterString, "")
                 Case Else
                     'do nothing and return to main program 
