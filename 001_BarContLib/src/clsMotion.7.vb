@@ -147,7 +147,7 @@ Partial Public Class clsMotion
 
     ''' <summary>
     ''' Returns 0 both after a recovery and when skipped because a start or operation is still
-    ''' running; exceptions are swallowed and also return 0.
+    ''' running; an exception is reported, leaves the system suspended and returns 1.
     ''' </summary>
     Public Function RecoverFromDriverFault() As Short
         RecoverFromDriverFault = 0
@@ -182,7 +182,9 @@ Partial Public Class clsMotion
                 RecoverFromDriverFault = 1
             End If
         Catch ex As Exception
-
+            GSuspendAll = True
+            RecoverFromDriverFault = 1
+            ExceptionHandler("RecoverFromDriverFault", ex, ErrModID)
         End Try
     End Function
     Private Sub WaitForUserConfirmation()
