@@ -58,9 +58,9 @@ Partial Public Class clsMotion
                     Next
                 End If
 
-                ' When the list was not rebuilt, this is tray 0's column upper bound from before
+                ' When the list was not rebuilt, this is tray 0's column count from before
                 ' any resize.
-                numrows = UBound(lSliderMap(0), 2)
+                numrows = UBound(lSliderMap(0), 2) + 1
                 For x = 0 To TraysList.Count - 1
                     ' The flag is True once any tray's array has been reallocated, and the
                     ' file-reading branch below depends on it.
@@ -163,6 +163,9 @@ Partial Public Class clsMotion
                     ' row counts as occupied if any of its records is filled, and then every
                     ' enabled slot in that row becomes a slider with outcome 1 and no serial.
                     If lCorrectDimensions = True Then
+                        If Not IO.File.Exists(lTfilename) Then
+                            IO.File.CreateText(lTfilename).Close()
+                        End If
                         Dim reader As New BinaryReader(File.OpenRead(AppDataPath & "\Trays\" & x + 1 & ".txt"))
                         Try
                             For r = 0 To TraysList.Item(x).BarsPerTray - 1    'count the number of unadjusted rows
@@ -240,6 +243,7 @@ Partial Public Class clsMotion
                         End If
 
                         Dim reader As New BinaryReader(File.OpenRead(lTfilename))
+                        Try
 
                         For r = 0 To TraysList.Item(x).BarsPerTray - 1    'count the number of unadjusted rows
                             For c = 0 To newTotalSliders - 1   'now process the remaining columns
@@ -270,7 +274,9 @@ Partial Public Class clsMotion
                                 End If
                             Next c
                         Next r
-                        reader.Close()
+                        Finally
+                            reader.Close()
+                        End Try
 
 
                         If SaveToFile Then
@@ -543,7 +549,7 @@ Partial Public Class clsMotion
                                 newrow = .BarsPerTray - 1 - NewSliderLocation.RC.X
                             End If
                         ElseIf Not ForOutput Then
-                            If (NewSliderLocation.Tray < .BarsPerTray - 1) AndAlso (.BarList.Rows(.BarsPerTray - 1 - NewSliderLocation.RC.X)(1)) Then
+                            If (NewSliderLocation.Tray < .NumberOfTrays - 1) AndAlso (.BarList.Rows(.BarsPerTray - 1 - NewSliderLocation.RC.X)(1)) Then
                                 newtray = NewSliderLocation.Tray + 1
                                 newrow = .BarsPerTray - 1 - NewSliderLocation.RC.X
                             End If
