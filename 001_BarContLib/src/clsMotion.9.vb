@@ -331,9 +331,10 @@ Partial Public Class clsMotion
             Probe()
             maxoffs = objTester.PadSeekMaxOffs
             ystep = objTester.PadSeekYStep
-            ' The sign of ystep sets the sweep direction. ystep must not be 0, because 0/0 leaves
-            ' ystepdir undefined.
-            ystepdir = (-1) ^ (ystep / Math.Abs(ystep))
+            ' The sign of ystep sets the sweep direction and its magnitude sets the step. ystep
+            ' must not be 0, because a zero step gives no sweep.
+            ystepdir = -Math.Sign(ystep)
+            ystep = Math.Abs(ystep)
             ' p is the probed Y position at entry. Every offset below, and the returned newoffs,
             ' is relative to it.
             If objTester.CorrectYPosition Then
