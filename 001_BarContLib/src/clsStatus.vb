@@ -51,7 +51,7 @@ Public Class clsStatus
                                 GSuspendAll = True
                             End If
                         End If
-                        If (QST IsNot Nothing) Then
+                        If (QST IsNot Nothing) AndAlso (objMotion IsNot Nothing) Then
                             objMotion.AbortProductionTest()
                         End If
                     Else
