@@ -121,6 +121,9 @@ Public Class clsTray
 
             ' Brings rows and columns in line with BarsPerTray and NumberOfTrays so the indexes
             ' below stay in range.
+            If NumberOfTrays < 0 Then
+                NumberOfTrays = NTraysOnTable + IOTraySelection
+            End If
             UpdateBarList()
             For x = 0 To BarsPerTray - 1
                 setxmlitem(doc, TypePrefix & "Bar" & x.ToString(), "Label", BarList.Rows(x)(0))
@@ -296,7 +299,7 @@ Public Class clsTray
                     gUserMSGBox("Please input all bar location before checking for errors", MsgBoxStyle.OkOnly, "Barcont")
                     Exit Function
                 End If
-                min = CInt(BarList.Rows(0)(y))
+                min = CSng(BarList.Rows(0)(y))
                 max = min
                 For x = 0 To BarList.Rows.Count - 1
                     If CSng(BarList.Rows(x)(y)) < min Then
@@ -312,11 +315,11 @@ Public Class clsTray
             For x = 2 To checkList.Columns.Count - 1
                 For y = x + 1 To checkList.Columns.Count - 1
                     ' A pair of trays passes when tray x's minimum and maximum are both below tray
-                    ' y's, or when x's minimum lies above y's maximum. Any other pair is reported
+                    ' y's, or when x's minimum and maximum are both above y's. Any other pair is reported
                     ' as crossed.
                     If ((CSng(checkList.Rows(0)(x)) < CSng(checkList.Rows(0)(y))) And _
                         (CSng(checkList.Rows(1)(x)) < CSng(checkList.Rows(1)(y)))) Then
-                    ElseIf ((CSng(checkList.Rows(0)(x)) > CSng(checkList.Rows(1)(y))) And _
+                    ElseIf ((CSng(checkList.Rows(0)(x)) > CSng(checkList.Rows(0)(y))) And _
                        (CSng(checkList.Rows(1)(x)) > CSng(checkList.Rows(1)(y)))) Then
 
                     Else
