@@ -234,8 +234,8 @@ Public Class clsVideo
 
     Public Sub PrepareForED(ByRef EdgeChannel As Short)
         If ObjVideoDriver Is Nothing Or (VideoLicenses And 1) = 0 Then Exit Sub
-        ' Driver errors are swallowed here and in InitializeED, so a failed setup shows up only as
-        ' later zero results from EdgeDetect.
+        ' Driver errors are swallowed here, so a failed setup shows up only as later zero results
+        ' from EdgeDetect.
         Try
             ObjVideoDriver.PrepareForED(EdgeChannel)
         Catch Exp As System.Exception
@@ -257,7 +257,7 @@ Public Class clsVideo
         Try
             ObjVideoDriver.InitializeED(MarkerFile)
         Catch Exp As System.Exception
-
+            ExceptionHandler("InitializeED", Exp, "clsVideo")
         End Try
     End Sub
 
@@ -272,12 +272,14 @@ Public Class clsVideo
     Public Sub LoadModel(ByRef data As String)
         If ObjVideoDriver Is Nothing OrElse (VideoLicenses And 16) = 0 Then Exit Sub
         Try
-            ' A missing model file is skipped without notice, and driver errors are swallowed.
+            ' A missing model file and driver errors are both reported.
             If IO.File.Exists(data) Then
                 ObjVideoDriver.LoadModel(data)
+            ElseIf data <> "" Then
+                Throw New IO.FileNotFoundException("Model file not found: " & data, data)
             End If
         Catch Exp As System.Exception
-
+            ExceptionHandler("LoadModel", Exp, "clsVideo")
         End Try
     End Sub
     ''' <summary>
