@@ -9,6 +9,7 @@ Friend Class frmBar
         Dim iBar As Short
         ' The grid must have a current cell. Its row index is used as the index into
         ' objBar.BarLength, which the grid is bound to.
+        If tdbBarLength.CurrentCell Is Nothing Then Exit Sub
         iBar = CShort(tdbBarLength.CurrentCell.RowIndex)
         Dim fCol As New frmGenericTDB
 
@@ -95,8 +96,7 @@ Friend Class frmBar
 
                 'Show open
                 Try
-                    openFile.ShowDialog(Me)
-                    sPath = openFile.FileName
+                    If openFile.ShowDialog(Me) = DialogResult.OK Then sPath = openFile.FileName
                 Catch ex As Exception
                     sPath = ""
                 End Try
@@ -104,6 +104,7 @@ Friend Class frmBar
                 openFile = Nothing
             End If
 
+            If sPath = "" Then Exit Sub
             objVideo.LoadModel(sPath)
             objVideo.FindShiftSearchRegion(objTester.VisionROIX1, objTester.VisionROIY1, objTester.VisionROIX2, objTester.VisionROIY2, 0, 0, 640)
             ' This runs only after LoadModel and FindShiftSearchRegion succeed. If either throws,
@@ -135,6 +136,7 @@ Friend Class frmBar
 
     Private Sub cmdSetupOCR_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetupOCR.Click
         Dim iBar As Short
+        If tdbBarLength.CurrentCell Is Nothing Then Exit Sub
         iBar = CShort(tdbBarLength.CurrentCell.RowIndex)
         Dim fCol As New frmGenericTDB
 
@@ -234,11 +236,11 @@ Friend Class frmBar
     Private Sub txtbarHeight_Leave() Handles txtBarHEight.Leave
         ' The value reaches objBar only when focus leaves the box, not on each keystroke. CSng
         ' parses the text using the current culture.
-        objBar.BarHeight = CSng(txtBarHEight.Text)
+        If IsNumeric(txtBarHEight.Text) Then objBar.BarHeight = CSng(txtBarHEight.Text)
     End Sub
 
     Private Sub txtSliderPitch_Leave() Handles txtSliderPitch.Leave
-        objBar.SliderPitch = CSng(txtSliderPitch.Text)
+        If IsNumeric(txtSliderPitch.Text) Then objBar.SliderPitch = CSng(txtSliderPitch.Text)
     End Sub
 
     Private Sub chkPinReverse_Leave() Handles chkPinReverse.CheckedChanged
@@ -262,7 +264,7 @@ Friend Class frmBar
     End Sub
 
     Private Sub txtEROffset_Leave() Handles txtEROffset.Leave
-        objBar.EROffset = CSng(txtEROffset.Text)
+        If IsNumeric(txtEROffset.Text) Then objBar.EROffset = CSng(txtEROffset.Text)
     End Sub
 
     Private Sub txtPadModel_Leave() Handles txtPadModel.Leave
@@ -336,6 +338,7 @@ Friend Class frmBar
         Select Case eventArgs.Type
 
             Case System.Windows.Forms.ScrollEventType.ThumbTrack
+                scrlModel.Value = eventArgs.NewValue
                 scrlModel_Scroll_Renamed(eventArgs.NewValue)
 
             Case System.Windows.Forms.ScrollEventType.EndScroll
