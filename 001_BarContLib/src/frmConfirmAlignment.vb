@@ -155,7 +155,7 @@ Friend Class frmConfirmAlignment
         ' pitch leaves the base at 0, so the step is 0 except at value 5.
         If Math.Abs(objBar.SliderPitch) > 0 Then YPitch = (objBar.SliderPitch / 2) ^ 0.2
         ProbeAlignStepSize = YPitch ^ (5 - sdrYStep.Value)
-        _lblYStepSize_0.Text = ProbeAlignStepSize.ToString("F0")
+        _lblYStepSize_0.Text = CStr(ProbeAlignStepSize)
         'Enable "Move out" button if the move does not go out of bounds
         cmdProbeMoveOut.Enabled = (objMotion.CurrentEDOffset - StartingEDOffset - ProbeAlignStepSize) > (-objTester.MaxBarShift)
         'Enable "Move in" button if the move does not go out of bounds
