@@ -361,6 +361,10 @@ Friend Class frmDiagnostics
             End If
 
         Catch ex As Exception
+            If savedslider IsNot Nothing Then
+                objMotion.FrontEndPowerON(False)
+                objMotion.CurrentSlider = savedslider
+            End If
             ExceptionHandler("cmdDiagOPA_Click", ex, ErrModID)
         Finally
             postTestComplete()
@@ -385,7 +389,7 @@ Friend Class frmDiagnostics
                 "* eeprom was replaced" & vbCrLf & _
                 "* tester is undergoing conversion from slider to bar" & vbCrLf & _
                 "Complete tester realignment will be necessary. Do you wish to continue and reset all positions?", _
-                MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, _
+                MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, _
                 "Barcont")
 
             If resp = MsgBoxResult.Yes Then
@@ -575,7 +579,7 @@ Friend Class frmDiagnostics
             For tries = 1 To 250
                 ' Rnd with a positive argument returns the next number in the sequence. The date
                 ' does not reseed it.
-                index = CShort(Rnd(tmr.ToOADate) * 10000 Mod objMotion.TotalSliders)
+                index = CShort(Int(Rnd(tmr.ToOADate) * 10000 Mod objMotion.TotalSliders))
                 objMotion.CurrentSlider = objMotion.GetCurRowSlider(index)
                 objMotion.MoveToSlider()
                 UpdateElapsedTime()
@@ -600,7 +604,10 @@ Friend Class frmDiagnostics
     ''' </summary>
     Public Sub tstRunProduction()
 
-        If QST Is Nothing Then Exit Sub
+        If QST Is Nothing Then
+            postTestComplete()
+            Exit Sub
+        End If
 
         Try
 
@@ -625,6 +632,7 @@ Friend Class frmDiagnostics
 
         Catch ex As Exception
             ExceptionHandler("cmdRunProduction", ex, ErrModID)
+            postTestComplete()
         End Try
 
     End Sub
