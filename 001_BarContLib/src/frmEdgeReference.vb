@@ -96,7 +96,7 @@ Friend Class frmEdgeReference
                 txtEDWindowSize.Text = objTester.EDWindowSize
             End If
             objVideo.RestoreOriginalView()
-            objMotion.PrepareLEDForOCR(LEDarr, False)    'No LED Intensity change
+            objMotion.PrepareLEDForOCR(LEDarr, True)    'restore LED settings
             objCont.MoveToY(LastYPos + Sign * MaxShift)
             objCont.MoveToY(LastYPos)
         Catch ex As System.Exception
@@ -144,7 +144,7 @@ Friend Class frmEdgeReference
                 objTester.OPAumScale = Math.Round(Total, 3)
             End If
             objVideo.RestoreOriginalView()
-            objMotion.PrepareLEDforOPA(AutoLEDarr, False)
+            objMotion.PrepareLEDforOPA(AutoLEDarr, True)
             objCont.MoveToY(LastYPos + Sign * MaxShift)
             objCont.MoveToY(LastYPos)
             ' The box is refreshed even when calibration failed, showing the unchanged scale.
@@ -272,12 +272,12 @@ Friend Class frmEdgeReference
         Try
             objVideo.PrepareForOCR(0, 0, objTester.OCRChannel)
             Dim HeadToMove As Short
-            HeadToMove = objBar.BarLength(objMotion.BarLength).OCRLocs(0).SNPos
-            ' LastPosRefHead is never assigned before this test, so it holds the Short default 0.
-            ' The target pixel is therefore set only when GO! last reported head 0.
-            If LastHeadPosition <> LastPosRefHead Then
+            HeadToMove = objBar.BarLength(objMotion.BarLength).OCRLocs(0).HDNum - 1
+            ' The target pixel is set only when GO! last reported the first OCR location head.
+            If LastHeadPosition <> HeadToMove Then
                 Dim Msg As String = "Please move to the first slider on the OCR Locations list. The position is not set."
                 gUserMSGBox(Msg, vbOKOnly, "Barcont")
+                objVideo.RestoreOriginalView()
                 Exit Sub
             Else
                 SearchRes = objMotion.ReadSN(Res)
@@ -325,7 +325,11 @@ Friend Class frmEdgeReference
             objTester.OPAZPosition = objCont.CurrentPos(clsController.axis.Z) - objBar.BarHeight
             txtOPAZpos.Text = objTester.OPAZPosition
 
-            DesiredHead = CInt(InputBox("Enter head number crosshair is aligned with (0-based)", "Set OPA XY", objBar.OPAHeads(cmbOPAPosSelect.SelectedIndex).ToString))
+            Dim DefaultHead As String = ""
+            If cmbOPAPosSelect.SelectedIndex >= 0 Then DefaultHead = objBar.OPAHeads(cmbOPAPosSelect.SelectedIndex).ToString
+            Dim HeadText As String = InputBox("Enter head number crosshair is aligned with (0-based)", "Set OPA XY", DefaultHead)
+            If Not IsNumeric(HeadText) Then Exit Sub
+            DesiredHead = CInt(HeadText)
 
             If MsgBox("Would you like to use existing model? (click No if you want to enter pixel coordinates manually)", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                 Dim AutoLEDarr() As Double = Nothing
