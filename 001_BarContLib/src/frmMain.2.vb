@@ -128,12 +128,18 @@ Partial Friend Class frmMain
                     ' The prompt is shown only when the mode actually changes, not when it is set
                     ' again to the same value.
                     If objCont.AlignmentMode = False Then
-                        gUserMSGBox("You are Entering Alignment Mode, all Axis speeds will be reduced", MsgBoxStyle.OkCancel, "Barcont")
+                        If gUserMSGBox("You are Entering Alignment Mode, all Axis speeds will be reduced", MsgBoxStyle.OkCancel, "Barcont") = MsgBoxResult.Cancel Then
+                            chkAlignMode.Checked = False
+                            Exit Sub
+                        End If
                     End If
                     objCont.AlignmentMode = True
                 Else
                     If objCont.AlignmentMode = True Then
-                        gUserMSGBox("You are Exiting Alignment Mode, all Axis speeds will be restored", MsgBoxStyle.OkCancel, "Barcont")
+                        If gUserMSGBox("You are Exiting Alignment Mode, all Axis speeds will be restored", MsgBoxStyle.OkCancel, "Barcont") = MsgBoxResult.Cancel Then
+                            chkAlignMode.Checked = True
+                            Exit Sub
+                        End If
                     End If
                     objCont.AlignmentMode = False
                 End If
@@ -322,8 +328,11 @@ Partial Friend Class frmMain
             ' Edge adjustment is bypassed only when the bump box is unchecked. It is cleared right
             ' after, so later moves adjust edges as normal.
             objMotion.TempByPassAdjustEdge = chkBumpDuringPickup.CheckState = CheckState.Unchecked
-            objMotion.UnloadBar()
-            objMotion.TempByPassAdjustEdge = False
+            Try
+                objMotion.UnloadBar()
+            Finally
+                objMotion.TempByPassAdjustEdge = False
+            End Try
             UpdateTrayImage()
             cmdPos_Click(cmdPos, New System.EventArgs())
 
