@@ -410,13 +410,15 @@ Partial Friend Class frmMain
 
             End If ' Else .currentslider is assigned already
 
-            ' The bypass is on when the pickup-bump box is unchecked. If LoadBar throws, the reset
-            ' below is skipped and the flag keeps this value.
+            ' The bypass is on when the pickup-bump box is unchecked. The flag is cleared below
+            ' whether LoadBar returns or throws.
             objMotion.TempByPassAdjustEdge = chkBumpDuringPickup.CheckState = System.Windows.Forms.CheckState.Unchecked ' do not bump while picking up 
 
-            objMotion.LoadBar()
-
-            objMotion.TempByPassAdjustEdge = False
+            Try
+                objMotion.LoadBar()
+            Finally
+                objMotion.TempByPassAdjustEdge = False
+            End Try
 
             ' update tray
             UpdateTrayImage()
