@@ -227,7 +227,7 @@ Partial Friend Class frmOperator
             Next
             ' CurTrayNum stays -1 when no writer was ever opened, so sw is closed only if one
             ' exists.
-            If CurTrayNum <> 0 Then sw.Close()
+            If CurTrayNum <> -1 Then sw.Close()
             RefreshBarSliderCount()
             UpdateTrayImage(0)
 
