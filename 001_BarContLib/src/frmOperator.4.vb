@@ -359,7 +359,7 @@ Partial Friend Class frmOperator
 
             lstStatus.SuspendLayout()
             For i = 0 To StatusCol.Count - 1
-                lstStatus.Items.Insert(0, StatusCol.Item(0))
+                lstStatus.Items.Insert(0, StatusCol.Item(i))
             Next
             lstStatus.ResumeLayout()
             StatusCol.Clear()
