@@ -44,11 +44,12 @@ Partial Friend Class frmProbeCardMaintenance
             objTester.WriteToSetupFile()
             objCont.CopyFieldsToEEprom(0)
             objCont.BkBoard.mainEEPROM.EESend()
+        Catch ex As Exception
+            ExceptionHandler("cmdSave_Click", ex, ErrModID)
+        Finally
             UpdateProgressBar = Nothing
             PBarSave.Visible = False
             cmdSave.Enabled = True
-        Catch ex As Exception
-            ExceptionHandler("cmdSave_Click", ex, ErrModID)
         End Try
     End Sub
 #End Region
