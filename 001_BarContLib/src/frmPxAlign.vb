@@ -48,10 +48,16 @@ Friend Class frmPxAlign
     Private Sub cmdPadSeek_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPadSeek.Click
         Dim tmpfloat As Single
         ' The front end is powered only around the seek.
-        objMotion.FrontEndPowerON(True)
-        objMotion.PxPadSeek(tmpfloat, lstSeekOutput, _
-            Single.Parse(txtPxStep.Text), Single.Parse(txtPxMaxOffs.Text))
-        objMotion.FrontEndPowerON(False)
+        Try
+            objMotion.FrontEndPowerON(True)
+            objMotion.PxPadSeek(tmpfloat, lstSeekOutput, _
+                Single.Parse(txtPxStep.Text), Single.Parse(txtPxMaxOffs.Text))
+        Catch ex As System.Exception
+            ExceptionHandler("cmdPadSeek_Click", ex, ErrModID)
+            Exit Sub
+        Finally
+            objMotion.FrontEndPowerON(False)
+        End Try
         ' New lines go on top, so the edge line appears above its "---" separator.
         lstSeekOutput.Items.Insert(0, "---")
         lstSeekOutput.Items.Insert(0, "Edge @" & tmpfloat)
@@ -85,11 +91,12 @@ Friend Class frmPxAlign
             UpdateProgressBar = PBarSave
             objCont.CopyFieldsToEEprom(0)
             objTester.WriteToSetupFile()
+        Catch ex As System.Exception
+            ExceptionHandler("cmdSave_Click", ex, ErrModID)
+        Finally
             UpdateProgressBar = Nothing
             PBarSave.Visible = False
             cmdSave.Enabled = True
-        Catch ex As System.Exception
-            ExceptionHandler("cmdSave_Click", ex, ErrModID)
         End Try
     End Sub
 
@@ -190,6 +197,7 @@ Friend Class frmPxAlign
         Dim arminf() As Double = Nothing
 
         Dim trgt As Single
+        Dim ledPrepared As Boolean = False
         Try
             If PxStage Is Nothing Then
                 MsgBox("Px Stage was not found. Please check Quasi97 settings and retry.", MsgBoxStyle.Critical)
@@ -202,6 +210,7 @@ Friend Class frmPxAlign
             ft = (scalepos(1) - scalepos(0)) / 4
             trgt = scalepos(0)
             objMotion.PrepareLEDforPxAlign(arminf, False)
+            ledPrepared = True
 
             ' The search target is the maximum offset in um, with its sign set by the grab
             ' direction. It is turned into pixels when a scale exists, e.g. 30 um at 0.5 um/px
@@ -250,16 +259,21 @@ Friend Class frmPxAlign
                 j = j + 1
             Loop
             ' This averages over the images after the first one.
-            curscale = curscale / (j - 1)
-            ' The scale is stored rounded to three decimals.
-            objTester.ProbeAlignScale = (curscale.ToString("F3"))
-            txtProbeAlignScale.Text = objTester.ProbeAlignScale
-            ' View, LED and stage are restored only when no exception was raised above.
-            ObjVideo.RestoreOriginalView()
-            objMotion.PrepareLEDforPxAlign(arminf, True)
-            objMotion.MoveToPx(scalepos(0))
+            If j > 1 Then
+                curscale = curscale / (j - 1)
+                ' The scale is stored rounded to three decimals.
+                objTester.ProbeAlignScale = (curscale.ToString("F3"))
+                txtProbeAlignScale.Text = objTester.ProbeAlignScale
+            End If
         Catch ex As System.Exception
             ExceptionHandler("cmdCalibrateScale", ex, ErrModID)
+        Finally
+            ' View, LED and stage are restored once the LED has been prepared.
+            If ledPrepared Then
+                ObjVideo.RestoreOriginalView()
+                objMotion.PrepareLEDforPxAlign(arminf, True)
+                objMotion.MoveToPx(scalepos(0))
+            End If
         End Try
     End Sub
 
@@ -288,7 +302,11 @@ Friend Class frmPxAlign
     End Sub
 
     Private Sub PxLEDPercent_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PxLEDPercent.Leave
-        objTester.PxLEDPower = Short.Parse(PxLEDPercent.Text)
+        Try
+            objTester.PxLEDPower = Short.Parse(PxLEDPercent.Text)
+        Catch ex As Exception
+            ExceptionHandler("PxLEDPercent", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtMaxOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMaxOffset.Leave
@@ -382,7 +400,10 @@ Friend Class frmPxAlign
         End Select
         objVideo.PrepareForOCR(0, 0, objTester.PxAlignChan And 7)
         GTimer.Wait(objTester.OCRDelay)
-        objVideo.FindBlobs2(detectmethod, 10, x0, y0)
+        If Not objVideo.FindBlobs2(detectmethod, 10, x0, y0) Then
+            fn.WriteLine(Now.ToString & "," & cycle & "," & pztpos & "," & sensepos & ",N/A,N/A,")
+            Exit Sub
+        End If
         ' Offsets are rows or columns from the target times ProbeAlignScale. PxTargetX is never
         ' assigned in this class, so x is measured from column 0.
         y0 = (y0 - objTester.PxTargetY) * objTester.ProbeAlignScale
