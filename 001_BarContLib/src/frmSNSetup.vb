@@ -146,15 +146,18 @@ Friend Class frmSNSetup
 		Dim LEDIntensity() As Double = Nothing
 		Try
 			' The same LEDIntensity array goes to both calls, so whatever the first call stores
-			' there is what the second call receives. If ReadSN throws, the second call does not
-			' run.
+			' there is what the second call receives. The second call runs even if ReadSN
+			' throws.
 			If Not chkKeepLEDIntensity.Checked Then
 				objMotion.PrepareLEDForOCR(LEDIntensity, False)
 			End If
-			x = objMotion.ReadSN(s)
-			If Not chkKeepLEDIntensity.Checked Then
-				objMotion.PrepareLEDForOCR(LEDIntensity, True)
-			End If
+			Try
+				x = objMotion.ReadSN(s)
+			Finally
+				If Not chkKeepLEDIntensity.Checked Then
+					objMotion.PrepareLEDForOCR(LEDIntensity, True)
+				End If
+			End Try
             txtSN.Text = x
             lblOCRScore.Text = s.ToString("F2")
 
@@ -169,10 +172,15 @@ Friend Class frmSNSetup
 		' Save reports its progress through UpdateProgressBar, and it is cleared again once Save
 		' returns.
 		UpdateProgressBar = PBarSave
-		objBar.Save("")
-		UpdateProgressBar = Nothing
-		PBarSave.Visible = False
-		cmdSave.Enabled = True
+		Try
+			objBar.Save("")
+		Catch e As Exception
+			ExceptionHandler("cmdSave_Click", e, ErrModID)
+		Finally
+			UpdateProgressBar = Nothing
+			PBarSave.Visible = False
+			cmdSave.Enabled = True
+		End Try
 	End Sub
 
 	Private Sub cmdSnSRCHRGN_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSnSRCHRGN.Click
@@ -237,6 +245,7 @@ Friend Class frmSNSetup
 		' time, and the value is written back on Leave, not on every change.
 		t.Tag = fld
 		t.Checked = CBool(CallByName(objBar, t.Tag, CallType.Get))
+		RemoveHandler t.Leave, AddressOf GenericCheckBoxChanged
 		AddHandler t.Leave, AddressOf GenericCheckBoxChanged
 	End Sub
 	
@@ -271,17 +280,24 @@ Friend Class frmSNSetup
 		
 		t.Tag = fld
 		t.Text = CallByName(objBar, t.Tag, CallType.Get).ToString()
+		RemoveHandler t.Leave, AddressOf GenericTextLeave
 		AddHandler t.Leave, AddressOf GenericTextLeave
 	End Sub
 	
 	Private Sub txtSNValidateProg_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSNValidateProg.Leave
+		GenericTextLeave(eventSender, eventArgs)
 		objBar.InitSNUtility()
 	End Sub
 	
     Private Sub txtTotalCharacters_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalCharacters.Leave
         ' Pads SNMatrix with blank entries or drops entries from its end, so it always holds
         ' exactly SNSize positions.
-        objBar.SNSize = Int16.Parse(txtTotalCharacters.Text)
+        Dim newSize As Short
+        If Not Int16.TryParse(txtTotalCharacters.Text, newSize) Then
+            txtTotalCharacters.Text = CStr(objBar.SNSize)
+            Exit Sub
+        End If
+        objBar.SNSize = newSize
         ' Force SNMatrix to exactly match itsASCII value.  
         ' ie. add 'blank' spaces for padding, or 'delete' any characters that are 
         ' out of bounds, due to a smaller SN size
