@@ -42,7 +42,7 @@ Friend Class frmStressPositions
         ' This check runs even when the user cancels, so it also tests the stored value against
         ' the holding height.
         If objTester.StressProbeZPos + objBar.BarHeight > objCont.HoldingHeight Then
-            title = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & objBar.BarHeight + objMotion.ZTestProbesPosition + objTester.ZeroPointOffset & " or lower."
+            title = "Your holding height is higher than Probe Position + 0 point Offset. Please change Z Holding Height in Motion Dist Board EEPROM to " & objBar.BarHeight + objTester.StressProbeZPos + objTester.ZeroPointOffset & " or lower."
             style = MsgBoxStyle.Exclamation
             msg = "Barcont"
             gUserMSGBox(title, style, msg)
@@ -52,11 +52,14 @@ Friend Class frmStressPositions
 
     Private Sub cmdCalcYProbePos_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCalcYProbePos.Click
 
+        Dim CurrentState As Short
+        Dim bStateSaved As Boolean
+
         Try
             Dim strInput As String
-            Dim CurrentState As Short
 
             CurrentState = objMotion.CurrentState
+            bStateSaved = True
 
             ' The previous state is saved so it can be put back on both the cancel path and the
             ' normal path.
@@ -78,6 +81,7 @@ Friend Class frmStressPositions
             txtProbeCardYLocation.Text = objTester.StressProbeYPos
 
         Catch ex As Exception
+            If bStateSaved Then objMotion.CurrentState = CurrentState
             ExceptionHandler("CalcYProbePos", ex, ErrModID)
         End Try
     End Sub
@@ -174,28 +178,34 @@ Friend Class frmStressPositions
     End Sub
 
     Private Sub txtProbeCardYLocation_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbeCardYLocation.Leave
-        ' Values reach objTester only when focus leaves the box. Single.Parse uses the current
+        ' Values reach objTester only when focus leaves the box. Single.TryParse uses the current
         ' culture's number format.
-        objTester.StressProbeYPos = Single.Parse(txtProbeCardYLocation.Text)
+        Dim v As Single
+        If Single.TryParse(txtProbeCardYLocation.Text, v) Then objTester.StressProbeYPos = v
     End Sub
 
     Private Sub txtProbesHeight_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbesHeight.Leave
-        objTester.StressProbeZPos = Single.Parse(txtProbesHeight.Text)
+        Dim v As Single
+        If Single.TryParse(txtProbesHeight.Text, v) Then objTester.StressProbeZPos = v
     End Sub
 
     Private Sub txtZHeight_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZHeight.Leave
-        objTester.StressProbeZHeight = Single.Parse(txtZHeight.Text)
+        Dim v As Single
+        If Single.TryParse(txtZHeight.Text, v) Then objTester.StressProbeZHeight = v
     End Sub
 
     Private Sub txtSafetyMargin_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSafetyMargin.Leave
-        objTester.StressProbeSafetyMargin = Single.Parse(txtSafetyMargin.Text)
+        Dim v As Single
+        If Single.TryParse(txtSafetyMargin.Text, v) Then objTester.StressProbeSafetyMargin = v
     End Sub
 
     Private Sub txtMechSettling_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMechSettling.Leave
-        objTester.MechanicalSettlingTimeMS = Single.Parse(txtMechSettling.Text)
+        Dim v As Single
+        If Single.TryParse(txtMechSettling.Text, v) Then objTester.MechanicalSettlingTimeMS = v
     End Sub
 
     Private Sub txtProbeHeightY_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbeHeightY.Leave
-        objTester.StressProbeHeightY = Single.Parse(txtProbeHeightY.Text)
+        Dim v As Single
+        If Single.TryParse(txtProbeHeightY.Text, v) Then objTester.StressProbeHeightY = v
     End Sub
 End Class
