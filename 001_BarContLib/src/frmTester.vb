@@ -387,7 +387,11 @@ Friend Class frmTester
 		Dim ToAssign As TextBox = eventSender
 		' The text is handed over unconverted, so late binding converts it to the property's type.
 		' Text the property cannot take raises inside the Leave event.
-		CallByName(objTester, CStr(ToAssign.Tag), CallType.Let, ToAssign.Text)
+		Try
+			CallByName(objTester, CStr(ToAssign.Tag), CallType.Let, ToAssign.Text)
+		Catch ex As Exception
+			ExceptionHandler("GenericText_" & "Leave", ex, ErrModID)
+		End Try
 	End Sub
 	
 	''' <summary>
@@ -440,7 +444,11 @@ Friend Class frmTester
 			' Text times ten goes to the slider, whose ValueChanged then stores LEDValue. "12.34"
 			' gives 123.4, which becomes 123 and is stored as 12.3. Non-numeric text throws in
 			' CDbl.
-			sldLEDIntensity.Value = 10 * CDbl(txtIntensityControl.Text)
+			Try
+				sldLEDIntensity.Value = 10 * CDbl(txtIntensityControl.Text)
+			Catch ex As Exception
+				ExceptionHandler("txtIntensityControl_" & "Leave", ex, ErrModID)
+			End Try
 		End If
 	End Sub
 	
@@ -494,7 +502,11 @@ Friend Class frmTester
 
     Private Sub txtVacuumWait_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtVacuumWait.Leave
         ' CShort throws on non-numeric text or on values outside -32768 to 32767.
-        objTester.VacuumWait = CShort(txtVacuumWait.Text)
+        Try
+            objTester.VacuumWait = CShort(txtVacuumWait.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtVacuumWait_" & "Leave", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtOCRDelay_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOCRDelay.Leave
