@@ -204,8 +204,8 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub cmdSetLoadTraysX_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetLoadTraysX.Click
 		
-		objTester.LoadTraysXPosition = objCont.CurrentPos(2)
-		txtLoadTraysx.Text = objCont.CurrentPos(2)
+		objTester.LoadTraysXPosition = objCont.CurrentPos(1)
+		txtLoadTraysx.Text = objCont.CurrentPos(1)
 		
 	End Sub
 	
