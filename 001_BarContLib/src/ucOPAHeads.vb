@@ -53,10 +53,10 @@ Public Class ucOPAHeads
                 CurrDist = objCont.CurrentPos(2)
             End If
 
-            ' Fix truncates only the distance, before the division; assigning the quotient to a
-            ' Short then rounds to the nearest even. Example: distance 7.9 with pitch 2 gives 7 /
-            ' 2 = 3.5, stored as 4.
-            nHeads = Fix(objMotion.YTestPositionOffset - objBar.HeadOffset(objMotion.BarType, objMotion.BarLength) - (CurrDist - objTester.OPAdY)) / objBar.SliderPitch
+            ' Fix truncates the quotient after the division, so only whole heads are counted.
+            ' Example: distance 7.9 with pitch 2 gives 7.9 /
+            ' 2 = 3.95, stored as 3.
+            nHeads = Fix((objMotion.YTestPositionOffset - objBar.HeadOffset(objMotion.BarType, objMotion.BarLength) - (CurrDist - objTester.OPAdY)) / objBar.SliderPitch)
 
             If objBar.ReverseMotion Then nHeads *= -1
             objBar.OPAHeads(ndx) = nHeads
