@@ -37,8 +37,9 @@ Imports System
 		e.Graphics.DrawEllipse(Pens.Black, r)
 
 		If _checked Then
-			Dim b As Brush = New SolidBrush(ForeColor)
-			e.Graphics.FillEllipse(b, Rectangle.Inflate(r, -1, -1))
+			Using b As Brush = New SolidBrush(ForeColor)
+				e.Graphics.FillEllipse(b, Rectangle.Inflate(r, -1, -1))
+			End Using
 		End If
         
 	End Sub
