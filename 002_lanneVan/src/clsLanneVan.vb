@@ -118,7 +118,7 @@ Public Class clsLanneVan
         Dim strOut As String = ""
         ' Both Nothing (stage absent) and the one-byte {0} result map to -1, so callers treat -1
         ' as no valid reply.
-        If Not dt Is Nothing AndAlso dt.Length > 1 Then
+        If Not dt Is Nothing AndAlso dt.Length > 3 Then
             Return BitConverter.ToInt32(dt, 0)
         Else
             Return -1
@@ -467,6 +467,9 @@ Public Class clsLanneVan
         Dim i As Integer
         '
         old_Pres = mvarPresent
+        Dim oldPortName As String = SerPort.PortName
+        Dim wasOpen As Boolean = SerPort.IsOpen
+        If wasOpen Then SerPort.Close()
         ' This is forced to True so the register helpers talk to each probed port. The saved value
         ' is restored at the end.
         mvarPresent = True
@@ -499,6 +502,8 @@ Public Class clsLanneVan
             DevAr(i + 1) = tRes(i)
         Next i
         '
+        SerPort.PortName = oldPortName
+        If wasOpen Then SerPort.Open()
         mvarPresent = old_Pres
     End Sub
     '
