@@ -225,7 +225,7 @@ Public Class clsBarSN
             Next
             Return Result
         Catch ex As Exception
-            Return ""
+            Return 0
         End Try
     End Function
     ''' <summary>
