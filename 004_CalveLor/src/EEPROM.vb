@@ -163,7 +163,11 @@ Imports Quasi97
                 End Using
                 ' A legacy .DAT file is rewritten as XML and then deleted, so it is converted only
                 ' once.
-                EEWrite_ToFile()
+                Dim dsLegacy = ADOUtils.initXMLDataSet()
+                For i = 0 To EEImg.Rows.Count - 1 Step 1
+                    ADOUtils.SetXMLitem(dsLegacy, _ID, i.ToString, EEImg.Rows(i).Item(2).ToString, EEImg.Rows(i).Item(0).ToString)
+                Next
+                dsLegacy.WriteXml(filename & newExt)
                 File.Delete(filename & oldExt)
             End If
 
@@ -643,8 +647,8 @@ Imports Quasi97
             For Each dr In EEImg.Rows
                 dr(1) = STRING255
             Next
-            ' Pads the table to MaxFields - 1 rows so unused chip fields are blanked too.
-            Do While EEImg.Rows.Count < MaxFields - 1
+            ' Pads the table to MaxFields rows so unused chip fields are blanked too.
+            Do While EEImg.Rows.Count < MaxFields
                 EEImg.Rows.Add("", STRING255)
             Loop
             noCRC = True 'so it doesn't calc CRC
