@@ -48,8 +48,8 @@ Friend Class FrmMSG
         cmdProceed(2) = _cmdProceed_2
 
         Dim frmLeft As Integer, frmTop As Integer
-        frmLeft = GetSetting("LLMtnDriver", "FrmMSG Settings", "Left", CStr(0))
-        frmTop = GetSetting("LLMtnDriver", "FrmMSG Settings", "Top", CStr(0))
+        frmLeft = GetSetting("LLMtnDriver", "FrmMSG Settings", "Left", CStr(-1))
+        frmTop = GetSetting("LLMtnDriver", "FrmMSG Settings", "Top", CStr(-1))
 
         'if the coords were set, ensure that at least part of the form will be visible, otherwise leave default position
         If ((frmLeft >= 0) And (frmLeft + Me.Width) < Screen.PrimaryScreen.Bounds.Width) Then Me.Left = frmLeft
