@@ -21,14 +21,14 @@ Public Class LEDIndicator
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         Dim r As Rectangle = Rectangle.Inflate(Me.ClientRectangle, -1, -1)
-        ' Inflate shrinks the rectangle by 2 and shifts it by 1. Resetting to the origin keeps a
-        ' 20x20 label's 18x18 circle unclipped.
-        r.X = 0 : r.Y = 0
+        ' Inflate shrinks the rectangle by 2 and shifts it by 1, which keeps a
+        ' 20x20 label's 18x18 circle centred and unclipped.
         e.Graphics.DrawEllipse(Pens.Black, r)
         If _checked Then
-            Dim brush As New SolidBrush(Me.ForeColor)
-            ' Inset by one so the fill leaves the black outline visible.
-            e.Graphics.FillEllipse(brush, Rectangle.Inflate(r, -1, -1))
+            Using brush As New SolidBrush(Me.ForeColor)
+                ' Inset by one so the fill leaves the black outline visible.
+                e.Graphics.FillEllipse(brush, Rectangle.Inflate(r, -1, -1))
+            End Using
         End If
     End Sub
 
