@@ -1001,13 +1001,14 @@ Imports Quasi97
                     End If
                     Call Move(ActSteps)
                     ' The loop polls with no delay until home is seen, the forward limit is hit
-                    ' while moving up, the reverse limit is hit while moving down, or a read
-                    ' fails.
+                    ' while moving up, the reverse limit is hit while moving down, the move
+                    ' completes, or a read fails.
                     While ((dwHomestatus And (1 << ID)) = 0) And ((dwLimits And (1 << ID)) = 0 Or ActSteps < 0) And ((dwHestatus And (1 << ID)) = 0 Or ActSteps > 0)
 
                         status = flex_read_home_status_rtn(BoardID, 0, dwHomestatus)
                         status = flex_read_limit_status_rtn(BoardID, 0, dwLimits, dwHestatus)
                         If status <> 0 Then Exit While
+                        If (AxisState() And &H8000) <> 0 Then Exit While
                     End While
                 End If
 
