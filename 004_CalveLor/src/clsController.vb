@@ -297,7 +297,7 @@ Public Class clsController
 
     Public Property LowCurrent(Optional ByVal DeviceNum As Short = 0) As Boolean
         Get
-            MsgBox("Getting Low Current")
+            Debug.WriteLine("Getting Low Current")
             Dim vEE As EEPROM
             vEE = BkBoard.mainEEPROM
             Dim eevalue As Integer = Integer.Parse(vEE.EEGetField(MOTNBRDEE.MotorCurrent), Globalization.NumberStyles.HexNumber)
@@ -1048,7 +1048,7 @@ Public Class clsController
         ' all four axes are logged.
         If vData = 0 Then
             Dim msg As String = CurrentPos(axis.X) & ";  " & CurrentPos(axis.Y) & ";  " & CurrentPos(axis.Z) & ";  " & CurrentPos(axis.w) & ";  "
-            RaiseEvent HardwarePresentLog(False, "Move on axis " & Motion(axs).UserName() & " was not complete. Error " & Status & ". Positions: " & msg)
+            RaiseEvent HardwarePresentLog(False, "Move on axis " & If(axs = 0, "all", Motion(axs).UserName()) & " was not complete. Error " & Status & ". Positions: " & msg)
         End If
     End Sub
 
