@@ -59,7 +59,7 @@ Public Class clsInterconnect
     Public Event RegisterEEPROM(doreg As Boolean, ByRef ee As EEPROM, eekey As String)
 
     ''' <summary>
-    ''' DACImgVolt keeps the last nonzero voltage per channel, since SetDac skips storing 0. That
+    ''' DACImgVolt keeps the last nonzero voltage per LED slot (channel - 2), since SetDac skips storing 0. That
     ''' way a level can be restored after a switch has forced it to 0 V.
     ''' </summary>
     Private DacImg(15) As Short
@@ -241,7 +241,7 @@ Public Class clsInterconnect
             DigIO.SetRegBits(2, 16, 0)
             DigIO.SetRegBits(2, 15, 0)
             DacImg(Ch) = FullV
-            If DataVal <> 0 Then DACImgVolt(Ch) = DataVal
+            If DataVal <> 0 AndAlso Ch >= 2 Then DACImgVolt(Ch - 2) = DataVal
         Catch ex As Exception
             Call ExceptionHandler("InitDefaultEEPROM", ex, ErrModID)
         End Try
