@@ -247,7 +247,7 @@ Public Class clsSliderControl
             Exit Sub
         End If
         'estimate MIMIC the behavior of a DAC
-        DacImg(Ch) = CType(Math.Round((DataVal * DACSteps / DacRefV)), Short)
+        DacImg(Ch) = CType(Math.Min(Math.Round((DataVal * DACSteps / DacRefV)), DACSteps - 1), Short)
         For ch1 = 0 To 11
             If (DacImg(0) And (1 << ((11 - ch1) Mod 16))) <> 0 Then DriveData(ch1) = 1
         Next ch1
