@@ -34,6 +34,7 @@ Partial Friend Class frmDiagnostic
 
     Private Sub cmdSetVC_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSetVC.Click
         ' Any selection other than the first two entries loads nothing.
+        Try
         If cmbSetVC.SelectedIndex = 0 Then 'set velocity/ accel for collet rotation
             flex_load_rpm(Motion.BoardID, 17, Val(txtVel.Text), 255)
             ' Both calls, with selector 1 and then 2, take the same value from txtAccel.
@@ -46,6 +47,9 @@ Partial Friend Class frmDiagnostic
             flex_load_rpsps(Motion.BoardID, 18, 2, Val(txtAccel.Text), 255)
             flex_load_scurve_time(Motion.BoardID, 18, Short.Parse(txtSCurve.Text), 255)
         End If
+        Catch ex As Exception
+            ExceptionHandler("cmdSetVC_Click", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub cmdStopAnyMotion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _cmdStopAnyMotion_1.Click, _cmdStopAnyMotion_2.Click, _cmdStopAnyMotion_3.Click, _cmdStopAnyMotion_4.Click
@@ -134,8 +138,9 @@ Partial Friend Class frmDiagnostic
                     End If
                     GTimer.WaitDoEvents(EncVal)
                     ExtFineY = Motion.EncoderDistance(Axis, 32000)
-                    myWriteline(TESTFILE, dStartPosition, dEndPosition, ExtFineY, ExtEncMeasure(0, 0), NotUsed, SlaveX)
+                    myWriteline(TESTFILE, dStartPosition, dEndPosition, ExtFineY, ExtEncMeasure(0, 0), NotUsed, "", SlaveX)
                     dStartPosition = dEndPosition
+                    j = j + 1
                     sBar_PanelProgress.Text = CStr(j)
                     ' DoEvents lets a click elsewhere set AbortTest between steps. It is checked
                     ' only after the row for the current step has been written.
@@ -416,8 +421,9 @@ Partial Friend Class frmDiagnostic
         Dim cycle As Short
 
 
+        If CheckTestInProgress() Then Exit Sub
+
         Try
-            If CheckTestInProgress() Then Exit Sub
 
             sBar_Panel1.Text = "Test Positioning ExtEnc is in progress"
 
@@ -511,8 +517,9 @@ Partial Friend Class frmDiagnostic
     End Sub
 
     Private Sub FindSoftLimit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FindSoftLimit.Click
+        If CheckTestInProgress() Then Exit Sub
+
         Try
-            If CheckTestInProgress() Then Exit Sub
 
             sBar_Panel1.Text = "Find Software Limit is in progress"
 
@@ -618,6 +625,8 @@ Partial Friend Class frmDiagnostic
         Finally
             ' Finally restores the speeds changed by SetSlowestSpeeds on every exit, including
             ' abort, Cancel and exceptions, and rebinds the grid so it shows the new limits.
+            Motion.DontAskme = False
+            Motion.HardLimitHit = False
             Motion.SetSlowestSpeeds(31, False)
             DGVRebind(grdEEProm)
             sBar_Panel1.Text = "Find Software Limit has finished"
