@@ -549,6 +549,7 @@ Partial Friend Class frmDiagnostic
 
         ' The pattern is written to register 0, and the looped-back inputs are read from register
         ' 1.
+        If Motion.DigIO.UsbIO Is Nothing Then Exit Sub
         Call Motion.DigIO.UsbIO.SetRegBits(0, Mask1, sValue1)
         tmpRead1 = Motion.DigIO.UsbIO.GetRegister(1) And Mask1
         picTestMotionDistPCBA.Items.Add("Sent = " & sValue1.ToString("X4") & ", Returned = " & tmpRead1.ToString("X4"))
