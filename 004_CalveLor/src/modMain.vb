@@ -122,9 +122,9 @@ Module modMain
             modid = 3
         End If
 
-        ' The static latch is set by error -70012. That error is still shown, but every later
-        ' error is silently dropped for the rest of the session.
-        If HighTravelDisplayed = True Then Exit Sub
+        ' The static latch is set by error -70012. That error is shown once, and later repeats of
+        ' it are dropped for the rest of the session.
+        If HighTravelDisplayed = True And errorCode = -70012 Then Exit Sub
         If errorCode = -70012 Then
             HighTravelDisplayed = True
         End If
@@ -364,7 +364,7 @@ Module modMain
         Dim s As String
         s = "[" & FuncName & "] " & ex.Message & vbCr & ex.StackTrace & vbCr
         ' The error source is used as the title and the stack trace is included for the operator.
-        MyMesgBox(s, MsgBoxStyle.OkOnly, ex.Source)
+        MyMesgBox(s, MsgBoxStyle.OkOnly, ErrSource)
     End Sub
     Function CLogic(ByVal c As Boolean) As Short
 
