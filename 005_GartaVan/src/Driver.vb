@@ -571,9 +571,11 @@ Public Class Driver
             llDriver.GetHandle.RemoveNotifier(GStat)
         End If
 
-        RegisterMonitors(False)
-        gfOperator.AllowClose = True
-        gfOperator.Close()
+        If QST IsNot Nothing Then RegisterMonitors(False)
+        If gfOperator IsNot Nothing Then
+            gfOperator.AllowClose = True
+            gfOperator.Close()
+        End If
 
         If Not objCont Is Nothing Then
             For i = 2 To 7
