@@ -23,9 +23,10 @@ Public Class LEDIndicator
         e.Graphics.DrawEllipse(Pens.Black, r)
 
         If _checked Then
-            Dim b As Brush = New SolidBrush(MyBase.ForeColor)
-            ' The fill is inset one more pixel so the black outline stays visible.
-            e.Graphics.FillEllipse(b, Rectangle.Inflate(r, -1, -1))
+            Using b As Brush = New SolidBrush(MyBase.ForeColor)
+                ' The fill is inset one more pixel so the black outline stays visible.
+                e.Graphics.FillEllipse(b, Rectangle.Inflate(r, -1, -1))
+            End Using
 
         End If
 
