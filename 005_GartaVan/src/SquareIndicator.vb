@@ -69,6 +69,7 @@ Public Class SquareIndicator
             ' With BorderSize 1 and r at (1,1,28,28), the fill is (3,3,25,25).
             Dim r2 As New Rectangle(r.Location + New Size(2 * BorderSize, 2 * BorderSize), r.Size - New Size(3 * BorderSize, 3 * BorderSize))
             e.Graphics.FillRectangle(b, r2)
+            b.Dispose()
         End If
 
         If Text <> "" Then
