@@ -843,8 +843,8 @@ Public Class clsMotion
                 i = 1
                 status = True
                 If ((objTester.HoldSensor) Or (objTester.ProductionVacuumSense)) And Not (IgnoreSenses) Then
-                    If Valve(CShort(USBValveDef.Pocket0 + chan)) = 0 Then
-                        Valve(CShort(USBValveDef.Pocket0 + chan)) = 1
+                    If Valve(If(chan = 0, USBValveDef.Pocket0, USBValveDef.Pocket1)) = 0 Then
+                        Valve(If(chan = 0, USBValveDef.Pocket0, USBValveDef.Pocket1)) = 1
                         Dim sensed As Boolean
                         sensed = False
                         LastPocketSensorTime = 0
@@ -865,6 +865,7 @@ Public Class clsMotion
                                 Valve(USBValveDef.Pocket1) = 0
                             End If
                             i = 3
+                            status = False
                         End If
                     End If
                 End If
@@ -980,7 +981,11 @@ Public Class clsMotion
             End If
             UnloadSlider = status
             If Not status Then LogVacSenseFail("UnloadSlider")
-            LogTrayResultsForDebug(Now() & ": UnloadSlider" & ":Tray= " & CurrentSlider.Tray & ", RC= " & CurrentSlider.RC.ToString & ", Testoutcome = " & CurrentSlider.TestOutCome & ", SlidersLeftTotest= " & SlidersLeftTotest() & vbCrLf)
+            If CurrentSlider IsNot Nothing Then
+                LogTrayResultsForDebug(Now() & ": UnloadSlider" & ":Tray= " & CurrentSlider.Tray & ", RC= " & CurrentSlider.RC.ToString & ", Testoutcome = " & CurrentSlider.TestOutCome & ", SlidersLeftTotest= " & SlidersLeftTotest() & vbCrLf)
+            Else
+                LogTrayResultsForDebug(Now() & ": UnloadSlider" & ":CurrentSlider = Nothing" & ", SlidersLeftTotest= " & SlidersLeftTotest() & vbCrLf)
+            End If
         Catch ex As Exception
             ExceptionHandler("UnloadSlider", ex, ErrModID)
         End Try
@@ -1769,7 +1774,7 @@ Public Class clsMotion
                                 Next
                             End If
 
-                            rowOffset = .NumChars
+                            rowOffset = CShort(rowOffset + .NumChars)
                         End With
 
                     Next
