@@ -435,7 +435,7 @@ Public Class clsStatus
                                 .CurrentState = clsMotion.MOTIONSTATE.idle
                             End With
                         End If
-                        If QST IsNot Nothing Then
+                        If QST IsNot Nothing AndAlso objMotion IsNot Nothing Then
                             objMotion.AbortProductionTest()
                         End If
                     Else
