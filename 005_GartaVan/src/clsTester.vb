@@ -877,7 +877,7 @@ Public Class clsTester
         xmlds = initXMLDataSet()
         ' The existing file is loaded first so that sections not written here, such as Probe Card
         ' Maintenance and Last Settings, survive the WriteXml at the end.
-        xmlds.ReadXml(fName, Data.XmlReadMode.Auto)
+        If System.IO.File.Exists(fName) Then xmlds.ReadXml(fName, Data.XmlReadMode.Auto)
 
         For Each pName In myFields
             a = a + 1
