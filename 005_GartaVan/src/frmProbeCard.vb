@@ -116,6 +116,7 @@ Friend Class frmProbeCard
         ' The shared progress reference points at this bar only during the save and is cleared
         ' afterwards.
         UpdateProgressBar = PBarSave
+        Try
         'Save to setup file
         objTester.WriteToSetupFile()
         'Save to EEprom
@@ -124,10 +125,12 @@ Friend Class frmProbeCard
             objCont.CopyFieldsToEEprom(0)
             objCont.BkBoard.mainEEPROM.EESend()
         End If
+        Finally
         UpdateProgressBar = Nothing
         PBarSave.Visible = False
         cmdCloseForm.Enabled = True
         cmdSave.Enabled = True
+        End Try
     End Sub
 
     Private Sub frmProbeCard_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
@@ -211,7 +214,11 @@ Friend Class frmProbeCard
     Private Sub GenericTextLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim Text As System.Windows.Forms.TextBox = CType(eventSender, TextBox)
         'changing the val automatically updates and validates it
-        CallByName(objTester, CStr(Text.Tag), CallType.Let, Text.Text)
+        Try
+            CallByName(objTester, CStr(Text.Tag), CallType.Let, Text.Text)
+        Catch ex As Exception
+            ExceptionHandler("GenericTextLeave", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub BindTextBox(ByRef t As System.Windows.Forms.TextBox, ByVal fld As String)
@@ -223,15 +230,17 @@ Friend Class frmProbeCard
     End Sub
 
     ''' <summary>
-    ''' This box is also bound in Load, so leaving it sets the property twice. Single.Parse here
-    ''' throws on empty or non-numeric text.
+    ''' This box is also bound in Load, so leaving it sets the property twice. Empty or
+    ''' non-numeric text is ignored here.
     ''' </summary>
     Private Sub txtWOffsetForProbeAlign_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWOffsetForProbeAlign.Leave
-        objTester.WOffsetForProbeAlign = Single.Parse(txtWOffsetForProbeAlign.Text)
+        Dim Value As Single
+        If Single.TryParse(txtWOffsetForProbeAlign.Text, Value) Then objTester.WOffsetForProbeAlign = Value
     End Sub
 
     Private Sub txtZeroPointOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZeroPointOffset.Leave
-        objTester.ZeroPointOFfset = Single.Parse(txtZeroPointOffset.Text)
+        Dim Value As Single
+        If Single.TryParse(txtZeroPointOffset.Text, Value) Then objTester.ZeroPointOFfset = Value
     End Sub
 
     'make this public so the verification routine can call it when appropriate
@@ -257,18 +266,19 @@ Friend Class frmProbeCard
 
     Private Sub txtBias_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtBias.Leave
         'update our quasi bias when changed here...
+        If IsNumeric(txtBias.Text) Then CallByName(objTester, "Bias", CallType.Let, txtBias.Text)
         If Not QST Is Nothing Then
             QST.QSTHardware.SetBias(2, objTester.Bias)
         End If
     End Sub
 
     Private Sub txtOverDrive_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOverDrive.Leave
-        ' CSng throws on empty or non-numeric text.
-        objMotion.ProbeOverDrive = CSng(txtOverDrive.Text)
+        ' Empty or non-numeric text is ignored.
+        If IsNumeric(txtOverDrive.Text) Then objMotion.ProbeOverDrive = CSng(txtOverDrive.Text)
     End Sub
 
     Private Sub txtProbesPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbesPos.Leave
-        objMotion.WProbeLocation = CSng(txtProbesPos.Text)
+        If IsNumeric(txtProbesPos.Text) Then objMotion.WProbeLocation = CSng(txtProbesPos.Text)
     End Sub
 
     Private Sub SetBias(ByVal Bias As Double)
