@@ -172,7 +172,8 @@ Friend Class frmSNSetup
     End Sub
 
     Private Sub txtacceptscore_checkedChanged() Handles txtAcceptScore.Leave
-        objSliderType.SNAcceptScore = CDbl(txtAcceptScore.Text)
+        Dim score As Double
+        If Double.TryParse(txtAcceptScore.Text, score) Then objSliderType.SNAcceptScore = score
     End Sub
 
     Private Sub txtocrfont_checkedChanged() Handles txtOCRFont.Leave
@@ -184,7 +185,8 @@ Friend Class frmSNSetup
     End Sub
 
     Private Sub txttotalchars_checkedChanged() Handles txtTotalCharacters.Leave
-        objSliderType.SNSize = CShort(txtTotalCharacters.Text)
+        Dim size As Int16
+        If Int16.TryParse(txtTotalCharacters.Text, size) Then objSliderType.SNSize = size
     End Sub
 
     Private Sub chkreadonce_checkedChanged() Handles chkReadOnce.CheckedChanged
@@ -198,7 +200,9 @@ Friend Class frmSNSetup
     End Sub
 
     Private Sub txtTotalCharacters_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTotalCharacters.Leave
-        objSliderType.SNSize = Int16.Parse(txtTotalCharacters.Text)
+        Dim size As Int16
+        If Not Int16.TryParse(txtTotalCharacters.Text, size) Then Exit Sub
+        objSliderType.SNSize = size
         ' Runs after SNSize is set so the matrix follows the new character count.
         objSliderType.UpdateSNMatrix()
         SNMatrixEBindingSource.ResetBindings(False)
