@@ -32,6 +32,7 @@ Partial Friend Class frmSliderSetup
             Case Else
                 Return
         End Select
+        Rebind()
     End Sub
 
     Private Sub cmdCloseForm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCloseForm.Click
@@ -130,7 +131,11 @@ Partial Friend Class frmSliderSetup
         txtBox = CType(ByEventSender, System.Windows.Forms.TextBox)
         ' Tag holds the property name. CallByName matches it without regard to case and converts
         ' the text by late binding.
-        CallByName(objSliderType, CStr(txtBox.Tag), CallType.Let, txtBox.Text)
+        Try
+            CallByName(objSliderType, CStr(txtBox.Tag), CallType.Let, txtBox.Text)
+        Catch ex As Exception
+            ExceptionHandler("FormBar text leave", ex, ErrModID)
+        End Try
 
     End Sub
 
@@ -139,6 +144,7 @@ Partial Friend Class frmSliderSetup
     Private Sub BindTextBox(ByRef t As System.Windows.Forms.TextBox, ByVal fld As String)
         t.Tag = fld
         t.Text = CStr(CallByName(objSliderType, CStr(t.Tag), CallType.Get).ToString)
+        RemoveHandler t.Leave, AddressOf GenericTextLeave
         AddHandler t.Leave, AddressOf GenericTextLeave
     End Sub
 
