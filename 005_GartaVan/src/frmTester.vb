@@ -271,7 +271,11 @@ Partial Friend Class frmTester
         tmptxt = eventSender
         ' Late binding converts the text to the property's type. Text that does not convert throws
         ' here.
-        CallByName(objTester, CStr(tmptxt.Tag), CallType.Let, tmptxt.Text)
+        Try
+            CallByName(objTester, CStr(tmptxt.Tag), CallType.Let, tmptxt.Text)
+        Catch ex As Exception
+            ExceptionHandler("GenericTextLeave", ex, ErrModID)
+        End Try
 
     End Sub
     Private Sub BindTextBox(ByRef t As TextBox, ByVal fld As String)
@@ -282,18 +286,30 @@ Partial Friend Class frmTester
 
     Private Sub txtOCRDelay_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOCRDelay.Leave
         ' Short.Parse throws on non-numeric text or on values outside -32768 to 32767.
-        objTester.OCRDelay = Short.Parse(txtOCRDelay.Text)
+        Try
+            objTester.OCRDelay = Short.Parse(txtOCRDelay.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtOCRDelay_Leave", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtVacuumSenseDelay_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtVacuumSenseDelay.Leave
 
-        objTester.VacuumSenseDelay = Short.Parse(txtVacuumSenseDelay.Text)
+        Try
+            objTester.VacuumSenseDelay = Short.Parse(txtVacuumSenseDelay.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtVacuumSenseDelay_Leave", ex, ErrModID)
+        End Try
 
     End Sub
 
     Private Sub txtBlowOffValveDelay_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtBlowOffValveDelay.Leave
 
-        objTester.PutDownDelay = Short.Parse(txtBlowOffValveDelay.Text)
+        Try
+            objTester.PutDownDelay = Short.Parse(txtBlowOffValveDelay.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtBlowOffValveDelay_Leave", ex, ErrModID)
+        End Try
 
     End Sub
 
@@ -328,7 +344,11 @@ Partial Friend Class frmTester
         If Not SWRefreshing Then
             ' Moving the slider raises ValueChanged, and that stores the intensity. The slider
             ' raises no event if the value is unchanged.
-            sldLEDIntensity.Value = Single.Parse(txtIntensityControl.Text) * 10
+            Try
+                sldLEDIntensity.Value = Single.Parse(txtIntensityControl.Text) * 10
+            Catch ex As Exception
+                ExceptionHandler("txtIntensityControl_Leave", ex, ErrModID)
+            End Try
         End If
     End Sub
 
