@@ -114,7 +114,8 @@ Friend Class frmTray
             If e.ColumnIndex = colChangeColor.Index Then
                 Dim rIdx As Integer
                 rIdx = grdPurpose.CurrentCell.RowIndex
-                With New ColorDialog
+                Using dlg As New ColorDialog
+                With dlg
                     .Color = PurposeDefinition(rIdx).Col
                     .ShowDialog()
                     PurposeDefinition(rIdx).Col = .Color
@@ -122,6 +123,7 @@ Friend Class frmTray
                     ' the new colour.
                     grdPurpose.InvalidateRow(rIdx)
                 End With
+                End Using
             End If
         Catch ex As Exception
             ExceptionHandler("ChoosePurposeColor", ex, ErrModID)
@@ -151,6 +153,7 @@ Friend Class frmTray
         ' Combo index i maps to TrayTypes(i). Edits already written to the previous type remain on
         ' that entry until cmdSave.
         TrayPTR = TrayTypes(cmbTrayType.SelectedIndex)
+        TrayListEBindingSource.DataSource = TrayPTR.TrayList
         Bind()
     End Sub
 
@@ -512,15 +515,15 @@ Friend Class frmTray
         Dim idx As Short = cmbAlignment.SelectedIndex
 
         ' Index 0 is 4-point alignment and index 1 is 9-point, matching the order in Bind.
-        If objTray.use4PointsForTrayAlignment = IIf(idx = 0, True, False) Then
+        If TrayPTR.use4PointsForTrayAlignment = IIf(idx = 0, True, False) Then
             If LogTrayAllignResults = True Then
                 LogAllignResultsForDebug(TimeOfDay.ToString & "--AllignmentIndex Entered  " & cmbAlignment.SelectedIndex & vbCrLf)
             End If
         Else
-            objTray.use4PointsForTrayAlignment = IIf(idx = 0, True, False)
+            TrayPTR.use4PointsForTrayAlignment = IIf(idx = 0, True, False)
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             ' Unlike the other edits, this reset passes False as the second argument.
-            objTray.ReadSliderMap(True, False)
+            TrayPTR.ReadSliderMap(True, False)
             If LogTrayAllignResults = True Then
                 LogAllignResultsForDebug(TimeOfDay.ToString & "--AllignmentIndex Changed to " & cmbAlignment.SelectedIndex & vbCrLf)
             End If
