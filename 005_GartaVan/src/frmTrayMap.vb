@@ -116,6 +116,7 @@ Friend Class frmTrayMap
     Private Sub cmbPurpose_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbPurpose.SelectedIndexChanged
         ' Stores the operator's choice as the tray's purpose, then rebuilds the outcome list for
         ' it.
+        If PurposeUpdate Then Exit Sub
         GetOneTray(TrayNumber).UserPurposeIDX = cmbPurpose.SelectedIndex
         shpColorTray.Checked = True
         shpColorTray.FillColor = GetOneTray(TrayNumber).TrayPurpose.Col
@@ -148,6 +149,7 @@ Friend Class frmTrayMap
             PreviousTray = TrayNumber
             TrayNumber = cmbTrayNum.SelectedIndex
             TrayPTR = Trays(TrayNumber)
+            UpdateList.Clear()
             RefreshSliderOutcomeCMB()
             ' The grid is rebuilt only when the new tray's size differs from the previous tray's.
             ' Otherwise the existing DataTable is reused and refilled by ResetGridView.
@@ -263,8 +265,8 @@ Friend Class frmTrayMap
         cmdExportExcel.Enabled = False
         Dim TrayNumberLCL As Short
         For TrayNumberLCL = 0 To Trays.Count - 1
-            ' This reassigns the form-level TrayPTR. After the loop it refers to the last tray
-            ' until the next tray selection sets it again.
+            ' This reassigns the form-level TrayPTR. After the loop it is set back to the
+            ' visible tray.
             TrayPTR = Trays(TrayNumberLCL)
 
             ' False means each tray's CSV file is overwritten, not appended to.
@@ -287,6 +289,7 @@ Friend Class frmTrayMap
                 Next RowID
             End Using
         Next TrayNumberLCL
+        TrayPTR = Trays(TrayNumber)
         cmdExportExcel.Enabled = True
     End Sub
     Private Sub cmdNoSlider_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNoSlider.Click
@@ -431,7 +434,7 @@ Friend Class frmTrayMap
 
 
                     ' Entries queued here are not consumed by this method. They stay in UpdateList
-                    ' until the next UpdateSliderMapArray call.
+                    ' until the next UpdateSliderMapArray call or tray selection.
                     UpdateList.Add(cellID)
 
                 End If
@@ -680,7 +683,7 @@ Friend Class frmTrayMap
             ' 1" finds its tray column. For example, grid column 5 gives checkbox column 4 and
             ' tray column 2.
             lv.Columns.Add(New DataGridViewCheckBoxColumn(False) With {.DataPropertyName = "C" & col, .HeaderText = "", .Width = Pitch, .SortMode = DataGridViewColumnSortMode.NotSortable})
-            lv.Columns.Add(New DataGridViewTextBoxColumn() With {.DataPropertyName = "L" & col, .HeaderText = (col + 1).ToString(clsSliderDescription.FormatVar), .Width = 75, .SortMode = DataGridViewColumnSortMode.NotSortable})
+            lv.Columns.Add(New DataGridViewTextBoxColumn() With {.DataPropertyName = "L" & col, .HeaderText = (If(LeftRight > 0, col + 1, trayMax.Y - col)).ToString(clsSliderDescription.FormatVar), .Width = 75, .SortMode = DataGridViewColumnSortMode.NotSortable})
             mapY += LeftRight
         Next col
 
@@ -807,9 +810,10 @@ Friend Class frmTrayMap
     End Sub
 
     Private Sub txtEndCol_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEndCol.Leave
-        ' CShort throws on empty or non-numeric text. The value is clamped to 1 through the tray's
+        ' Empty or non-numeric text reads as 0. The value is clamped to 1 through the tray's
         ' column count.
-        Dim lCol1 As Short = CShort(txtEndCol.Text)
+        Dim lCol1 As Short
+        Short.TryParse(txtEndCol.Text, lCol1)
 
         If lCol1 < 1 Then lCol1 = 1
         If lCol1 > Trays(TrayNumber).Columns Then lCol1 = Trays(TrayNumber).Columns
@@ -818,7 +822,8 @@ Friend Class frmTrayMap
 
     Private Sub txtEndRow_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEndRow.Leave
         ' Clamped to 1 through the tray's row count.
-        Dim EndRow As Short = CShort(txtEndRow.Text)
+        Dim EndRow As Short
+        Short.TryParse(txtEndRow.Text, EndRow)
 
         If EndRow < 1 Then EndRow = 1
         If EndRow > Trays(TrayNumber).Rows Then EndRow = Trays(TrayNumber).Rows
@@ -827,7 +832,8 @@ Friend Class frmTrayMap
 
     Private Sub txtStartCol_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStartCol.Leave
         ' Clamped to 1 through the tray's column count.
-        Dim StartCol As Short = CShort(txtStartCol.Text)
+        Dim StartCol As Short
+        Short.TryParse(txtStartCol.Text, StartCol)
         If StartCol < 1 Then StartCol = 1
         If StartCol > Trays(TrayNumber).Columns Then StartCol = Trays(TrayNumber).Columns
         txtStartCol.Text = StartCol
@@ -835,7 +841,8 @@ Friend Class frmTrayMap
 
     Private Sub txtStartRow_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtStartRow.Leave
         ' Clamped to 1 through the tray's row count.
-        Dim StartRow As Short = CShort(txtStartRow.Text)
+        Dim StartRow As Short
+        Short.TryParse(txtStartRow.Text, StartRow)
         If StartRow < 1 Then StartRow = 1
         If StartRow > Trays(TrayNumber).Rows Then StartRow = Trays(TrayNumber).Rows
         txtStartRow.Text = StartRow
@@ -894,8 +901,8 @@ Friend Class frmTrayMap
         End If
 
         With lv.CurrentCell
-            ' A checkbox click queues that slot. Any other change falls through to the selected
-            ' cells.
+            ' A checkbox click queues that slot. Label edits are saved by lv_CellEndEdit.
+            If (.ColumnIndex And 1) = 1 Then Exit Sub
             If (.ColumnIndex And 1) = 0 Then
                 'refresh the array when the user clicks (not on editing modes)
                 Dim cellID As New Point(.RowIndex, .ColumnIndex)
