@@ -105,9 +105,12 @@ Friend Class frmVision
 
             'Find model and reset buffer.  resetting the buffer is very important.
             ' May be I should take the approach anyway..
-            objVideo.FindShift(objTester.VisionModelList(tempRow).ModelNum, TargX, TargY, 3)
-            ' save new targ coord
-            objTester.VisionModelList(tempRow).Targ = New PointF(TargX, TargY)
+            If Not objVideo.FindShift(objTester.VisionModelList(tempRow).ModelNum, TargX, TargY, 3) Then
+                gUserMSGBox("Could not find the model", MsgBoxStyle.SystemModal, "AlveTec")
+            Else
+                ' save new targ coord
+                objTester.VisionModelList(tempRow).Targ = New PointF(TargX, TargY)
+            End If
 
             ' Move back to the original X/Y coord, now rememberd as CurrX, CurrY 
             objCont.MoveToX(CurrX)
@@ -164,12 +167,12 @@ Friend Class frmVision
             dlgOpen.Title = "Open Model File"
             dlgOpen.Filter = "Matrox Model Files (*.mmf)|*.mmf| All Files (*.*)|*.*"
             Try
-                dlgOpen.ShowDialog()
-                ModelFile = dlgOpen.FileName
+                If dlgOpen.ShowDialog() = DialogResult.OK Then ModelFile = dlgOpen.FileName
             Catch
                 ModelFile = ""
             End Try
             dlgOpen = Nothing
+            If ModelFile = "" Then Exit Sub
 
             objVideo.LoadModel(ModelFile)
 
@@ -282,8 +285,8 @@ Friend Class frmVision
         Try
             BindTextBox(txtModelFile, "VisionModelFile")
             BindTextBox(txtROIX1, "VisionROIX1")
-            BindTextBox(txtROIX2, "VisionROIY1")
-            BindTextBox(txtROIY1, "VisionROIX2")
+            BindTextBox(txtROIX2, "VisionROIX2")
+            BindTextBox(txtROIY1, "VisionROIY1")
             BindTextBox(txtROIY2, "VisionROIY2")
             chkReverseY.Checked = objTester.ReverseYforTrayAlign
             txtxumPXL.Text = objTester.VisionXum_PXL
