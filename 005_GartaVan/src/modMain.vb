@@ -731,7 +731,7 @@ Module modMain
 
             sStrOut = Left(sLine, iDelimis - 1)
 
-            sLineOut = Right(sLine, 1 + Len(sLine) - (iDelimis + Len(sDelim)))
+            sLineOut = Right(sLine, 1 + Len(sLine) - (iDelimis + Len(sLDelim)))
 
         Else   'no delimiter
 
