@@ -310,15 +310,27 @@ Friend Class frmPxAlign
     End Sub
 
     Private Sub txtMaxOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMaxOffset.Leave
-        objTester.PxAlignMaxOffset = Single.Parse(txtMaxOffset.Text)
+        Try
+            objTester.PxAlignMaxOffset = Single.Parse(txtMaxOffset.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtMaxOffset", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtMinScore_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMinScore.Leave
-        objTester.PXMinScore = Short.Parse(txtMinScore.Text)
+        Try
+            objTester.PXMinScore = Short.Parse(txtMinScore.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtMinScore", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtProbesTargetY_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbesTargetY.Leave
-        objTester.PxTargetY = Single.Parse(txtProbesTargetY.Text)
+        Try
+            objTester.PxTargetY = Single.Parse(txtProbesTargetY.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtProbesTargetY", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub cmdTestPx_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTestPx.Click
