@@ -273,7 +273,11 @@ Friend Class frmSNSetup
 	
 	Private Sub GenericTextLeave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 		Dim t As TextBox = CType(eventSender, TextBox)
-        CallByName(objBar, t.Tag, CallType.Let, t.Text)
+        Try
+            CallByName(objBar, t.Tag, CallType.Let, t.Text)
+        Catch e As Exception
+            ExceptionHandler("GenericTextLeave", e, ErrModID)
+        End Try
     End Sub
 	
 	Private Sub BindTextBox(ByRef t As TextBox, ByVal fld As String)
