@@ -160,9 +160,14 @@ Friend Class frmTester
 	Private Sub cmdSave_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSave.Click
         ' Save is disabled while the setup file is written so it cannot be started twice.
         cmdSave.Enabled = False
-		objTester.WriteToSetupFile()
-		UpdateProgressBar = Nothing
-        cmdSave.Enabled = True
+		Try
+			objTester.WriteToSetupFile()
+		Catch ex As Exception
+			ExceptionHandler("cmdSave_" & "Click", ex, ErrModID)
+		Finally
+			UpdateProgressBar = Nothing
+			cmdSave.Enabled = True
+		End Try
 	End Sub
 	
 	Private Sub cmdTechnicianPassword_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTechnicianPassword.Click
@@ -514,7 +519,11 @@ Friend Class frmTester
         ' Val takes the leading number, giving 0 for "abc" and 12 for "12ms". CShort still throws
         ' above 32767.
         OCRDelay = Val(txtOCRDelay.Text)
-        objTester.OCRDelay = CShort(OCRDelay)
+        Try
+            objTester.OCRDelay = CShort(OCRDelay)
+        Catch ex As Exception
+            ExceptionHandler("txtOCRDelay_" & "Leave", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub cmbHoldSensor_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbHoldSensor.SelectedIndexChanged
