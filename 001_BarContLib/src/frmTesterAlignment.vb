@@ -181,10 +181,15 @@ Partial Friend Class frmTesterAlignment
 		cmdSave.Enabled = False
 		' The order is copy the fields into the EEPROM image, send it to the controller, then
 		' write the setup file. Sending before the copy would push the old values.
-		objCont.CopyFieldsToEEprom(0)
-		objCont.BkBoard.mainEEPROM.EESend()
-		objTester.WriteToSetupFile()
-		cmdSave.Enabled = True
+		Try
+			objCont.CopyFieldsToEEprom(0)
+			objCont.BkBoard.mainEEPROM.EESend()
+			objTester.WriteToSetupFile()
+		Catch ex As Exception
+			ExceptionHandler("cmdSave_Click", ex, "frmTesterAlignment: ")
+		Finally
+			cmdSave.Enabled = True
+		End Try
 		
 	End Sub
 	
@@ -327,79 +332,89 @@ Partial Friend Class frmTesterAlignment
 	
 	Private Sub txtHoldingHeight_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHoldingHeight.Leave
 		
-		' The text must parse as a Single, or an empty or non-numeric box throws here. The edit
+		' Text that does not parse as a Single, or an empty box, is ignored. The edit
 		' changes only the field in memory until Save copies it to the EEPROM and setup file.
-		objCont.Field("HoldingHeight", Single.Parse(txtHoldingHeight.Text))
+		Dim v As Single
+		If Single.TryParse(txtHoldingHeight.Text, v) Then objCont.Field("HoldingHeight", v)
 		
 		
 	End Sub
 	
 	Private Sub txtLoadTraysX_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLoadTraysx.Leave
 		
-		' CSng is used here in place of Single.Parse, and it too throws on text that is not
-		' numeric.
-		objTester.LoadTraysXPosition = CSng(txtLoadTraysx.Text)
+		Dim v As Single
+		If Single.TryParse(txtLoadTraysx.Text, v) Then objTester.LoadTraysXPosition = v
 		
 	End Sub
 	
 	Private Sub txtLzOCR_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLzOCR.Leave
 		
-		objTester.LzOCR = Single.Parse(txtLzOCR.Text)
+		Dim v As Single
+		If Single.TryParse(txtLzOCR.Text, v) Then objTester.LzOCR = v
 		
 	End Sub
 	
 	Private Sub txtLzProbeTips_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLzProbeTips.Leave
 		
-		objTester.LzProbes = Single.Parse(txtLzProbeTips.Text)
+		Dim v As Single
+		If Single.TryParse(txtLzProbeTips.Text, v) Then objTester.LzProbes = v
 		
 	End Sub
 	
 	Private Sub txtReturnERYPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtReturnERYPos.Leave
 		
-		objTester.ReturnERYPos = Single.Parse(txtReturnERYPos.Text)
+		Dim v As Single
+		If Single.TryParse(txtReturnERYPos.Text, v) Then objTester.ReturnERYPos = v
 		
 	End Sub
 	
 	Private Sub txtSetYTrayPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSetYTrayPos.Leave
 		
-		objCont.Field("YTrayLocation", Single.Parse(txtSetYTrayPos.Text))
+		Dim v As Single
+		If Single.TryParse(txtSetYTrayPos.Text, v) Then objCont.Field("YTrayLocation", v)
 		
 	End Sub
 	
 	Private Sub txtTrayBottomPosition_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayBottomPosition.Leave
 		
-		objCont.Field("TrayBottomPos", Single.Parse(txtTrayBottomPosition.Text))
+		Dim v As Single
+		If Single.TryParse(txtTrayBottomPosition.Text, v) Then objCont.Field("TrayBottomPos", v)
 		
 		
 	End Sub
 	
 	Private Sub txtXParkPosition_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtXParkPosition.Leave
 		
-		objCont.Field("XPark", Single.Parse(txtXParkPosition.Text))
+		Dim v As Single
+		If Single.TryParse(txtXParkPosition.Text, v) Then objCont.Field("XPark", v)
 		
 	End Sub
 	
 	Private Sub txtYEdgeRef_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYEdgeRef.Leave
 		
-		objCont.Field("EdgeRefYPos", Single.Parse(txtYEdgeRef.Text))
+		Dim v As Single
+		If Single.TryParse(txtYEdgeRef.Text, v) Then objCont.Field("EdgeRefYPos", v)
 		
 	End Sub
 	
 	Private Sub txtYOCR_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYOCR.Leave
 		
-		objTester.EDYPosition = Single.Parse(txtYOCR.Text)
+		Dim v As Single
+		If Single.TryParse(txtYOCR.Text, v) Then objTester.EDYPosition = v
 		
 	End Sub
 	
 	Private Sub txtZEdgeRef_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZEdgeRef.Leave
 		
-		objCont.Field("EdgeRefZPos", Single.Parse(txtZEdgeRef.Text))
+		Dim v As Single
+		If Single.TryParse(txtZEdgeRef.Text, v) Then objCont.Field("EdgeRefZPos", v)
 		
 	End Sub
 	
 	Private Sub txtZOCR_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZOCR.Leave
 		
-		objCont.Field("OCRHeight", Single.Parse(txtZOCR.Text))
+		Dim v As Single
+		If Single.TryParse(txtZOCR.Text, v) Then objCont.Field("OCRHeight", v)
 		
 	End Sub
 End Class
