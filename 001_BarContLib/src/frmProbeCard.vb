@@ -346,12 +346,12 @@ Friend Class frmProbeCard
             objCont.CopyFieldsToEEprom(0)
             ' EESend sends the copied fields to the main EEPROM.
             objCont.BkBoard.mainEEPROM.EESend()
-
+        Catch excp As Exception
+            ExceptionHandler("cmdSave_Click", excp, ErrModID)
+        Finally
             UpdateProgressBar = Nothing
             PBarSave.Visible = False
             cmdSave.Enabled = True
-        Catch excp As Exception
-            ExceptionHandler("cmdSave_Click", excp, ErrModID)
         End Try
     End Sub
 
@@ -595,12 +595,20 @@ Friend Class frmProbeCard
 	
     Private Sub txtZeroPointOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZeroPointOffset.Leave
         ' Purpose: update variable from textbox and send to disc
-        objTester.ZeroPointOffset = CSng(txtZeroPointOffset.Text)
+        Try
+            objTester.ZeroPointOffset = CSng(txtZeroPointOffset.Text)
+        Catch excp As Exception
+            ExceptionHandler("txtZeroPointOffset_LostFocus", excp, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtZOffsetForBarAdjust_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZOffsetForBarAdjust.Leave
         ' Purpose: update variable from textbox and send to disc
-        objTester.ZOffsetForProbeAlign = Single.Parse(txtZOffsetForBarAdjust.Text)
+        Try
+            objTester.ZOffsetForProbeAlign = Single.Parse(txtZOffsetForBarAdjust.Text)
+        Catch excp As Exception
+            ExceptionHandler("txtZOffsetForBarAdjust_LostFocus", excp, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtArmTilt_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtArmTilt.Leave
@@ -610,11 +618,19 @@ Friend Class frmProbeCard
 
     Private Sub txtProbeHeightY_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtProbeHeightY.Leave
         ' Purpose: update variable from textbox and send to disc
-        objTester.ProbeHeightY = Single.Parse(txtProbeHeightY.Text)
+        Try
+            objTester.ProbeHeightY = Single.Parse(txtProbeHeightY.Text)
+        Catch excp As Exception
+            ExceptionHandler("txtProbeHeightY_LostFocus", excp, ErrModID)
+        End Try
     End Sub
 
     Private Sub txt2ndBumpYOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txt2ndBumpYOffset.Leave
         ' Purpose: update variable from textbox to run time structure
-        objTester.DBYProbeOffset = Single.Parse(txt2ndBumpYOffset.Text)
+        Try
+            objTester.DBYProbeOffset = Single.Parse(txt2ndBumpYOffset.Text)
+        Catch excp As Exception
+            ExceptionHandler("txt2ndBumpYOffset_LostFocus", excp, ErrModID)
+        End Try
     End Sub
 End Class
