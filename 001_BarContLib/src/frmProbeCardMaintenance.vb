@@ -150,11 +150,19 @@ Partial Friend Class frmProbeCardMaintenance
     ''' edited box is stored before the save runs.
     ''' </summary>
     Private Sub txtZHeightMin_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtZHeightMin.Leave
-        objTester.ZHMin = txtZHeightMin.Text
+        Try
+            objTester.ZHMin = txtZHeightMin.Text
+        Catch ex As Exception
+            ExceptionHandler("txtZHeightMin", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtVerSliders_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVerSliders.Leave
-        objTester.SlidersToTry = txtVerSliders.Text
+        Try
+            objTester.SlidersToTry = txtVerSliders.Text
+        Catch ex As Exception
+            ExceptionHandler("txtVerSliders", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtWarningMessage_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtWarningMessage.Leave
@@ -166,14 +174,26 @@ Partial Friend Class frmProbeCardMaintenance
     End Sub
 
     Private Sub txtZHeightLimit_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtZHeightLimit.Leave
-        objTester.ZHMax = txtZHeightLimit.Text
+        Try
+            objTester.ZHMax = txtZHeightLimit.Text
+        Catch ex As Exception
+            ExceptionHandler("txtZHeightLimit", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtZHeightInc_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtZHeightInc.Leave
-        objTester.ZHInc = txtZHeightInc.Text
+        Try
+            objTester.ZHInc = txtZHeightInc.Text
+        Catch ex As Exception
+            ExceptionHandler("txtZHeightInc", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub txtInterval_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtInterval.Leave
-        objTester.VerInterval = txtInterval.Text
+        Try
+            objTester.VerInterval = txtInterval.Text
+        Catch ex As Exception
+            ExceptionHandler("txtInterval", ex, ErrModID)
+        End Try
     End Sub
 End Class
