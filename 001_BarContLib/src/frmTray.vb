@@ -314,15 +314,23 @@ Friend Class frmTray
 
     Private Sub txtBarPerTray_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtBarPerTray.Leave
         ' Short.Parse throws on empty or non-numeric text.
-        TrayPtr.BarsPerTray = Short.Parse(txtBarPerTray.Text)
-        TrayPtr.UpdateBarList()
-        ResizeTDBBars()
-        objMotion.UpdateSliderMap(False, False)
+        Try
+            TrayPtr.BarsPerTray = Short.Parse(txtBarPerTray.Text)
+            TrayPtr.UpdateBarList()
+            ResizeTDBBars()
+            objMotion.UpdateSliderMap(False, False)
+        Catch ex As Exception
+            ExceptionHandler("txtBarPerTray", ex, ErrModID)
+        End Try
     End Sub
 
 
     Private Sub txtBarSlotWidth_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtBarSlotWidth.Leave
-        TrayPtr.SlotWidth = Single.Parse(txtBarSlotWidth.Text)
+        Try
+            TrayPtr.SlotWidth = Single.Parse(txtBarSlotWidth.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtBarSlotWidth", ex, ErrModID)
+        End Try
         lblCaution.Visible = (TrayPtr.IOTraySelection = 0 And CInt(TrayPtr.BarStep) - TrayPtr.SlotWidth <= objCont.BarHolderWidth)
     End Sub
 
@@ -361,7 +369,11 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtPalletOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPalletOffset.Leave
-        TrayPtr.PalletOffset = Single.Parse(txtPalletOffset.Text)
+        Try
+            TrayPtr.PalletOffset = Single.Parse(txtPalletOffset.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtPalletOffset", ex, ErrModID)
+        End Try
     End Sub
 
 
@@ -380,13 +392,21 @@ Friend Class frmTray
 
     Private Sub txtTrayPitch_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayPitch.Leave
 
-        TrayPtr.BarStep = Single.Parse(txtTrayPitch.Text)
+        Try
+            TrayPtr.BarStep = Single.Parse(txtTrayPitch.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtTrayPitch", ex, ErrModID)
+        End Try
         lblCaution.Visible = (TrayPtr.IOTraySelection = 0 And CInt(TrayPtr.BarStep) - TrayPtr.SlotWidth <= BHWidth())
 
     End Sub
 
     Private Sub txtYBarUnloadOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYBarUnloadOffset.Leave
-        TrayPtr.BarUnloadOffset = Single.Parse(txtYBarUnloadOffset.Text)
+        Try
+            TrayPtr.BarUnloadOffset = Single.Parse(txtYBarUnloadOffset.Text)
+        Catch ex As Exception
+            ExceptionHandler("txtYBarUnloadOffset", ex, ErrModID)
+        End Try
     End Sub
 
     Public Sub ShowDefProxy()
