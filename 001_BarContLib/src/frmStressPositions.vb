@@ -97,10 +97,15 @@ Friend Class frmStressPositions
         ' The progress bar is shared through UpdateProgressBar only while the write runs, then
         ' cleared.
         UpdateProgressBar = Me.PBarSave
-        objTester.WriteToSetupFile()
-        UpdateProgressBar = Nothing
-        Me.PBarSave.Visible = False
-        Me.cmdSave.Enabled = True
+        Try
+            objTester.WriteToSetupFile()
+        Catch ex As Exception
+            ExceptionHandler("cmdSave_Click", ex, ErrModID)
+        Finally
+            UpdateProgressBar = Nothing
+            Me.PBarSave.Visible = False
+            Me.cmdSave.Enabled = True
+        End Try
 
     End Sub
 
