@@ -168,4 +168,41 @@ Public Class WindowTests
         Assert.True(IO.File.GetLastWriteTime(objTester.BarSetup) > New Date(2000, 1, 1))
         Assert.Empty(DriverHost.Dialogs.Messages)
     End Sub
+
+    <Fact>
+    Public Sub TesterAlignment_TeachesTheLoadTraysXFromTheXAxis()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Dialogs.Messages.Clear()
+        Dim x As Single = objCont.CurrentPos(1)
+        objCont.MoveToX(x + 300)
+        Assert.NotEqual(objCont.CurrentPos(1), objCont.CurrentPos(2))
+        DriverHost.Click(gfMain, "mnuTesterAlignment_Click")
+        DriverHost.Click(gfTesterAlignment, "cmdSetLoadTraysX_Click")
+        Assert.Equal(x + 300, objTester.LoadTraysXPosition)
+        gfTesterAlignment.Close()
+        objCont.MoveToX(x)
+        Assert.Empty(DriverHost.Dialogs.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PxAlign_ScaleCalibrationWithoutAModelKeepsTheStoredScale()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Click(gfMain, "mnuPxAlign_Click")
+        objTester.ProbeAlignScale = 0.5F
+        ' The camera stand-in finds no model, so no image gives a scale.
+        DriverHost.Click(gfPxAlign, "cmdCalibrateUmScale_Click")
+        Assert.Equal(0.5F, objTester.ProbeAlignScale)
+        gfPxAlign.Close()
+    End Sub
+
+    <Fact>
+    Public Sub StressPositions_AnEmptiedBoxKeepsItsValue()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Click(gfMain, "mnuStressProbe_Click")
+        objTester.StressProbeZPos = 12.5F
+        gfStressPositions.txtProbesHeight.Text = ""
+        DriverHost.Click(gfStressPositions, "txtProbesHeight_Leave")
+        Assert.Equal(12.5F, objTester.StressProbeZPos)
+        gfStressPositions.Close()
+    End Sub
 End Class
