@@ -384,28 +384,34 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtBlowOffOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtBlowOffOffset.Leave
-        ' Single.Parse uses the current culture. Text it cannot parse throws out of this Leave
-        ' handler. The same applies to the other Leave handlers below.
-        TrayPTR.Blowoffoffset = Single.Parse(txtBlowOffOffset.Text)
+        ' The text is parsed in the current culture. Text it cannot parse is ignored. The same
+        ' applies to the other Leave handlers below.
+        Dim Value As Single
+        If Single.TryParse(txtBlowOffOffset.Text, Value) Then TrayPTR.Blowoffoffset = Value
     End Sub
 
     Private Sub txtCoverDetectOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCoverDetectOffset.Leave
-        TrayPTR.CoverDetectOffset = Single.Parse(txtCoverDetectOffset.Text)
+        Dim Value As Single
+        If Single.TryParse(txtCoverDetectOffset.Text, Value) Then TrayPTR.CoverDetectOffset = Value
     End Sub
 
     Private Sub txtEvenSliderXOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEvenSliderXOffset.Leave
-        TrayPTR.EvenSliderXOffset = Single.Parse(txtEvenSliderXOffset.Text)
+        Dim Value As Single
+        If Single.TryParse(txtEvenSliderXOffset.Text, Value) Then TrayPTR.EvenSliderXOffset = Value
     End Sub
 
     Private Sub txtEvenSliderYOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEvenSliderYOffset.Leave
-        TrayPTR.EvenSliderYOffset = Single.Parse(txtEvenSliderYOffset.Text)
+        Dim Value As Single
+        If Single.TryParse(txtEvenSliderYOffset.Text, Value) Then TrayPTR.EvenSliderYOffset = Value
     End Sub
 
     Private Sub txtNTrays_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNTrays.Leave
         ' The alignment and map are reset only when the value actually differs. Tabbing through an
         ' unchanged field keeps the map.
-        If TrayPTR.TotalTrays <> Short.Parse(txtNTrays.Text) Then
-            TrayPTR.TotalTrays = Short.Parse(txtNTrays.Text)
+        Dim Value As Short
+        If Not Short.TryParse(txtNTrays.Text, Value) Then Exit Sub
+        If TrayPTR.TotalTrays <> Value Then
+            TrayPTR.TotalTrays = Value
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             TrayPTR.ReadSliderMap(True, True)
             ' Only the tray count changes the length of TrayList, so only this path rebinds the
@@ -426,16 +432,20 @@ Friend Class frmTray
     End Sub
 
     Private Sub TxtScratchOffSlider_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtScratchOffSlider.Leave
-        TrayPTR.YDistanceForSliderScratchOff = Single.Parse(TxtScratchOffSlider.Text)
+        Dim Value As Single
+        If Single.TryParse(TxtScratchOffSlider.Text, Value) Then TrayPTR.YDistanceForSliderScratchOff = Value
     End Sub
 
     Private Sub TxtScratchOffSliderX_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TxtScratchOffSliderX.Leave
-        TrayPTR.ScrapeOffX = Single.Parse(TxtScratchOffSliderX.Text)
+        Dim Value As Single
+        If Single.TryParse(TxtScratchOffSliderX.Text, Value) Then TrayPTR.ScrapeOffX = Value
     End Sub
 
     Private Sub txtSlidersPerXRow_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtColumns.Leave
-        If TrayPTR.Columns <> Short.Parse(txtColumns.Text) Then
-            TrayPTR.Columns = Short.Parse(txtColumns.Text)
+        Dim Value As Short
+        If Not Short.TryParse(txtColumns.Text, Value) Then Exit Sub
+        If TrayPTR.Columns <> Value Then
+            TrayPTR.Columns = Value
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             TrayPTR.ReadSliderMap(True, True)
             If LogTrayAllignResults = True Then
@@ -449,8 +459,10 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtSlidersPerYRow_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtRows.Leave
-        If TrayPTR.Rows <> Short.Parse(txtRows.Text) Then
-            TrayPTR.Rows = Short.Parse(txtRows.Text)
+        Dim Value As Short
+        If Not Short.TryParse(txtRows.Text, Value) Then Exit Sub
+        If TrayPTR.Rows <> Value Then
+            TrayPTR.Rows = Value
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             TrayPTR.ReadSliderMap(True, True)
             If LogTrayAllignResults = True Then
@@ -464,22 +476,27 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtTrayOverdrive_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayOverdrive.Leave
-        TrayPTR.TrayOverDrive = Single.Parse(txtTrayOverdrive.Text)
+        Dim Value As Single
+        If Single.TryParse(txtTrayOverdrive.Text, Value) Then TrayPTR.TrayOverDrive = Value
     End Sub
 
     Private Sub txtTrayPocketSizeX_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayPocketSizeX.Leave
-        TrayPTR.PocketSizeX = Single.Parse(txtTrayPocketSizeX.Text)
+        Dim Value As Single
+        If Single.TryParse(txtTrayPocketSizeX.Text, Value) Then TrayPTR.PocketSizeX = Value
     End Sub
 
     Private Sub txtTrayPocketSizeY_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayPocketSizeY.Leave
-        TrayPTR.PocketSizeY = Single.Parse(txtTrayPocketSizeY.Text)
+        Dim Value As Single
+        If Single.TryParse(txtTrayPocketSizeY.Text, Value) Then TrayPTR.PocketSizeY = Value
     End Sub
 
     Private Sub txtXSliderPitch_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtXSliderPitch.Leave
         ' The comparison is done as Single, so "1000.0" equals a stored 1000 and does not reset
         ' the map.
-        If TrayPTR.XSliderPitch <> Single.Parse(txtXSliderPitch.Text) Then
-            TrayPTR.XSliderPitch = Single.Parse(txtXSliderPitch.Text)
+        Dim Value As Single
+        If Not Single.TryParse(txtXSliderPitch.Text, Value) Then Exit Sub
+        If TrayPTR.XSliderPitch <> Value Then
+            TrayPTR.XSliderPitch = Value
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             TrayPTR.ReadSliderMap(True, True)
             If LogTrayAllignResults = True Then
@@ -493,8 +510,10 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtYSliderPitch_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYSliderPitch.Leave
-        If TrayPTR.YSliderPitch <> Single.Parse(txtYSliderPitch.Text) Then
-            TrayPTR.YSliderPitch = Single.Parse(txtYSliderPitch.Text)
+        Dim Value As Single
+        If Not Single.TryParse(txtYSliderPitch.Text, Value) Then Exit Sub
+        If TrayPTR.YSliderPitch <> Value Then
+            TrayPTR.YSliderPitch = Value
             lblTraySetup.Text = "Tray Alignment and Mapping is lost. Please verify tray alignment and map before starting production test."
             TrayPTR.ReadSliderMap(True, True)
             If LogTrayAllignResults = True Then
@@ -508,7 +527,8 @@ Friend Class frmTray
     End Sub
 
     Private Sub txtZTrayHeight_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZTrayHeight.Leave
-        TrayPTR.ZtrayHeight = Single.Parse(txtZTrayHeight.Text)
+        Dim Value As Single
+        If Single.TryParse(txtZTrayHeight.Text, Value) Then TrayPTR.ZtrayHeight = Value
     End Sub
 
     Private Sub cmdAlignment_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles cmbAlignment.SelectedIndexChanged
