@@ -269,7 +269,11 @@ Friend Class frmVision
         tempTB = eventSender
         ' The property named in Tag receives the raw text. Conversion to the property's type is
         ' left to late binding, which Option Strict Off allows.
-        CallByName(objTester, tempTB.Tag, CallType.Let, tempTB.Text)
+        Try
+            CallByName(objTester, tempTB.Tag, CallType.Let, tempTB.Text)
+        Catch ex As Exception
+            ExceptionHandler("GenericTextLeave", ex, ErrModID)
+        End Try
     End Sub
 
     Private Sub BindTextBox(ByRef t As TextBox, ByVal fld As String)
@@ -303,15 +307,18 @@ Friend Class frmVision
         End Try
     End Sub
     Private Sub txtxumpxl_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtxumPXL.Leave
-        ' Empty or non-numeric text throws from Single.Parse here, because there is no catch.
-        objTester.VisionXum_PXL = Single.Parse(txtxumPXL.Text)
+        ' Empty or non-numeric text is ignored.
+        Dim Value As Single
+        If Single.TryParse(txtxumPXL.Text, Value) Then objTester.VisionXum_PXL = Value
     End Sub
 
     Private Sub txtyumpxl_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtyumPXL.Leave
-        objTester.VisionYum_PXL = Single.Parse(txtyumPXL.Text)
+        Dim Value As Single
+        If Single.TryParse(txtyumPXL.Text, Value) Then objTester.VisionYum_PXL = Value
     End Sub
     Private Sub txtWorkingDistance_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWorkingDistance.Leave
-        objTester.WorkingDistance = Single.Parse(txtWorkingDistance.Text)
+        Dim Value As Single
+        If Single.TryParse(txtWorkingDistance.Text, Value) Then objTester.WorkingDistance = Value
     End Sub
 
     Public Sub RefreshImage()
