@@ -527,37 +527,45 @@ Friend Class frmTesterAlignment
     End Sub
 
     Private Sub txtXNozzleOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtXNozzleOffset.Leave
-        ' The text must parse as Single in the current culture. Single.Parse throws on empty or
-        ' non-numeric text.
-        objTester.NozzleCameraOffsetX = Single.Parse(txtXNozzleOffset.Text)
+        ' The text must parse as Single in the current culture. Empty or non-numeric text is
+        ' ignored.
+        Dim Value As Single
+        If Single.TryParse(txtXNozzleOffset.Text, Value) Then objTester.NozzleCameraOffsetX = Value
     End Sub
 
     Private Sub txtyNozzleOffset_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYNozzleOffset.Leave
-        objTester.NozzleCameraOffsetY = Single.Parse(txtYNozzleOffset.Text)
+        Dim Value As Single
+        If Single.TryParse(txtYNozzleOffset.Text, Value) Then objTester.NozzleCameraOffsetY = Value
 
     End Sub
 
     Private Sub txtHideArmX_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHideArmX.Leave
-        objTester.HideArmX = Single.Parse(txtHideArmX.Text)
+        Dim Value As Single
+        If Single.TryParse(txtHideArmX.Text, Value) Then objTester.HideArmX = Value
     End Sub
 
     Private Sub txtHideArmy_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHideArmY.Leave
-        objTester.HideArmY = Single.Parse(txtHideArmY.Text)
+        Dim Value As Single
+        If Single.TryParse(txtHideArmY.Text, Value) Then objTester.HideArmY = Value
     End Sub
 
     Private Sub txtHideArmZ_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHideArmZ.Leave
-        objTester.HideArmZ = Single.Parse(txtHideArmZ.Text)
+        Dim Value As Single
+        If Single.TryParse(txtHideArmZ.Text, Value) Then objTester.HideArmZ = Value
     End Sub
 
     Private Sub txtocrBumpW_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOCRBumpW.Leave
-        objTester.OCRBumpW = Single.Parse(txtOCRBumpW.Text)
+        Dim Value As Single
+        If Single.TryParse(txtOCRBumpW.Text, Value) Then objTester.OCRBumpW = Value
     End Sub
     Private Sub txtocrBumpy_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOCRBumpY.Leave
-        objTester.OCRBumpY = Single.Parse(txtOCRBumpY.Text)
+        Dim Value As Single
+        If Single.TryParse(txtOCRBumpY.Text, Value) Then objTester.OCRBumpY = Value
     End Sub
 
     Private Sub txtocrBumpz_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOCRBumpZ.Leave
-        objTester.OCRBumpZ = Single.Parse(txtOCRBumpZ.Text)
+        Dim Value As Single
+        If Single.TryParse(txtOCRBumpZ.Text, Value) Then objTester.OCRBumpZ = Value
     End Sub
 
     Private Sub tmrButtonUpdate_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrButtonUpdate.Tick
@@ -571,36 +579,44 @@ Friend Class frmTesterAlignment
     End Sub
 
     Private Sub txtHoldingHeight_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHoldingHeight.Leave
-        objCont.Field("HoldingHeight", Single.Parse(txtHoldingHeight.Text))
+        Dim Value As Single
+        If Single.TryParse(txtHoldingHeight.Text, Value) Then objCont.Field("HoldingHeight", Value)
     End Sub
 
     Private Sub txtTrayBottomPosition_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtTrayBottomPosition.Leave
-        objMotion.TrayTableZPosition = Single.Parse(txtTrayBottomPosition.Text)
+        Dim Value As Single
+        If Single.TryParse(txtTrayBottomPosition.Text, Value) Then objMotion.TrayTableZPosition = Value
     End Sub
 
     Private Sub txtWPocket_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtWPocket.Leave
-        objMotion.WPocketLocation = Single.Parse(txtWPocket.Text)
+        Dim Value As Single
+        If Single.TryParse(txtWPocket.Text, Value) Then objMotion.WPocketLocation = Value
     End Sub
 
     Private Sub txtYOCRPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYOCRPos.Leave
-        objMotion.OCRYPos = Single.Parse(txtYOCRPos.Text)
+        Dim Value As Single
+        If Single.TryParse(txtYOCRPos.Text, Value) Then objMotion.OCRYPos = Value
         ' Writing the parsed value back normalises the text, so "12.50" is shown as "12.5".
         txtYOCRPos.Text = CStr(objMotion.OCRYPos)
     End Sub
 
     Private Sub txtYPocket0_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYPocket0.Leave
-        objMotion.YPocket0Pos = Single.Parse(txtYPocket0.Text)
+        Dim Value As Single
+        If Single.TryParse(txtYPocket0.Text, Value) Then objMotion.YPocket0Pos = Value
     End Sub
 
     Private Sub txtYPocket1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtYPocket1.Leave
-        objMotion.YPocket1Pos = Single.Parse(txtYPocket1.Text)
+        Dim Value As Single
+        If Single.TryParse(txtYPocket1.Text, Value) Then objMotion.YPocket1Pos = Value
     End Sub
 
     Private Sub txtZOCRPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZOCRPos.Leave
-        objMotion.OCRZPos = Single.Parse(txtZOCRPos.Text)
+        Dim Value As Single
+        If Single.TryParse(txtZOCRPos.Text, Value) Then objMotion.OCRZPos = Value
     End Sub
 
     Private Sub txtZPocketPos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZPocketPos.Leave
-        objMotion.ZPocketPos = Single.Parse(txtZPocketPos.Text)
+        Dim Value As Single
+        If Single.TryParse(txtZPocketPos.Text, Value) Then objMotion.ZPocketPos = Value
     End Sub
 End Class
