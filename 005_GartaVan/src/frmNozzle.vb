@@ -254,27 +254,31 @@ Friend Class frmNozzle
     End Sub
 
     Public Sub txtSamples_leave() Handles txtSamples.Leave
-        objTester.CapSenseNumSamples = Short.Parse(txtSamples.Text)
+        Dim Value As Short
+        If Short.TryParse(txtSamples.Text, Value) Then objTester.CapSenseNumSamples = Value
     End Sub
 
     Sub txtdelay_leave() Handles txtDelay.Leave
-        objTester.CapSenseCalibrationDelay = Short.Parse(txtDelay.Text)
+        Dim Value As Short
+        If Short.TryParse(txtDelay.Text, Value) Then objTester.CapSenseCalibrationDelay = Value
     End Sub
 
     Public Sub txtdeflect_leave() Handles txtDeflectionStep.Leave
-        objTester.CapSenceCalibrationStep = CSng(txtDeflectionStep.Text)
+        If IsNumeric(txtDeflectionStep.Text) Then objTester.CapSenceCalibrationStep = CSng(txtDeflectionStep.Text)
     End Sub
 
     Public Sub txtmaxdist_leave() Handles txtMaximumdistance.Leave
-        objTester.CapSenseMaxDistance = Single.Parse(txtMaximumdistance.Text)
+        Dim Value As Single
+        If Single.TryParse(txtMaximumdistance.Text, Value) Then objTester.CapSenseMaxDistance = Value
     End Sub
 
     Public Sub txtcoarses_leave() Handles txtCoarseStep.Leave
-        objTester.CapSenseCoarseStep = Single.Parse(txtCoarseStep.Text)
+        Dim Value As Single
+        If Single.TryParse(txtCoarseStep.Text, Value) Then objTester.CapSenseCoarseStep = Value
     End Sub
 
     Public Sub txtfines_leave() Handles txtFineStep.Leave
-        objTester.CapSenseFineStep = CSng(txtFineStep.Text)
+        If IsNumeric(txtFineStep.Text) Then objTester.CapSenseFineStep = CSng(txtFineStep.Text)
     End Sub
 
     ''' <summary>
@@ -285,11 +289,11 @@ Friend Class frmNozzle
     End Sub
 
     Public Sub txt2slider_leave() Handles txt2Slider.Leave
-        objTester.NozzleSense2Slider = CShort(txt2Slider.Text)
+        If IsNumeric(txt2Slider.Text) Then objTester.NozzleSense2Slider = CShort(txt2Slider.Text)
     End Sub
 
     Public Sub txtnoslider_leave() Handles txtNoSlider.Leave
-        objTester.NozzleSenseNoSlider = CShort(txtNoSlider.Text)
+        If IsNumeric(txtNoSlider.Text) Then objTester.NozzleSenseNoSlider = CShort(txtNoSlider.Text)
     End Sub
 
     Public Sub chktraycovercheck_checkedchanged() Handles chkTrayCoverCheck.CheckedChanged
@@ -297,7 +301,8 @@ Friend Class frmNozzle
     End Sub
 
     Public Sub txtthreshold_leave() Handles txtThreshold.Leave
-        objTester.CoverTouchThreshold = Double.Parse(txtThreshold.Text)
+        Dim Value As Double
+        If Double.TryParse(txtThreshold.Text, Value) Then objTester.CoverTouchThreshold = Value
     End Sub
 
     Private Sub chkRelyOnNozzleForPickup_checkedchanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkRelyOnNozzleForPickup.CheckedChanged
@@ -305,20 +310,22 @@ Friend Class frmNozzle
     End Sub
 
     Private Sub txtMaximumDeflection_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtMaximumDeflection.Leave
-        objTester.CapSenseMaxDeflection = Single.Parse(txtMaximumDeflection.Text)
+        Dim Value As Single
+        If Single.TryParse(txtMaximumDeflection.Text, Value) Then objTester.CapSenseMaxDeflection = Value
     End Sub
 
     Private Sub txtVoiceCoilCurrent_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtVoiceCoilCurrent.Leave
-        objTester.VoiceCoilPullPercent = Single.Parse(txtVoiceCoilCurrent.Text)
+        Dim Value As Single
+        If Not Single.TryParse(txtVoiceCoilCurrent.Text, Value) Then Exit Sub
+        objTester.VoiceCoilPullPercent = Value
         ' The new neutral current is applied to the hardware at once, not only stored.
-        objCont.SetVoiceCoilCurrent(clsInterconnect.VCOnEnum.VCNeuteral, Single.Parse(txtVoiceCoilCurrent.Text))
+        objCont.SetVoiceCoilCurrent(clsInterconnect.VCOnEnum.VCNeuteral, Value)
         objMotion.CheckCapSense(0, 0)
     End Sub
 
 
     Private Sub txtVoltageThreshold_Leave(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles txtVoltageThreshold.Leave
-        ' Val returns 0 for non-numeric text instead of throwing like the Parse calls in the other
-        ' handlers.
+        ' Val returns 0 for non-numeric text, which the other handlers ignore.
         objTester.CapSenseRepeatability = Val(txtVoltageThreshold.Text)
     End Sub
 
