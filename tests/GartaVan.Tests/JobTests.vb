@@ -228,6 +228,38 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV6_TesterSetup_SaveRecreatesAMissingSetupFile()
+        Dim d As Driver = Rig.Drv
+        Dim f As String = IO.Path.Combine(Rig.AppData, "AlveTec.XML")
+        IO.File.Copy(f, f & ".keep", True)
+        Try
+            IO.File.Delete(f)
+            Using ans As New Answerer
+                objTester.WriteToSetupFile()
+                Assert.True(IO.File.Exists(f))
+                Assert.Equal(objTester.CoverTouchThreshold, New clsTester().CoverTouchThreshold)
+                Assert.Empty(ans.Messages)
+            End Using
+        Finally
+            IO.File.Copy(f & ".keep", f, True)
+            IO.File.Delete(f & ".keep")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GV6_VisionSetup_ShowsEachSearchRegionCornerInItsBox()
+        Dim d As Driver = Rig.Drv
+        objTester.VisionROIY1 = 20
+        objTester.VisionROIX2 = 600
+        Using ans As New Answerer
+            GShowForm(gfVision)
+            Assert.Equal("20", gfVision.txtROIY1.Text)
+            Assert.Equal("600", gfVision.txtROIX2.Text)
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV7_TrayMap_SkipsExportsAndRereads()
         Dim d As Driver = Rig.Drv
         Rig.ResetTrays()
@@ -374,6 +406,29 @@ Public Class JobTests
         Finally
             objMotion.CurrentState = objMotion.CurrentState And Not 2S
             objMotion.Startinprogress = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub R3_EmptyPocket_DeclinedUnloadLeavesTheNozzleEmpty()
+        Dim d As Driver = Rig.Drv
+        objTester.HoldSensor = True
+        ' Pocket 0's sensor (input 6) follows output 6, so with it off the pocket senses no slider.
+        objMotion.Valve(clsMotion.USBValveDef.Pocket1) = 0
+        objMotion(0) = New clsSliderDescription
+        objMotion.CurrentState = objMotion.CurrentState Or 2S
+        Try
+            Using ans As New Answerer
+                ans.Answer = Function(m) If(m.EndsWith("Unload anyway?"), DialogResult.No, DialogResult.OK)
+                Assert.False(objMotion.UnloadSlider(0))
+                Assert.Equal(0, objMotion.CurrentState And 3)
+                Assert.Null(objMotion.CurrentSlider)
+            End Using
+        Finally
+            objTester.HoldSensor = False
+            objMotion.CurrentState = objMotion.CurrentState And Not 3S
+            objMotion(0) = Nothing
+            objMotion.CurrentSlider = Nothing
         End Try
     End Sub
 
