@@ -18,8 +18,8 @@ Partial Friend Class frmDiagnostic
         Dim findLimits As Boolean
         Dim res As Integer
 
+        If CheckTestInProgress() Then Exit Sub
         Try
-            If CheckTestInProgress() Then Exit Sub
 
             axis = SelectedOptionIdx(optPos) + 1
             ' Exit Sub inside Try still runs Finally, which clears TestInProgress.
@@ -154,9 +154,9 @@ Partial Friend Class frmDiagnostic
         Dim fitCoef As Double
         Dim sploff As clsSplineCorrection
         Dim segX(), splCoef(,) As Double
+        If CheckTestInProgress() Then Exit Sub
         Try
             Dim moveDelay, settleDelay As Single
-            If CheckTestInProgress() Then Exit Sub
             sBar_Panel1.Text = "Interferometer Calibration is in progress"
 
             length = Single.Parse(txtPositionTestDelayMS.Text)
