@@ -628,6 +628,7 @@ Partial Friend Class frmDiagnostic
         ' The list is repainted once here because the loop below never yields, so only the final
         ' result appears afterwards.
         System.Windows.Forms.Application.DoEvents()
+        If Motion.DigIO.UsbIO Is Nothing Then Exit Sub
         For LoopCnt = 1 To Loops
             Call Motion.DigIO.UsbIO.SetRegBits(0, Mask1, sValue1)
             tmpRead1 = Motion.DigIO.UsbIO.GetRegister(1) And Mask1
