@@ -79,6 +79,7 @@ Partial Friend Class frmDiagnostic
         ' The list is cleared first, so it shows only the results of this run.
         picTestMotionDistPCBA.Items.Clear()
         picTestMotionDistPCBA.Items.Add("Walking bit test.")
+        If Motion.DigIO.UsbIO Is Nothing Then Exit Sub
         ' Walking ones: each step writes one set bit, bit 0 (0001) up to bit 15 (8000). Output
         ' register 0 is written and register 1 is read back.
         OutData16 = 1
@@ -238,6 +239,7 @@ Partial Friend Class frmDiagnostic
         txtBoxConfigureLoopTest.Visible = False
         picTestMotionDistPCBA.Items.Clear()
         picTestMotionDistPCBA.Items.Add("Walking zeros test.")
+        If Motion.DigIO.UsbIO Is Nothing Then Exit Sub
         ' Walking zeros: 65534 = FFFE, all 16 bits set except bit 0. Each later value clears the
         ' next bit instead, e.g. 65533 = FFFD, 65531 = FFFB.
         OutData16 = 65534
