@@ -354,4 +354,56 @@ Public Class JobTests
             Assert.Empty(op.Messages)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub CL12_FinePositioningTest_WritesEveryColumnAndCountsTheSteps()
+        Using op As New Answerer
+            Dim f As Form = Diagnostics()
+            Unlock(f, op, "Quasi97")
+            ShowTab(f, "tbMotiontests")
+            Rig.Ctrl(Of RadioButton)(f, "_optPosX").Checked = True
+            Rig.Ctrl(Of RadioButton)(f, "_optTestFinePos").Checked = True
+            Rig.Ctrl(Of TextBox)(f, "txtRange1").Text = "1000"
+            Rig.Ctrl(Of TextBox)(f, "txtRange2").Text = "3000"
+            Rig.Ctrl(Of TextBox)(f, "txtPositioningSteps").Text = "2"
+            Rig.Ctrl(Of TextBox)(f, "txtPositionTestDelayMS").Text = "1"
+            Rig.Ctrl(Of Button)(f, "cmdTestFinePos").PerformClick()
+            Dim rows() As String = IO.File.ReadAllLines(IO.Path.Combine(Rig.DocData, "Encoder.csv"))
+            Assert.Equal(4, rows.Length)
+            Assert.All(rows, Sub(r) Assert.Equal(7, r.Split(","c).Length))
+            Dim progress As Object = f.GetType().GetProperty("sBar_PanelProgress").GetValue(f)
+            Assert.Equal("3", CType(progress, ToolStripItem).Text)
+            Assert.Empty(op.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CL13_FindSoftLimit_CancelledSecondPassTurnsTheHardLimitMessagesBackOn()
+        Using op As New Answerer
+            Dim c As clsController = Rig.Ctl
+            Dim f As Form = Diagnostics()
+            Dim moves As Integer = 0
+            Try
+                Unlock(f, op, "Quasi97")
+                ShowTab(f, "tbMotiontests")
+                Rig.Ctrl(Of RadioButton)(f, "_optPosW").Checked = True
+                Rig.Ctrl(Of RadioButton)(f, "_optFindSoftLim").Checked = True
+                op.Answer = Function(m)
+                                If m.StartsWith("Find ") Then Return DialogResult.Yes
+                                If m.Contains("will move now") Then
+                                    moves += 1
+                                    If moves = 2 Then Return DialogResult.Cancel
+                                End If
+                                Return DialogResult.OK
+                            End Function
+                Rig.Ctrl(Of Button)(f, "FindSoftLimit").PerformClick()
+                Assert.Equal(2, moves)
+                Assert.False(c.DontAskme)
+                Assert.False(c.HardLimitHit)
+            Finally
+                c(4S).ForwardSoftLimit = &H40000000
+                c(4S).ReverseSoftLimit = -&H40000000
+            End Try
+        End Using
+    End Sub
 End Class
