@@ -26,12 +26,8 @@ Imports System
 
 	Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
-		' Shrink by 2 in each dimension and pin to origin so the 1-pixel border fits; 20x20 client
-		' gives 18x18 ellipse.
+		' Shrink by 2 in each dimension, keeping the centre; 20x20 client gives 18x18 ellipse.
 		Dim r As Rectangle = Rectangle.Inflate(ClientRectangle, -1, -1)
-
-		r.X = 0
-		r.Y = 0
 
 		' Paint Ellipse (the Border)
 		e.Graphics.DrawEllipse(Pens.Black, r)
