@@ -160,7 +160,7 @@ Public Class JobTests
             Assert.True(c.LowCurrent(2))
             c.LowCurrent(2) = False
             Assert.False(c.LowCurrent(2))
-            Assert.Equal({"Getting Low Current", "Getting Low Current"}, op.Messages)
+            Assert.Empty(op.Messages)
         End Using
     End Sub
 
