@@ -277,4 +277,40 @@ Public Class RuleTests
             Assert.Empty(op.Messages)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub R11_LegacyDatFile_IsConvertedToXmlKeepingItsValues()
+        Using op As New Answerer
+            Dim unused As Driver = Rig.Drv
+            Dim dat As String = IO.Path.Combine(Rig.AppData, "EEPROMS", "LegacyTest.DAT")
+            Dim xml As String = IO.Path.ChangeExtension(dat, ".xml")
+            IO.File.WriteAllLines(dat, {"MTNLEGCY", "B"})
+            Try
+                For pass As Integer = 1 To 2
+                    Dim ee As New EEPROM With {.ID = "Legacy Test"}
+                    ee.AddItem("Board", "MTNDIST1")
+                    ee.AddItem("Rev", "A")
+                    ee.EERead_FromFile()
+                    Assert.Equal("MTNLEGCY", ee.EEGetReadField(0))
+                    Assert.Equal("B", ee.EEGetReadField(1))
+                Next
+                Assert.False(IO.File.Exists(dat))
+            Finally
+                IO.File.Delete(dat)
+                IO.File.Delete(xml)
+            End Try
+            Assert.Empty(op.Messages)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub R12_HighTravelError_LaterOtherErrorsAreStillShown()
+        Using op As New Answerer
+            Dim handler As Reflection.MethodInfo = GetType(Driver).Assembly.GetType("CalveLor.modMain").GetMethod("BarContErrorHandler")
+            handler.Invoke(Nothing, {-70012, False, 0S, 0S})
+            handler.Invoke(Nothing, {-70012, False, 0S, 0S})
+            handler.Invoke(Nothing, {-70011, False, 0S, 0S})
+            Assert.Single(op.Messages, Function(m) m.StartsWith("NI-Motion error -70011"))
+        End Using
+    End Sub
 End Class
