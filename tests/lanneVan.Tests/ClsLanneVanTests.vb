@@ -165,6 +165,28 @@ Public Class ClsLanneVanTests
         End Try
     End Sub
 
+    ' Probing the ports while Initialize's port is open: the stage stays attached on its port.
+    <Fact>
+    Public Sub DetectAllNew_AfterTheStageIsAttached_KeepsItsPortOpen()
+        Dim quietPort As String = "/dev/ttyUSB-bellaRen" & ComN & "c"
+        Dim quiet As New Pty()
+        Try
+            quiet.Link(quietPort)
+            Using stage As New StageLine(ComLink)
+                Dim lv As clsLanneVan = Attached(ComLink)
+                Dim found() As String = Nothing
+                OnOwnPorts({quietPort}, Sub() lv.DetectAllNew(found))
+                Assert.True(lv.SerPort.IsOpen)
+                Assert.Equal(ComLink, lv.SerPort.PortName)
+                lv.MoveToPos(10)
+                Assert.Equal(104857, stage.Ctl.Register(Controller.Position))
+                lv.Terminate()
+            End Using
+        Finally
+            quiet.Close()
+        End Try
+    End Sub
+
     ' LV2 and the start as the host does it: Initialize3 with "Host\\COMn", then the user menu. GetPortNames lists
     ' /dev/tty... names, so the check that COMn is listed (clsLanneVan.vb:251) fails: the stage reads absent.
     <Fact>
