@@ -1292,9 +1292,9 @@ Module modMain
 
     Public Sub ExceptionHandler(ByVal FuncName As String, ByVal ex As System.Exception, ByVal ErrSource As String)
         Dim errorstr As String
-        ' Shown through gUserMSGBox with the exception source as the title.
+        ' Shown through gUserMSGBox with the passed error source as the title.
         errorstr = "[" + FuncName + "] " + ex.Message + vbCr + ex.StackTrace + vbCr
-        gUserMSGBox(errorstr, MsgBoxStyle.OkOnly, ex.Source)
+        gUserMSGBox(errorstr, MsgBoxStyle.OkOnly, ErrSource)
     End Sub
 
     Public Function RunningVersion() As String
