@@ -14,11 +14,9 @@ Public Class LEDIndicator
     End Property
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-        ' Inflate by -1 shrinks each side, so a 20x20 client area gives an 18x18 circle drawn at
-        ' 0,0.
+        ' Inflate by -1 shrinks each side, keeping the centre, so a 20x20 client area gives an
+        ' 18x18 circle.
         Dim r As Rectangle = Rectangle.Inflate(MyBase.ClientRectangle, -1, -1)
-        r.X = 0
-        r.Y = 0
 
         e.Graphics.DrawEllipse(Pens.Black, r)
 
