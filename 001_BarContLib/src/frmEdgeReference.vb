@@ -558,26 +558,26 @@ Friend Class frmEdgeReference
     End Sub
 
     Private Sub txtEDWindowSize_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtEDWindowSize.Leave
-        objTester.EDWindowSize = Single.Parse(txtEDWindowSize.Text)
+        If IsNumeric(txtEDWindowSize.Text) Then objTester.EDWindowSize = Single.Parse(txtEDWindowSize.Text)
     End Sub
     Private Sub txtERMoveBack_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtERMoveBack.Leave
-        objTester.ERMoveBack = Single.Parse(txtERMoveBack.Text)
+        If IsNumeric(txtERMoveBack.Text) Then objTester.ERMoveBack = Single.Parse(txtERMoveBack.Text)
     End Sub
     Private Sub txtOPAdY_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOPAdY.Leave
-        objTester.OPAdY = Single.Parse(txtOPAdY.Text)
+        If IsNumeric(txtOPAdY.Text) Then objTester.OPAdY = Single.Parse(txtOPAdY.Text)
     End Sub
 
     Private Sub txtOPAumScale_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOPAumScale.Leave
-        objTester.OPAumScale = Double.Parse(txtOPAumScale.Text)
+        If IsNumeric(txtOPAumScale.Text) Then objTester.OPAumScale = Double.Parse(txtOPAumScale.Text)
     End Sub
 
     Private Sub txtOPAZpos_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOPAZpos.Leave
-        objTester.OPAZPosition = Single.Parse(txtOPAZpos.Text)
+        If IsNumeric(txtOPAZpos.Text) Then objTester.OPAZPosition = Single.Parse(txtOPAZpos.Text)
 
     End Sub
 
     Private Sub txtOPAdx_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtOPAdX.Leave
-        objTester.OPAdX = Single.Parse(txtOPAdX.Text)
+        If IsNumeric(txtOPAdX.Text) Then objTester.OPAdX = Single.Parse(txtOPAdX.Text)
     End Sub
 
     '3)Hide Confirm Align Dialog when Gage block aligned
@@ -597,13 +597,13 @@ Friend Class frmEdgeReference
     End Sub
 
     Private Sub txtOPASettleTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtOPASettleTime.Leave
-        objTester.OPASettleTimems = Single.Parse(txtOPASettleTime.Text)
+        If IsNumeric(txtOPASettleTime.Text) Then objTester.OPASettleTimems = Single.Parse(txtOPASettleTime.Text)
         ' The box is rewritten from the stored value so it shows what was kept.
         txtOPASettleTime.Text = objTester.OPASettleTimems.ToString
     End Sub
 
     Private Sub txtOPALEDIntensity_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtOPALEDIntensity.Leave
-        objTester.OPALEDIntensity = Single.Parse(txtOPALEDIntensity.Text)
+        If IsNumeric(txtOPALEDIntensity.Text) Then objTester.OPALEDIntensity = Single.Parse(txtOPALEDIntensity.Text)
         txtOPALEDIntensity.Text = objTester.OPALEDIntensity.ToString
     End Sub
 
