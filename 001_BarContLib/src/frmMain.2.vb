@@ -415,7 +415,7 @@ Partial Friend Class frmMain
             If objSlider Is Nothing Then
                 ' The combo index equals the row slider index, so the message names the disabled
                 ' slider the operator picked.
-                gUserMSGBox("Slider " & cmbSliderSelect.Items(cmbSliderSelect.SelectedIndex).ToString & " is disabled.", MsgBoxStyle.Critical Or MsgBoxStyle.Question Or MsgBoxStyle.SystemModal, "Barcont")
+                gUserMSGBox("Slider " & cmbSliderSelect.Items(cmbSliderSelect.SelectedIndex).ToString & " is disabled.", MsgBoxStyle.Critical Or MsgBoxStyle.SystemModal, "Barcont")
             Else
                 ' The chosen slider becomes current before the move, so MoveToSlider goes to it.
                 objMotion.CurrentSlider = objSlider
