@@ -205,4 +205,48 @@ Public Class WindowTests
         Assert.Equal(12.5F, objTester.StressProbeZPos)
         gfStressPositions.Close()
     End Sub
+
+    <Fact>
+    Public Sub BarSetup_KeepsTheHeightWhenItsBoxIsLeftEmpty()
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Click(gfMain, "mnuBarSetup_Click")
+        Dim height As Single = objBar.BarHeight
+        gfBar.txtBarHEight.Text = ""
+        GetType(frmBar).GetMethod("txtbarHeight_Leave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(gfBar, Nothing)
+        Assert.Equal(height, objBar.BarHeight)
+        gfBar.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OperatorWindow_ListsEveryQueuedStatusNewestFirst()
+        DriverHost.Drv.ShowUserMenu()
+        DriverHost.Activate(gFROperator)
+        gFROperator.lstStatus.Items.Clear()
+        gFROperator.OperatorStatus = "1, Bar 1 Pickup Complete"
+        gFROperator.OperatorStatus = "1, Bar 1 Load Complete"
+        Assert.True(DialogAnswerer.WaitFor(Function() gFROperator.lstStatus.Items.Count >= 2, 5000))
+        Assert.Equal({"1, Bar 1 Load Complete", "1, Bar 1 Pickup Complete"}, gFROperator.lstStatus.Items.Cast(Of String)().Take(2))
+    End Sub
+
+    <Fact>
+    Public Sub EdgeReference_SetsThePixelPositionOnTheFirstOCRLocationsHead()
+        objMotion.UpdateSliderMap(True, True)
+        DriverHost.Drv.ShowDiagnostics()
+        DriverHost.Click(gfMain, "mnuPadSeek_Click")
+        DriverHost.Dialogs.Messages.Clear()
+        ' The serial number is read on the bar's second slider.
+        Dim loc As clsBar.OCRLocation = objBar.BarLength(objMotion.BarLength).OCRLocs(0)
+        loc.HDNum = 2
+        objMotion.CurrentSlider = objMotion.GetFirstAvailSlider(0, 0)
+        Assert.True(objMotion.StartMotion(0))
+        Try
+            DriverHost.Click(gfEdgeReference, "cmdGoOCR_Click")
+            DriverHost.Click(gfEdgeReference, "cmdSetOCRPixelPos_Click")
+        Finally
+            objMotion.StopMotion()
+            loc.HDNum = 1
+        End Try
+        Assert.Empty(DriverHost.Dialogs.Messages)
+        gfEdgeReference.Close()
+    End Sub
 End Class
