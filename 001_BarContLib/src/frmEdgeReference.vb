@@ -194,7 +194,7 @@ Friend Class frmEdgeReference
                     ' The shift is corrected by whole slider pitches between the head read and one
                     ' less than the first OCR location. With heads 5 and 3 and pitch 1.2, forward
                     ' motion takes 2.4 off.
-                    Dim LastHead As Single = objBar.BarLength(objMotion.BarLength).OCRLocs(0).SNPos - 1
+                    Dim LastHead As Single = objBar.BarLength(objMotion.BarLength).OCRLocs(0).HDNum - 1
                     If objBar.ReverseMotion = 0 Then
                         PXLShift -= (LastPosRefHead - LastHead) * objBar.SliderPitch
                     Else
