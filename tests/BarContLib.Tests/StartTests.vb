@@ -68,4 +68,21 @@ Public Class StartTests
         Assert.Empty(q.TestSequencer.Monitors)
         Assert.False(gFROperator.Visible)
     End Sub
+
+    <Fact>
+    Public Sub BarLengthChange_KeepsTheFilledRowsOfTheTrayMap()
+        ' The tray files hold four records a row; a bar length of another slider count rereads them.
+        objMotion.UpdateSliderMap(True, True)
+        Dim tot, subset As Short
+        Try
+            objMotion.BarLength = 1
+            For r As Short = 0 To 3
+                objMotion.CalculateNumberofSliders(0, r, tot, subset)
+                Assert.Equal(objBar.BarLength(1).NSLIDERS, tot)
+            Next
+        Finally
+            objMotion.BarLength = 0
+            objMotion.UpdateSliderMap(True, True)
+        End Try
+    End Sub
 End Class
