@@ -40,4 +40,39 @@ Public Class MotionTests
         Assert.Equal(0S, objMotion.CurrentState)
         Assert.DoesNotContain(DriverHost.Dialogs.Messages, Function(m) m.StartsWith("["))
     End Sub
+
+    ''' <summary>The operator's press-a-key prompt, answered once it shows the miscontact.</summary>
+    Private Shared Function PressKey(ByVal f As Form) As Boolean
+        If Not (TypeOf f Is DlgPressKey AndAlso CType(f, DlgPressKey).Label1.Text.StartsWith("System detected miscontact")) Then Return False
+        f.Close()
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub FailedProbeCardMaintenance_WarnsAndPromptsTheOperator()
+        Dim board As Quasi97.cls2xBarG3 = DriverHost.Q.Barx2G3Parameters
+        objMotion.UpdateSliderMap(True, True)
+        objMotion.CurrentSlider = objMotion.GetFirstAvailSlider(0, 1)
+        DriverHost.Dialogs.FormHandlers.Add(AddressOf PressKey)
+        DriverHost.Dialogs.Messages.Clear()
+        Try
+            Assert.True(objMotion.LoadBar())
+            objMotion.CurrentSlider = objMotion.GetCurRowSlider(0)
+            objMotion.MoveToSlider()
+            objMotion.Probe()
+            ' Every slider keeps a contact resistance above ContactResMax.
+            board.ContactResistance = 50
+            objTester.EnableProbeCardMaintenance = True
+            objMotion.MaintainProbeCard()
+            Assert.True(objTester.EnableProbeCardMaintenance)
+        Finally
+            board.ContactResistance = 2.5
+            objTester.EnableProbeCardMaintenance = False
+            DriverHost.Dialogs.FormHandlers.Remove(AddressOf PressKey)
+            objMotion.UnProbe()
+            objMotion.UnloadBar()
+        End Try
+        Assert.Contains(objTester.WarningMessage, DriverHost.Dialogs.Messages)
+        Assert.DoesNotContain(DriverHost.Dialogs.Messages, Function(m) m.StartsWith("["))
+    End Sub
 End Class
