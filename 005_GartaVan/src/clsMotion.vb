@@ -2669,8 +2669,8 @@ Public Class clsMotion
 
     ''' <summary>
     ''' Always logs probe-card expiry to HardwareLog. PCAction -1 appends to the file at
-    ''' ParameterString, and 0 creates the object it names. An empty ParameterString returns before
-    ''' the running test is aborted.
+    ''' ParameterString, and 0 creates the object it names. An empty ParameterString leaves the
+    ''' Select, so nothing is appended or created.
     ''' </summary>
     Public Sub PerformCustomAction()
         Try
@@ -2682,13 +2682,13 @@ Public Class clsMotion
             End Using
             Select Case objTester.PCAction
                 Case -1
-                    If objTester.ParameterString = "" Then Exit Sub
+                    If objTester.ParameterString = "" Then Exit Select
                     path = objTester.ParameterString
                     Using sw As New IO.StreamWriter(path, True)
                         sw.WriteLine(msg)
                     End Using
                 Case 0
-                    If objTester.ParameterString = "" Then Exit Sub
+                    If objTester.ParameterString = "" Then Exit Select
                     CreateObject(objTester.ParameterString, "")
             End Select
             If QST IsNot Nothing And Startinprogress Then
