@@ -18,8 +18,7 @@ Public Class LEDIndicator : Inherits Label
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         Dim r As Rectangle = Rectangle.Inflate(ClientRectangle, -1, -1)
-        ' The ellipse stays at the origin, shrunk 2 pixels so the outline fits.
-        r.X = 0 : r.Y = 0
+        ' The ellipse keeps its centre, shrunk 2 pixels so the outline fits.
         e.Graphics.DrawEllipse(Pens.Black, r)
         If _checked Then
             Dim sb As Brush = New SolidBrush(Me.ForeColor)
