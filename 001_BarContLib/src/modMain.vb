@@ -211,7 +211,7 @@ Friend Module modMain
     Public Sub ExceptionHandler(ByVal FuncName As String, ByVal ex As System.Exception, ByVal ErrSource As String)
         Dim errorstr As String
         errorstr = "[" + FuncName + "] " + ex.Message + vbCr + ex.StackTrace + vbCr
-        gUserMSGBox(errorstr, MsgBoxStyle.OkOnly, ex.Source)
+        gUserMSGBox(errorstr, MsgBoxStyle.OkOnly, ErrSource)
     End Sub
 
     Public Function RunningVersion() As String
