@@ -220,6 +220,8 @@ Public Class WindowTests
     <Fact>
     Public Sub OperatorWindow_ListsEveryQueuedStatusNewestFirst()
         DriverHost.Drv.ShowUserMenu()
+        ' An earlier run may have hidden the window, which stops its update timer; showing it restarts it.
+        gFROperator.ToggleForm(True)
         DriverHost.Activate(gFROperator)
         gFROperator.lstStatus.Items.Clear()
         gFROperator.OperatorStatus = "1, Bar 1 Pickup Complete"
