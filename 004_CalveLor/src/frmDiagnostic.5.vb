@@ -617,9 +617,6 @@ Partial Friend Class frmDiagnostic
                 End If
             Next
 
-            Motion.DontAskme = False
-            Motion.HardLimitHit = False
-
         Catch ex As Exception
             ExceptionHandler("FindSoftwareLimit", ex, ErrModID)
         Finally
