@@ -54,8 +54,7 @@ Public Class ucOPAHeads
             End If
 
             ' Fix truncates the quotient after the division, so only whole heads are counted.
-            ' Example: distance 7.9 with pitch 2 gives 7.9 /
-            ' 2 = 3.95, stored as 3.
+            ' Example: distance 7.9 with pitch 2 gives 7.9 / 2 = 3.95, stored as 3.
             nHeads = Fix((objMotion.YTestPositionOffset - objBar.HeadOffset(objMotion.BarType, objMotion.BarLength) - (CurrDist - objTester.OPAdY)) / objBar.SliderPitch)
 
             If objBar.ReverseMotion Then nHeads *= -1

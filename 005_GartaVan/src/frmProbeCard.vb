@@ -117,19 +117,19 @@ Friend Class frmProbeCard
         ' afterwards.
         UpdateProgressBar = PBarSave
         Try
-        'Save to setup file
-        objTester.WriteToSetupFile()
-        'Save to EEprom
-        If Not (objCont Is Nothing) Then
-            ' The fields are copied into the EEPROM image before it is sent.
-            objCont.CopyFieldsToEEprom(0)
-            objCont.BkBoard.mainEEPROM.EESend()
-        End If
+            'Save to setup file
+            objTester.WriteToSetupFile()
+            'Save to EEprom
+            If Not (objCont Is Nothing) Then
+                ' The fields are copied into the EEPROM image before it is sent.
+                objCont.CopyFieldsToEEprom(0)
+                objCont.BkBoard.mainEEPROM.EESend()
+            End If
         Finally
-        UpdateProgressBar = Nothing
-        PBarSave.Visible = False
-        cmdCloseForm.Enabled = True
-        cmdSave.Enabled = True
+            UpdateProgressBar = Nothing
+            PBarSave.Visible = False
+            cmdCloseForm.Enabled = True
+            cmdSave.Enabled = True
         End Try
     End Sub
 
