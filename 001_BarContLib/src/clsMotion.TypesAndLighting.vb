@@ -195,13 +195,13 @@ Partial Public Class clsMotion
 
         If dorestore Then
             If objTester.OCRLED And Not objTester.OCRLedIntensity = 0 Then _
-                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1, CShort(settingsVector(2)))
+                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + rOCRLEDCh - clsTester.LEDReg.AlignCAM, CShort(settingsVector(2)))
             objTester.PowerLEDs(CShort(settingsVector(0)), CShort(settingsVector(1)))
         Else
             ReDim settingsVector(2)
+            settingsVector(0) = objTester.PowerLEDsCurrent(0)
+            settingsVector(1) = objTester.PowerLEDsCurrent(1)
             If objTester.OCRLED Then
-                settingsVector(0) = objTester.PowerLEDsCurrent(0)
-                settingsVector(1) = objTester.PowerLEDsCurrent(1)
                 settingsVector(2) = objTester.LEDIntensity(rOCRLEDCh)
                 objTester.PowerLEDs(rOCRLEDCh, objTester.LED2)
                 If objTester.OCRLedIntensity Then _
@@ -239,7 +239,7 @@ Partial Public Class clsMotion
         rOPALEDCh = objTester.OPALED - 1 + clsTester.LEDReg.AlignCAM
         If dorestore Then
             If objTester.OPALED And Not objTester.OPALEDIntensity = 0 Then _
-                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1, CShort(settingsVector(2)))
+                objCont.SetLEDIntensity(CalveLor.clsInterconnect.LEDEnum.LED1 + rOPALEDCh - clsTester.LEDReg.AlignCAM, CShort(settingsVector(2)))
             objTester.PowerLEDs(CShort(settingsVector(0)), CShort(settingsVector(1)))
         Else
             ReDim settingsVector(2)

@@ -75,4 +75,38 @@ Public Class MotionTests
         Assert.Contains(objTester.WarningMessage, DriverHost.Dialogs.Messages)
         Assert.DoesNotContain(DriverHost.Dialogs.Messages, Function(m) m.StartsWith("["))
     End Sub
+
+    ''' <summary>The lights raised for an OCR read or a pad alignment go back on the LED that was raised, and the
+    ''' power LEDs come back even when no OCR LED is set.</summary>
+    <Fact>
+    Public Sub OCRAndOPALights_RestoreTheRaisedLEDAndThePowerLEDs()
+        Dim volts() As Single = CType(GetType(CalveLor.clsInterconnect).GetField("DACImgVolt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objCont.IntrConnect), Single())
+        Dim power() As Short = {objTester.PowerLEDsCurrent(0), objTester.PowerLEDsCurrent(1), objTester.OCRLED, objTester.OPALED}
+        Dim intensity() As Single = {objTester.OCRLedIntensity, objTester.OPALEDIntensity}
+        Dim v() As Double = Nothing
+        Try
+            objTester.OCRLED = 2 : objTester.OCRLedIntensity = 50
+            objTester.LEDIntensity(clsTester.LEDReg.OCRCam) = 20
+            Dim before As Single = volts(1)
+            objMotion.PrepareLEDForOCR(v, False)
+            Assert.NotEqual(before, volts(1))
+            objMotion.PrepareLEDForOCR(v, True)
+            Assert.Equal(before, volts(1))
+            objTester.OPALED = 3 : objTester.OPALEDIntensity = 50
+            objTester.LEDIntensity(clsTester.LEDReg.SPARE) = 20
+            before = volts(2)
+            objMotion.PrepareLEDforOPA(v, False)
+            objMotion.PrepareLEDforOPA(v, True)
+            Assert.Equal(before, volts(2))
+            objTester.OCRLED = 0
+            objTester.PowerLEDs(3, 5)
+            objMotion.PrepareLEDForOCR(v, False)
+            objMotion.PrepareLEDForOCR(v, True)
+            Assert.Equal({3S, 5S}, {objTester.PowerLEDsCurrent(0), objTester.PowerLEDsCurrent(1)})
+        Finally
+            objTester.OCRLED = power(2) : objTester.OCRLedIntensity = intensity(0)
+            objTester.OPALED = power(3) : objTester.OPALEDIntensity = intensity(1)
+            objTester.PowerLEDs(power(0), power(1))
+        End Try
+    End Sub
 End Class
