@@ -189,7 +189,7 @@ Partial Public Class clsMotion
             failed = objCont.ZHeight 'Save the current height
             ' Switched off for the whole run, so a call that reaches this function again returns
             ' at the earlier check without acting. It is set back to True near the end of the Try
-            ' block.
+            ' block, or in Catch.
             objTester.EnableProbeCardMaintenance = False
             If CheckProbeCardFailed() > 0 Then
                 ' Reprobes the same slider VerifyCredence-1 times. A value below 2 skips this
@@ -291,6 +291,7 @@ Partial Public Class clsMotion
 
         Catch ex As Exception
             Call ExceptionHandler("clsMotion: MaintainProbeCard", ex, ErrModID)
+            objTester.EnableProbeCardMaintenance = True
         Finally
             DlgPressKey.Close()
         End Try
