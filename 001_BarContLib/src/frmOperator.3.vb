@@ -335,9 +335,10 @@ Partial Friend Class frmOperator
             StartConfirm = False
             FillOutBarLabels()
             RefreshBarLengths()
-            ' A stored index is applied only if the combo box has that many entries.
+            ' A stored type index is applied only if the combo box has that many entries. The length
+            ' is selected at its listed position.
             If objMotion.BarType < cmbBarType.Items.Count Then cmbBarType.SelectedIndex = objMotion.BarType
-            If objMotion.BarLength < cmbBarLengthType.Items.Count Then cmbBarLengthType.SelectedIndex = objMotion.BarLength
+            cmbBarLengthType.SelectedIndex = objBar.BarLength.Take(objMotion.BarLength).Count(Function(b) b.BUTTONENABLE)
             RefreshBarSliderCount()
         Catch ex As Exception
             ExceptionHandler("Activate", ex, ErrModID)
@@ -407,12 +408,12 @@ Partial Friend Class frmOperator
             Index = objMotion.BarLength
             cmbBarLengthType.Items.Clear()
             For i = 0 To objBar.BarLength.Count - 1
-                ' Only lengths with BUTTONENABLE are listed, so combo positions need not match
-                ' objBar indexes.
+                ' Only lengths with BUTTONENABLE are listed, so a combo position counts only the
+                ' listed objBar entries before it.
                 If objBar.BarLength(i).BUTTONENABLE Then cmbBarLengthType.Items.Add(objBar.BarLength(i).BarName)
             Next i
-            ' Clamps the stored length to the last listed entry. An empty list gives -1.
-            If Index >= cmbBarLengthType.Items.Count Then Index = cmbBarLengthType.Items.Count - 1
+            ' A stored length that is not listed falls back to the first listed one.
+            If Not objBar.BarLength(Index).BUTTONENABLE Then Index = objBar.BarLength.FindIndex(Function(b) b.BUTTONENABLE)
             If objMotion.BarLength <> Index Then objMotion.BarLength = Index
         Catch ex As Exception
             ExceptionHandler("RefreshBarLengths", ex, ErrModID)

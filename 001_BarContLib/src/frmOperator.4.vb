@@ -109,9 +109,7 @@ Partial Friend Class frmOperator
 
             cmbBarType.SelectedIndex = objMotion.BarType
 
-            If objMotion.BarLength < cmbBarLengthType.Items.Count Then
-                cmbBarLengthType.SelectedIndex = objMotion.BarLength
-            End If
+            cmbBarLengthType.SelectedIndex = objBar.BarLength.Take(objMotion.BarLength).Count(Function(b) b.BUTTONENABLE)
 
             txtTotalBArs.Text = 1
 

@@ -261,9 +261,10 @@ Partial Friend Class frmOperator
 
     Private Sub cmbBarLengthType_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBarLengthType.SelectedIndexChanged
         Try
-            ' BarLength is written only when the selected index differs from it.
-            If cmbBarLengthType.SelectedIndex <> objMotion.BarLength Then
-                objMotion.BarLength = cmbBarLengthType.SelectedIndex
+            ' BarLength is written only when the listed length selected differs from it.
+            Dim Index As Short = objBar.BarLength.IndexOf(objBar.BarLength.Where(Function(b) b.BUTTONENABLE).ElementAtOrDefault(cmbBarLengthType.SelectedIndex))
+            If Index <> objMotion.BarLength Then
+                objMotion.BarLength = Index
             End If
         Catch ex As Exception
             ExceptionHandler("cmbBarLengthType_Click ", ex, ErrModID)

@@ -231,6 +231,31 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub OperatorWindow_BarLengthListLeavesOutAnUnlistedLength()
+        Dim stored As Short = objMotion.BarLength
+        Dim listed() As Boolean = objBar.BarLength.Select(Function(b) b.BUTTONENABLE).ToArray()
+        DriverHost.Drv.ShowUserMenu()
+        ' Only lengths B and C are listed.
+        For i As Integer = 0 To listed.Length - 1
+            objBar.BarLength(i).BUTTONENABLE = i = 1 Or i = 2
+        Next
+        Try
+            objMotion.BarLength = 2
+            DriverHost.Activate(gFROperator)
+            Assert.Equal(2S, objMotion.BarLength)
+            Assert.Equal(objBar.BarLength(2).BarName, gFROperator.cmbBarLengthType.Text)
+            gFROperator.cmbBarLengthType.SelectedIndex = 0
+            Assert.Equal(1S, objMotion.BarLength)
+        Finally
+            For i As Integer = 0 To listed.Length - 1
+                objBar.BarLength(i).BUTTONENABLE = listed(i)
+            Next
+            objMotion.BarLength = stored
+            DriverHost.Activate(gFROperator)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EdgeReference_SetsThePixelPositionOnTheFirstOCRLocationsHead()
         objMotion.UpdateSliderMap(True, True)
         DriverHost.Drv.ShowDiagnostics()
