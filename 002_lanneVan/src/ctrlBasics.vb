@@ -35,14 +35,14 @@ Partial Public Class ctrlBasics
 
     Private Sub cmdStepLess_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdStepLess.Click
         If Not OwnerDevice Is Nothing Then
-            OwnerDevice.SetFocalPosition(CSng(OwnerDevice.GetPosition + Val(txtStep.Text)))
+            OwnerDevice.SetFocalPosition(CSng(OwnerDevice.GetPosition - Val(txtStep.Text)))
             cmdGetPos_Click(cmdGetPos, New System.EventArgs)
         End If
     End Sub
 
     Private Sub cmdStepMore_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdStepMore.Click
         If Not OwnerDevice Is Nothing Then
-            OwnerDevice.SetFocalPosition(CSng(OwnerDevice.GetPosition - Val(txtStep.Text)))
+            OwnerDevice.SetFocalPosition(CSng(OwnerDevice.GetPosition + Val(txtStep.Text)))
             cmdGetPos_Click(cmdGetPos, New System.EventArgs)
         End If
     End Sub
@@ -54,7 +54,7 @@ Partial Public Class ctrlBasics
 
     Public Property Value() As Boolean
         Get
-            Value = CBool(txtCurPos.Text)
+            Value = m_Value
         End Get
         Set(ByVal Value As Boolean)
             m_Value = Value

@@ -224,10 +224,14 @@ Public Class ClsLanneVanTests
             Assert.Equal("12.5", Ctl(menu, "txtSensorPos").Text)
             Ctl(menu, "txtStep").Text = "2"
             Click(menu, "cmdStepLess")
-            Assert.Equal("14.5", Ctl(menu, "txtCurPos").Text)
-            Click(menu, "cmdStepMore")
-            Click(menu, "cmdStepMore")
             Assert.Equal("10.5", Ctl(menu, "txtCurPos").Text)
+            Click(menu, "cmdStepMore")
+            Click(menu, "cmdStepMore")
+            Assert.Equal("14.5", Ctl(menu, "txtCurPos").Text)
+            ' Value is what was last set, whatever the position box holds.
+            Dim basics As ctrlBasics = CType(Ctl(menu, "usrCtrl"), ctrlBasics)
+            basics.Value = False
+            Assert.False(basics.Value)
             lv.Terminate()
         End Using
     End Sub
