@@ -343,10 +343,11 @@ Public Class Driver
 
     End Sub
     Function CheckHealth(ByRef usrDescr As String, ByVal PartLoadedState As Byte) As Short Implements iDriver.CheckHealth
-        ' Returns 0 whatever Motion.CheckHealth does; failures only reach ExceptionHandler.
+        ' Returns the safety status from Motion.CheckHealth, or 0 when it throws; the exception
+        ' only reaches ExceptionHandler.
         CheckHealth = 0
         Try
-            Motion.CheckHealth(usrDescr)
+            CheckHealth = Motion.CheckHealth(usrDescr)
         Catch ex As Exception
             ExceptionHandler("CheckHealth", ex, ErrModID)
         End Try

@@ -144,6 +144,32 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>The host's health check sees the drive power fault, and its Recover clears it once the power is back.</summary>
+    <Fact>
+    Public Sub CL04c_DriverPowerOff_HealthCheckReportsItUntilRecover()
+        Using op As New Answerer
+            Dim d As Driver = Rig.Drv
+            Rig.SetInput("DriverPowerOff", "1")
+            Try
+                Assert.Equal(36S, d.CheckHealth("", 0))
+                op.OnForm = Function(f)
+                                If f.GetType().Name <> "frmWait" Then Return False
+                                Rig.SetInput("DriverPowerOff", "0")
+                                Dim ok As Button = Rig.Ctrl(Of Button)(f, "cmdOK")
+                                If Not ok.Enabled Then Return False
+                                ok.PerformClick()
+                                Return True
+                            End Function
+                Assert.Equal(1S, d.Recover(""))
+            Finally
+                Rig.NormalInputs()
+            End Try
+            Assert.Equal(0S, d.CheckHealth("", 0))
+            Assert.Equal(0S, d.status)
+            Assert.Empty(op.Messages)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CL05_Peripherals_ValveTemperatureNozzleAndDriverCurrent()
         Using op As New Answerer
