@@ -417,7 +417,7 @@ Partial Friend Class frmDiagnostic
                     If AbortTest Then Exit For
                 Next I
             End Using
-            MsgBox("Minimum: " & Vly & " Maximum: " & Pk & " Pk-pk: " & Abs(Vly) + Pk)
+            MsgBox("Minimum: " & Vly & " Maximum: " & Pk & " Pk-pk: " & Pk - Vly)
 
         Catch ex As Exception
             ExceptionHandler("1 Rev Test Testing", ex, ErrModID)

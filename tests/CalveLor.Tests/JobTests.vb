@@ -381,6 +381,34 @@ Public Class JobTests
         End Using
     End Sub
 
+    ''' <summary>The Y encoder set to read 5 below every commanded position, so each error is positive.</summary>
+    <Fact>
+    Public Sub CL11a_OneRevolutionTest_ReportsMaximumMinusMinimum()
+        Using op As New Answerer
+            Dim c As clsController = Rig.Ctl
+            Dim ee As EEPROM = c.BkBoard.mainEEPROM
+            Dim before As String = ee.EEGetField(21)
+            Try
+                ee.EESetField(28, "-5")
+                ee.EESetField(21, Hex(c.Features And Not &HC0 Or &H40))
+                c.MoveToY(50000)
+                Dim f As Form = Diagnostics()
+                Unlock(f, op, "Quasi97")
+                ShowTab(f, "tbMotiontests")
+                Rig.Ctrl(Of RadioButton)(f, "_optPosY").Checked = True
+                Rig.Ctrl(Of RadioButton)(f, "_optOneRevTest").Checked = True
+                Rig.Ctrl(Of TextBox)(f, "txtStepSize").Text = CStr(c(Y).StepsPerRevolution / c(Y).StepScale / 4)
+                Rig.Ctrl(Of Button)(f, "cmdOneRevTest").PerformClick()
+                Dim parts() As String = op.Messages.Single().Split(" "c)
+                Assert.InRange(CDbl(parts(1)), 3, 7)
+                Assert.Equal(CDbl(parts(3)) - CDbl(parts(1)), CDbl(parts(5)), 3)
+            Finally
+                ee.EESetField(28, "0")
+                ee.EESetField(21, before)
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CL12_FinePositioningTest_WritesEveryColumnAndCountsTheSteps()
         Using op As New Answerer
