@@ -1011,9 +1011,9 @@ Friend Class frmMain
 
         Dim myField As TextBox = DirectCast(eventSender, TextBox)
 
-        ' An empty step box becomes "0" because the move handlers call Single.Parse on it, which
-        ' throws on "".
-        If myField.Text = "" Then myField.Text = "0"
+        ' An empty or non-numeric step box becomes "0" because the move handlers call Single.Parse
+        ' on it, which throws on such text.
+        If Not Single.TryParse(myField.Text, Nothing) Then myField.Text = "0"
 
 
     End Sub

@@ -168,6 +168,11 @@ Public Class JobTests
             m.txtStepX.Text = "500"
             Rig.Ready() : Rig.Raise(m, "btnMoveRight_Click")
             Assert.Equal(500, Math.Abs(objCont.CurrentPos(1) - x0), 0)
+            ' A step typed as text is left as no step: the move button moves nothing.
+            m.txtStepX.Text = "5OO"
+            Rig.Raise(m, "txtStep_Leave", m.txtStepX)
+            Rig.Ready() : Rig.Raise(m, "btnMoveRight_Click")
+            Assert.Equal(500, Math.Abs(objCont.CurrentPos(1) - x0), 0)
             m.cmbTrayNum.SelectedIndex = 0
             m.txtSliderX.Text = "1" : m.txtSliderY.Text = "1"
             Rig.Ready() : Rig.Raise(m, "cmdPickUp_Click")
