@@ -256,11 +256,14 @@ Friend Class frmNozzle
     Public Sub txtSamples_leave() Handles txtSamples.Leave
         Dim Value As Short
         If Short.TryParse(txtSamples.Text, Value) Then objTester.CapSenseNumSamples = Value
+        ' Text that does not convert is replaced by the kept value, which the buttons then parse.
+        txtSamples.Text = CStr(objTester.CapSenseNumSamples)
     End Sub
 
     Sub txtdelay_leave() Handles txtDelay.Leave
         Dim Value As Short
         If Short.TryParse(txtDelay.Text, Value) Then objTester.CapSenseCalibrationDelay = Value
+        txtDelay.Text = CStr(objTester.CapSenseCalibrationDelay)
     End Sub
 
     Public Sub txtdeflect_leave() Handles txtDeflectionStep.Leave

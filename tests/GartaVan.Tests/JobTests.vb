@@ -195,6 +195,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV5_NozzleWindow_CountsTypedAsTextKeepTheLastCount()
+        Dim d As Driver = Rig.Drv
+        Using ans As New Answerer
+            GShowForm(gfNozzle)
+            gfNozzle.txtSamples.Text = "ten"
+            Rig.Raise(gfNozzle, "txtSamples_leave")
+            Rig.Raise(gfNozzle, "cmdGetSensorRepeatability_Click")
+            Assert.Equal(CStr(objTester.CapSenseNumSamples), gfNozzle.txtSamples.Text)
+            Assert.StartsWith("Finished", CStr(gfNozzle.lstStatus.Items(0)))
+            ' The delay box, which Find First Contact parses, likewise.
+            gfNozzle.txtDelay.Text = ""
+            Rig.Raise(gfNozzle, "txtdelay_leave")
+            Assert.Equal(CStr(objTester.CapSenseCalibrationDelay), gfNozzle.txtDelay.Text)
+            gfNozzle.Close()
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV6_SetupWindows_SaveWhatTheyShow()
         Dim d As Driver = Rig.Drv
         Using ans As New Answerer
