@@ -958,7 +958,7 @@ Friend Class frmMain
 
         End If
 
-        If (IsNumeric(txtSliderX.Text)) Then
+        If Short.TryParse(txtSliderX.Text, Nothing) Then
             ' Accepts only 1 to Rows of the selected tray. Anything else reverts to the current
             ' slider's 1-based row, or to 1 when no slider is set.
             If VB.Val(txtSliderX.Text) <= 0 Or VB.Val(txtSliderX.Text) > Trays.Item(cmbTrayNum.SelectedIndex).Rows Then
@@ -982,7 +982,7 @@ Friend Class frmMain
 
         End If
 
-        If (IsNumeric(txtSliderY.Text)) Then
+        If Short.TryParse(txtSliderY.Text, Nothing) Then
             ' The Y box is bounded by Columns, not Rows.
             If VB.Val(txtSliderY.Text) <= 0 Or VB.Val(txtSliderY.Text) > Trays.Item(cmbTrayNum.SelectedIndex).Columns Then
                 txtSliderY.Text = CStr(Origin)

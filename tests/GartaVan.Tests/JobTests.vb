@@ -195,6 +195,23 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV5_EngineeringWindow_RowTypedAsDecimalIsNotKept()
+        Dim d As Driver = Rig.Drv
+        Using ans As New Answerer
+            d.ShowDiagnostics()
+            Dim m As frmMain = gfMain
+            m.cmbTrayNum.SelectedIndex = 0
+            m.txtSliderX.Text = "1.0" : m.txtSliderY.Text = "2."
+            Rig.Raise(m, "txtSliderX_Leave", m.txtSliderX)
+            Rig.Raise(m, "txtSliderY_Leave", m.txtSliderY)
+            Rig.Ready() : Rig.Raise(m, "cmdSlider_Click")
+            Assert.Equal(CStr(objMotion.CurrentSlider.RC.X + 1), m.txtSliderX.Text)
+            Assert.Equal(CStr(objMotion.CurrentSlider.RC.Y + 1), m.txtSliderY.Text)
+            Assert.Empty(ans.Faults)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV5_NozzleWindow_CountsTypedAsTextKeepTheLastCount()
         Dim d As Driver = Rig.Drv
         Using ans As New Answerer
