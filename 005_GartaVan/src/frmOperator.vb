@@ -232,6 +232,8 @@ Friend Class frmOperator
 #Region "Timers"
     Private Sub cmdAbortSort_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles cmdAbortSort.Click
         tmrSort.Enabled = False
+        ' A stopped timer ticks no more, so the tick is run once here for its abort branch.
+        tmrSort_Tick(tmrSort, EventArgs.Empty)
     End Sub
 #End Region 'Timers
 
@@ -846,8 +848,8 @@ Friend Class frmOperator
         ' Timer event
         Try
             ' ManualSort going False ends the sort. Controls come back, the bar returns to zero
-            ' and the arm is hidden.
-            If objMotion.ManualSort = False Then
+            ' and the arm is hidden. Once Abort has stopped the timer no further step is made.
+            If tmrSort.Enabled AndAlso objMotion.ManualSort = False Then
                 Finish = True
                 tmrSort.Enabled = False
                 SortControlsEnable(True)

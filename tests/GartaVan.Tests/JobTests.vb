@@ -104,6 +104,31 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV4_OperatorWindow_AbortedSortGivesBackTheControls()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Using ans As New Answerer
+            Rig.Raise(op, "frmOperator_Activated")
+            op.cmbSortOption.SelectedIndex = clsMotion.SortOptEnum.RowCol
+            op._cmbTrayNum_0.SelectedIndex = 1
+            op._cmbTrayNum_1.SelectedIndex = 4
+            op.cmbTestOutcome.SelectedIndex = 0
+            Rig.Raise(op, "cmdSelect_Click")
+            Rig.Raise(op, "cmdStartSort_Click")
+            Rig.Raise(op, "cmdAbortSort_Click")
+            Assert.True(Rig.WaitFor(Function() op.cmdStartSort.Enabled, 2000))
+            Assert.False(op.cmdAbortSort.Enabled)
+            Assert.Equal("Manual Sort ABORTED", gfProductionTestComplete.MainMessage.Text)
+            Assert.Empty(ans.Messages)
+        End Using
+        Dim total, n As Short
+        Trays(0).CalculateNumberofSliders(0, total, n)
+        Assert.Equal(4S, total)
+    End Sub
+
+    <Fact>
     Public Sub GV4_OperatorWindow_DetectsTheProbesAndAcceptsTheirPosition()
         Dim d As Driver = Rig.Drv
         d.ShowUserMenu()
