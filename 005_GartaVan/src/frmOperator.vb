@@ -418,7 +418,7 @@ Friend Class frmOperator
 
             M = cmbTestOutcome.SelectedIndex = 0
 
-            If Not M Then L = Purposelist.Item(cmbTestOutcome.SelectedIndex + 1 - 1).Key
+            If Not M Then L = Purposelist.Item(cmbTestOutcome.SelectedIndex - 1).Key
             For TrayNum = TrayNumMin To TrayNumMax
 
                 For row = 0 To Trays.Item(TrayNum).Rows - 1

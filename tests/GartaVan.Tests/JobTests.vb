@@ -167,6 +167,28 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV4_OperatorWindow_SelectMarksTheSlidersOfTheChosenOutcome()
+        Dim d As Driver = Rig.Drv
+        Rig.ResetTrays()
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Using ans As New Answerer
+            Rig.Raise(op, "frmOperator_Activated")
+            op._cmbTrayNum_0.SelectedIndex = 1
+            ' The outcome list as RefreshTestOutcomeCMB builds it for the full input tray: "ALL", then UNTESTED.
+            Dim purposes As List(Of KeyValuePair(Of Short, String)) = CType(GetType(frmOperator).GetField("Purposelist", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(op), List(Of KeyValuePair(Of Short, String)))
+            purposes.Clear()
+            purposes.Add(New KeyValuePair(Of Short, String)(clsTray.PurposeEnum.Inputonly, "UNTESTED"))
+            op.cmbTestOutcome.Items.Clear()
+            op.cmbTestOutcome.Items.AddRange({"ALL", "UNTESTED"})
+            op.cmbTestOutcome.SelectedIndex = 1
+            Rig.Raise(op, "cmdSelect_Click")
+            Assert.Empty(ans.Faults)
+            Assert.True(Trays(0).GetSliderState(0, New Drawing.Point(1, 1)).Marked)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV4_OperatorWindow_SortTabShowsTheSavedSortOption()
         Dim d As Driver = Rig.Drv
         d.ShowUserMenu()
