@@ -1098,11 +1098,11 @@ Friend Class frmOperator
     End Sub
     Public Sub RefreshTestOutcomeCMB()
         Dim cmbIndex, i As Short
-        Dim ComboSelect As Short = 0
+        Dim ComboSelect As Short = -1
         ' The key of the current choice is kept so the same purpose can be chosen again after the
         ' rebuild.
         If Purposelist.Count > 0 And cmbTestOutcome.SelectedIndex > 0 Then
-            ComboSelect = Purposelist.Item(cmbTestOutcome.SelectedIndex).Key
+            ComboSelect = Purposelist.Item(cmbTestOutcome.SelectedIndex - 1).Key
         End If
         Purposelist.Clear()
 
@@ -1125,7 +1125,7 @@ Friend Class frmOperator
         For i = 0 To Purposelist.Count - 1
             cmbTestOutcome.Items.Add(Purposelist.Item(i).Value)
             If Purposelist.Item(i).Key = ComboSelect Then
-                cmbIndex = i
+                cmbIndex = i + 1
             End If
         Next i
 

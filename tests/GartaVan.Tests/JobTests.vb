@@ -185,6 +185,9 @@ Public Class JobTests
             Rig.Raise(op, "cmdSelect_Click")
             Assert.Empty(ans.Faults)
             Assert.True(Trays(0).GetSliderState(0, New Drawing.Point(1, 1)).Marked)
+            ' The window shown again rebuilds the list, reading the chosen outcome first.
+            Rig.Raise(op, "frmOperator_Activated")
+            Assert.Empty(ans.Faults)
         End Using
     End Sub
 
