@@ -464,11 +464,10 @@ Friend Class frmOperator
 
             lblFilePath.AutoSize = True
             ' Shows ever longer tails of the path, starting at 25 characters, until the label is
-            ' wider than 3100 pixels. Once p is longer than the name, Substring throws and the
-            ' loop ends through the Catch. A 40-character name therefore leaves its last 40
-            ' characters shown.
+            ' wider than 3100 pixels. Once p is longer than the name, Right gives the whole name,
+            ' so a 40-character name is shown whole.
             For p = 25 To 200
-                lblFilePath.Text = objMotion.SortFileName.Substring(Len(objMotion.SortFileName) - p, p)
+                lblFilePath.Text = Strings.Right(objMotion.SortFileName, p)
                 If lblFilePath.Width > 3100 Then
                     Exit For
                 End If

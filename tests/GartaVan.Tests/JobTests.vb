@@ -192,6 +192,27 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub GV4_OperatorWindow_SortBrowseShowsTheSortFileName()
+        Dim d As Driver = Rig.Drv
+        d.ShowUserMenu()
+        Dim op As frmOperator = gfOperator
+        Dim fn As String = IO.Path.Combine(IO.Path.GetTempPath(), "gv.csv")
+        IO.File.WriteAllText(fn, "SN1,0" & vbCrLf)
+        objMotion.OpenSortFile(fn)
+        Using ans As New Answerer
+            ' Browse again and cancel: the open sort file's name is shown.
+            ans.OnForm = Function(f)
+                             If f.Text <> "Open Sort File" Then Return False
+                             f.DialogResult = DialogResult.Cancel
+                             Return True
+                         End Function
+            Rig.Raise(op, "cmdSortBrowse_Click")
+            Assert.Empty(ans.Faults)
+            Assert.Equal(fn, op.lblFilePath.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GV4_OperatorWindow_SortTabShowsTheSavedSortOption()
         Dim d As Driver = Rig.Drv
         d.ShowUserMenu()
