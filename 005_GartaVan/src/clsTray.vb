@@ -1332,7 +1332,7 @@ Public Class clsTray
                     For ToV = 0 To UBound(.SliderMap, 2)
                         If Not (.SliderMap(ToH, ToV) Is Nothing) Then
                             sTypeID = .SliderMap(ToH, ToV).TestOutComeNumeric
-                            If PurposeCol.Exists(Function(p) p.Key = sTypeID) Then
+                            If Not PurposeCol.Exists(Function(p) p.Key = sTypeID) Then
 
                                 Dim j As New KeyValuePair(Of Short, String)(sTypeID, purList(sTypeID).Value)
                                 PurposeCol.Add(j)

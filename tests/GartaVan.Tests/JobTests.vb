@@ -174,13 +174,9 @@ Public Class JobTests
         Dim op As frmOperator = gfOperator
         Using ans As New Answerer
             Rig.Raise(op, "frmOperator_Activated")
+            ' The full input tray as source lists its sliders' one outcome after "ALL".
             op._cmbTrayNum_0.SelectedIndex = 1
-            ' The outcome list as RefreshTestOutcomeCMB builds it for the full input tray: "ALL", then UNTESTED.
-            Dim purposes As List(Of KeyValuePair(Of Short, String)) = CType(GetType(frmOperator).GetField("Purposelist", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(op), List(Of KeyValuePair(Of Short, String)))
-            purposes.Clear()
-            purposes.Add(New KeyValuePair(Of Short, String)(clsTray.PurposeEnum.Inputonly, "UNTESTED"))
-            op.cmbTestOutcome.Items.Clear()
-            op.cmbTestOutcome.Items.AddRange({"ALL", "UNTESTED"})
+            Assert.Equal({"ALL", "UNTESTED"}, op.cmbTestOutcome.Items.Cast(Of String)())
             op.cmbTestOutcome.SelectedIndex = 1
             Rig.Raise(op, "cmdSelect_Click")
             Assert.Empty(ans.Faults)
@@ -188,6 +184,7 @@ Public Class JobTests
             ' The window shown again rebuilds the list, reading the chosen outcome first.
             Rig.Raise(op, "frmOperator_Activated")
             Assert.Empty(ans.Faults)
+            Assert.Equal("UNTESTED", op.cmbTestOutcome.Text)
         End Using
     End Sub
 
