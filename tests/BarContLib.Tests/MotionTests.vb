@@ -81,7 +81,8 @@ Public Class MotionTests
     <Fact>
     Public Sub OCRAndOPALights_RestoreTheRaisedLEDAndThePowerLEDs()
         Dim volts() As Single = CType(GetType(CalveLor.clsInterconnect).GetField("DACImgVolt", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(objCont.IntrConnect), Single())
-        Dim power() As Short = {objTester.PowerLEDsCurrent(0), objTester.PowerLEDsCurrent(1), objTester.OCRLED, objTester.OPALED}
+        Dim power() As Short = {objTester.PowerLEDsCurrent(0), objTester.PowerLEDsCurrent(1)}
+        Dim leds() As Short = {objTester.OCRLED, objTester.OPALED}
         Dim intensity() As Single = {objTester.OCRLedIntensity, objTester.OPALEDIntensity}
         Dim v() As Double = Nothing
         Try
@@ -104,8 +105,8 @@ Public Class MotionTests
             objMotion.PrepareLEDForOCR(v, True)
             Assert.Equal({3S, 5S}, {objTester.PowerLEDsCurrent(0), objTester.PowerLEDsCurrent(1)})
         Finally
-            objTester.OCRLED = power(2) : objTester.OCRLedIntensity = intensity(0)
-            objTester.OPALED = power(3) : objTester.OPALEDIntensity = intensity(1)
+            objTester.OCRLED = leds(0) : objTester.OCRLedIntensity = intensity(0)
+            objTester.OPALED = leds(1) : objTester.OPALEDIntensity = intensity(1)
             objTester.PowerLEDs(power(0), power(1))
         End Try
     End Sub
